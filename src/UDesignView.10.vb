@@ -17,9 +17,7 @@ Partial Public Class UDesignView
 
 #Region "Declarations"
 
-    Friend Property TestItems As TestItemCollection
 
-    Public Property CurrentDataItemIndex As Integer
 
     Public Sub ImportData()
         ' adds the items chosen in the question bank to the current test

@@ -5,12 +5,9 @@ Imports Telerik.WinControls.UI.Data
 Partial Public Class UDesignView
     Inherits System.Windows.Forms.UserControl
 
-    Public Property CurrentUTestItem As UTestItem
-    Friend Property TestItems As TestItemCollection
     ''' <summary>
     ''' 0-based row index of the item shown for editing.
     ''' </summary>
-    Public Property CurrentDataItemIndex As Integer
 
 #Region "   Grid Start"
 

@@ -7,7 +7,6 @@ Namespace My.Resources
     
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
