@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class UItemInstructions
-    Inherits Items.UTextItem
+    Inherits UTextItem
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -14,7 +14,7 @@ Partial Class UItemInstructions
         End Try
     End Sub
 
-    Friend WithEvents TextInstructions As MyRichTextBoxes.MyAytRichTextBox
+    Friend WithEvents TextInstructions As MyAytRichTextBox
     Friend WithEvents CheckBoxKeepTogether As Telerik.WinControls.UI.RadCheckBox
     Friend WithEvents LabelInstructionsText As MyControls.MyRadLabel
 
@@ -28,7 +28,7 @@ Partial Class UItemInstructions
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(UItemInstructions))
         Me.CheckBoxKeepTogether = New Telerik.WinControls.UI.RadCheckBox()
-        Me.TextInstructions = New ZallaLor.RalleFen.MyRichTextBoxes.MyAytRichTextBox()
+        Me.TextInstructions = New ZallaLor.RalleFen.MyAytRichTextBox()
         Me.LabelInstructionsText = New ZallaLor.RalleFen.MyControls.MyRadLabel()
         Me.PanelInstructions = New ZallaLor.RalleFen.MyControls.MyRadPanel()
         Me.LabelUsage = New Telerik.WinControls.UI.RadLabel()

@@ -1,7 +1,7 @@
 Imports Telerik.WinControls.UI
 
 Public Class UItemInstructions
-    Inherits Items.UTextItem
+    Inherits UTextItem
 
     Public Sub New()
         ' This call is required by the Windows Form Designer.
@@ -82,8 +82,8 @@ Public Class UItemInstructions
         MyBase.SetTabIndexes()
     End Sub
 
-    Friend Overrides Function GetAllTextBoxes() As MyCollections.TCollection(Of MyRichTextBoxes.MyAytRichTextBox)
-        Dim allTextBoxes As MyCollections.TCollection(Of MyRichTextBoxes.MyAytRichTextBox) = New MyCollections.TCollection(Of MyRichTextBoxes.MyAytRichTextBox)
+    Friend Overrides Function GetAllTextBoxes() As MyCollections.TCollection(Of MyAytRichTextBox)
+        Dim allTextBoxes As MyCollections.TCollection(Of MyAytRichTextBox) = New MyCollections.TCollection(Of MyAytRichTextBox)
         allTextBoxes.Add(TextInstructions)
         Return allTextBoxes
     End Function

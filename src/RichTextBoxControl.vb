@@ -1,0 +1,19 @@
+Namespace Global.ZallaLor.AYTRichTextBoxPrintControl
+
+    ''' <summary>
+    ''' The program's rich text box: RapidSpell's as-you-type box, which underlines misspelt words.
+    ''' MyAytRichTextBox builds on it.
+    ''' </summary>
+    Public Class RichTextBoxControl
+        Inherits Keyoti.RapidSpell.AYTRichTextBox
+
+        ''' <summary>
+        ''' The index of the first character shown, the one at the top left of the box.
+        ''' </summary>
+        Public Function GetFirstVisibleCharIndex() As Integer
+            Return GetCharIndexFromPosition(New Point(1, 1))
+        End Function
+
+    End Class
+
+End Namespace

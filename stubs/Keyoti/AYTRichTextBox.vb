@@ -1,0 +1,90 @@
+' Stand-in for Keyoti RapidSpell's AYTRichTextBox (which can't be had here): a RichTextBox that
+' underlines the words RapidSpellAsYouType finds misspelt, painted over the text after each paint,
+' so the text and its RTF stay untouched.
+Namespace Keyoti.RapidSpell
+
+    Public Class AYTRichTextBox
+        Inherits RichTextBox
+
+        Private Const WM_PAINT As Integer = &HF
+        Private _badWords As New List(Of BadWord)
+
+        Public Property ContextMenuDefault As ContextMenu
+        Public Property ContextMenuStripDefault As ContextMenuStrip
+        Public Property ShowCutCopyPasteContextMenu As Boolean
+        Public Property ShowCutCopyPasteContextMenuStrip As Boolean
+        ''' <summary>Pixels to move the underline down (up when negative).</summary>
+        Public Property UnderlineYOffset As Integer
+        Public Property UseAccurateBaselineOffsetMethod As Boolean
+        Public Property UseUndoCompatibleTextAccess As Boolean
+
+        Friend Property UnderlineColor As Color = Color.Red
+
+        ''' <summary>The misspelt words to underline; set by RapidSpellAsYouType.</summary>
+        Friend Property BadWords As List(Of BadWord)
+            Get
+                Return _badWords
+            End Get
+            Set(value As List(Of BadWord))
+                _badWords = value
+                Invalidate()
+            End Set
+        End Property
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            MyBase.WndProc(m)
+            If m.Msg = WM_PAINT AndAlso _badWords.Count > 0 AndAlso IsHandleCreated Then
+                Using g = CreateGraphics(), pen As New Pen(UnderlineColor)
+                    For Each bad In _badWords
+                        DrawSquiggle(g, pen, bad)
+                    Next
+                End Using
+            End If
+        End Sub
+
+        Private Sub DrawSquiggle(g As Graphics, pen As Pen, bad As BadWord)
+            If bad.EndPosition > TextLength Then Exit Sub
+            Dim start = GetPositionFromCharIndex(bad.StartPosition)
+            Dim last = GetPositionFromCharIndex(bad.EndPosition - 1)
+            Dim font = If(Me.Font, DefaultFont)
+            Dim right = last.X + TextRenderer.MeasureText(g, bad.Word.Substring(bad.Word.Length - 1), font, Size.Empty, TextFormatFlags.NoPadding).Width
+            Dim y = start.Y + font.Height + UnderlineYOffset
+            If y < 0 OrElse start.Y > ClientSize.Height Then Exit Sub
+            Dim points As New List(Of Point)
+            For x = start.X To Math.Max(right, start.X + 2) Step 2
+                points.Add(New Point(x, y - ((x - start.X) \ 2) Mod 2))
+            Next
+            g.DrawLines(pen, points.ToArray())
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace Keyoti
+
+    Friend Module TextEditing
+        ''' <summary>
+        ''' Puts newText in place of length characters at start. In a RichTextBox the new text takes
+        ''' the font and colour of the first character it replaces (Mono's box would give it the
+        ''' formatting of the text before it). The caret ends after the new text.
+        ''' </summary>
+        Friend Sub ReplaceRange(box As TextBoxBase, start As Integer, length As Integer, newText As String)
+            Dim rich = TryCast(box, RichTextBox)
+            Dim font As Font = Nothing, color As Color
+            If rich IsNot Nothing AndAlso length > 0 Then
+                rich.Select(start, 1)
+                font = rich.SelectionFont
+                color = rich.SelectionColor
+            End If
+            box.Select(start, length)
+            box.SelectedText = newText
+            If font IsNot Nothing AndAlso newText.Length > 0 Then
+                rich.Select(start, newText.Length)
+                rich.SelectionFont = font
+                rich.SelectionColor = color
+            End If
+            box.Select(start + newText.Length, 0)
+        End Sub
+    End Module
+
+End Namespace
