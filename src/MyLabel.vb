@@ -123,8 +123,8 @@ Partial Public Class MyLabel
             ' This must stay before the width and height lines, which rely on ContentsResized
             ' having already set m_myRichTextBoxHeight.
             bufferRichTextBox.Rtf = bufferRichTextBox.Rtf                           'Expand the rich text box
-            bufferRichTextBox.Width = CInt(width * ScalingUtilities.CurrentDrawingPersistedScaleFactor) - ScalingUtilities.ScaleDrawingValue(2)
-            bufferRichTextBox.Height = CInt(m_myRichTextBoxHeight * ScalingUtilities.CurrentDrawingPersistedScaleFactor)
+            bufferRichTextBox.Width = CInt(width * MyGlobalVariables.CurrentDrawingPersistedScaleFactor) - ScalingUtilities.ScaleDrawingValue(2)
+            bufferRichTextBox.Height = CInt(m_myRichTextBoxHeight * MyGlobalVariables.CurrentDrawingPersistedScaleFactor)
             If MyGlobalVariables.IsRightToLeft Then bufferRichTextBox.RightToLeft = Windows.Forms.RightToLeft.Yes
             Dim myString As String = String.Empty
             Me.TextLines.Clear()

@@ -842,12 +842,12 @@ Public Class TestDoc
                             Case "Fill-in-the-Blanks"
                                 ' A clone is passed so the item reader can move its navigator
                                 ' without disturbing this loop's iterator.
-                                ti.ReadPropertiesV3(iteratorProperties.Current.Clone())
+                                ti.ReadPropertiesV3(iteratorProperties.Clone())
                             Case Else
-                                ti.ReadProperties(iteratorProperties.Current.Clone())
+                                ti.ReadProperties(iteratorProperties.Clone())
                         End Select
                     Case Else
-                        ti.ReadProperties(iteratorProperties.Current.Clone())
+                        ti.ReadProperties(iteratorProperties.Clone())
                 End Select
                 '---Add item to list---
                 Me.MyDesignView.TestItems.Add(ti)
