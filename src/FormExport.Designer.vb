@@ -31,6 +31,7 @@ Partial Class FormExport
         Me.RadRadioButtonAiken = New Telerik.WinControls.UI.RadRadioButton()
         Me.RadPanel1 = New ZallaLor.RalleFen.MyRadPanel()
         Me.RadRadioButtonAikenModified = New Telerik.WinControls.UI.RadRadioButton()
+        Me.RadRadioButtonDesignData = New Telerik.WinControls.UI.RadRadioButton()
         CType(Me.ButtonOk, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ButtonCancel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LabelX1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -52,7 +53,7 @@ Partial Class FormExport
         Me.ButtonOk.ImageName = ""
         Me.ButtonOk.ImageSize = 16
         Me.ButtonOk.IsDisabled = False
-        Me.ButtonOk.Location = New System.Drawing.Point(146, 239)
+        Me.ButtonOk.Location = New System.Drawing.Point(146, 270)
         Me.ButtonOk.Name = "ButtonOk"
         Me.ButtonOk.Size = New System.Drawing.Size(110, 24)
         Me.ButtonOk.TabIndex = 1
@@ -68,7 +69,7 @@ Partial Class FormExport
         Me.ButtonCancel.ImageName = ""
         Me.ButtonCancel.ImageSize = 16
         Me.ButtonCancel.IsDisabled = False
-        Me.ButtonCancel.Location = New System.Drawing.Point(262, 239)
+        Me.ButtonCancel.Location = New System.Drawing.Point(262, 270)
         Me.ButtonCancel.Name = "ButtonCancel"
         Me.ButtonCancel.Size = New System.Drawing.Size(110, 24)
         Me.ButtonCancel.TabIndex = 2
@@ -169,6 +170,7 @@ Partial Class FormExport
         'RadPanel1
         '
         Me.RadPanel1.BackColor = System.Drawing.Color.White
+        Me.RadPanel1.Controls.Add(Me.RadRadioButtonDesignData)
         Me.RadPanel1.Controls.Add(Me.RadRadioButtonAikenModified)
         Me.RadPanel1.Controls.Add(Me.RadRadioButtonAiken)
         Me.RadPanel1.Controls.Add(Me.RadRadioButtonGift)
@@ -179,7 +181,7 @@ Partial Class FormExport
         Me.RadPanel1.Location = New System.Drawing.Point(0, 0)
         Me.RadPanel1.Name = "RadPanel1"
         Me.RadPanel1.RootElement.EnableElementShadow = False
-        Me.RadPanel1.Size = New System.Drawing.Size(384, 220)
+        Me.RadPanel1.Size = New System.Drawing.Size(384, 251)
         Me.RadPanel1.TabIndex = 0
         Me.RadPanel1.UseWaitCursor = True
         CType(Me.RadPanel1.GetChildAt(0).GetChildAt(1), Telerik.WinControls.Primitives.BorderPrimitive).SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.None
@@ -205,13 +207,22 @@ Partial Class FormExport
         Me.RadRadioButtonAikenModified.GetChildAt(0).GetChildAt(1).GetChildAt(0).GetChildAt(0).Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.RadRadioButtonAikenModified.GetChildAt(0).GetChildAt(1).GetChildAt(0).GetChildAt(0).Alignment = System.Drawing.ContentAlignment.MiddleLeft
         '
+        'RadRadioButtonDesignData
+        '
+        Me.RadRadioButtonDesignData.AutoSize = False
+        Me.RadRadioButtonDesignData.Location = New System.Drawing.Point(24, 205)
+        Me.RadRadioButtonDesignData.Name = "RadRadioButtonDesignData"
+        Me.RadRadioButtonDesignData.Size = New System.Drawing.Size(333, 22)
+        Me.RadRadioButtonDesignData.TabIndex = 6
+        Me.RadRadioButtonDesignData.Text = "Design data (delimited text &file)"
+        '
         'FormExport
         '
         Me.AcceptButton = Me.ButtonOk
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.CancelButton = Me.ButtonCancel
-        Me.ClientSize = New System.Drawing.Size(384, 275)
+        Me.ClientSize = New System.Drawing.Size(384, 306)
         Me.Controls.Add(Me.RadPanel1)
         Me.Controls.Add(Me.ButtonCancel)
         Me.Controls.Add(Me.ButtonOk)
@@ -248,4 +259,5 @@ Partial Class FormExport
     Friend WithEvents RadRadioButtonRespondusStandard As Telerik.WinControls.UI.RadRadioButton
     Friend WithEvents RadRadioButtonDelimitedBlackboard As Telerik.WinControls.UI.RadRadioButton
     Friend WithEvents RadRadioButtonAikenModified As Telerik.WinControls.UI.RadRadioButton
+    Friend WithEvents RadRadioButtonDesignData As Telerik.WinControls.UI.RadRadioButton
 End Class

@@ -177,6 +177,12 @@ Public Class FormExport
             'export Aiken modified format
             ExportAikenModified()
 
+        ElseIf Me.RadRadioButtonDesignData.IsChecked = True Then
+            'export the design data with a choice of fields and delimiter
+            Using myForm As New FormExportWizardDelimited(Me.TestItems)
+                myForm.ShowDialog(Me)
+            End Using
+
         End If
 
     End Sub
@@ -1056,7 +1062,7 @@ Public Class FormExport
         For i As Integer = 0 To Item1.RightMatchItems.Count - 1
 
             'get current match index from left choices
-            leftMatchIndex = Item1.MatchIndexes(i).Index.Substring(0, 1)
+            leftMatchIndex = Item1.MatchIndexes(i).Index
 
 
             'loop through right choices and compare their index match
@@ -1067,7 +1073,7 @@ Public Class FormExport
                 'get the currrent match index on the right
                 rightMatchIndex = Item1.ItemIndexes(j).Value
 
-                ' Only the first character of MatchIndexes(i).Index is compared with
+                ' The whole MatchIndexes(i).Index is compared with
                 ' ItemIndexes(j).Value, and the first equal entry wins. Each pair is written as
                 ' =left -> right. A left item with no equal entry adds no line.
                 If leftMatchIndex = rightMatchIndex Then
@@ -1346,8 +1352,8 @@ Public Class FormExport
                 'get the currrent match index on the right
                 rightMatchIndex = Item1.ItemIndexes(j).Value
 
-                ' Here the whole Index string is compared, not just its first character as in the
-                ' GIFT and delimited exports. Pairs are written as letter. left = right.
+                ' Here, as in the GIFT and delimited exports, the whole Index string is
+                ' compared. Pairs are written as letter. left = right.
                 If leftMatchIndex = rightMatchIndex Then
                     'write match pairs as equals sign
                     strItem &= StringUtilities.GetLetterForNumber(i + 1, True) & ". "
@@ -2101,7 +2107,7 @@ Public Class FormExport
         For i As Integer = 0 To Item1.RightMatchItems.Count - 1
 
             'get current match index from left choices
-            leftMatchIndex = Item1.MatchIndexes(i).Index.Substring(0, 1)
+            leftMatchIndex = Item1.MatchIndexes(i).Index
 
 
             'loop through right choices and compare their index match
@@ -2112,7 +2118,7 @@ Public Class FormExport
                 'get the currrent match index on the right
                 rightMatchIndex = Item1.ItemIndexes(j).Value
 
-                ' Only the first character of the Index is compared, and the first equal
+                ' The whole Index is compared, and the first equal
                 ' ItemIndexes entry wins. A left item with no equal entry adds no fields, which
                 ' shifts the later pairs in the record.
                 If leftMatchIndex = rightMatchIndex Then
