@@ -75,6 +75,17 @@ Namespace Telerik.WinControls
         End Sub
     End Class
 
+    ''' <summary>The items a menu, strip or group holds (they are not children of its tree).</summary>
+    Public Class RadItemOwnerCollection
+        Inherits Collection(Of RadItem)
+
+        Public Sub AddRange(ParamArray items As RadItem())
+            For Each element As RadItem In items
+                Add(element)
+            Next
+        End Sub
+    End Class
+
     ''' <summary>The tree of elements of one control.</summary>
     Public Class ComponentThemableElementTree
         Public Sub New(control As Control, root As RootRadElement)
@@ -90,6 +101,7 @@ Namespace Telerik.WinControls
         Implements IDisposable
 
         Public Shared ReadOnly VisibilityProperty As New RadProperty("Visibility")
+        Public Shared ReadOnly PaddingProperty As New RadProperty("Padding")
 
         Private m_children As RadElementCollection
         Private m_visibility As ElementVisibility = ElementVisibility.Visible
@@ -154,6 +166,9 @@ Namespace Telerik.WinControls
                 Return m_padding
             End Get
             Set(value As Padding)
+                Dim args As New RadPropertyChangingEventArgs(PaddingProperty)
+                RaiseEvent RadPropertyChanging(Me, args)
+                If args.Cancel Then Return
                 m_padding = value
                 OnPropertyChanged("Padding")
             End Set
@@ -431,6 +446,7 @@ Namespace Telerik.WinControls
     ''' </summary>
     Public Class RadControl
         Inherits ScrollableControl
+        Implements ISupportInitialize
 
         Private ReadOnly m_root As RootRadElement
         Private m_hoverItem As RadItem
@@ -456,6 +472,15 @@ Namespace Telerik.WinControls
             End Get
         End Property
 
+        ''' <summary>The designer brackets its settings with these; layout waits for EndInit.</summary>
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+            ResumeLayout(False)
+        End Sub
+
         Public ReadOnly Property ElementTree As ComponentThemableElementTree
             Get
                 Return m_root.ElementTree
@@ -467,6 +492,8 @@ Namespace Telerik.WinControls
         End Function
 
         Public Property ThemeName As String = String.Empty
+        ''' <summary>The type name themes are looked up by.</summary>
+        Public Overridable Property ThemeClassName As String
         Public Property EnableTheming As Boolean = True
         Public Property AllowShowFocusCues As Boolean
         Public Property EnableAnalytics As Boolean
@@ -524,12 +551,13 @@ Namespace Telerik.WinControls
 
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
             MyBase.OnMouseClick(e)
+            If e.Button <> MouseButtons.Left Then Return
             Dim item = ElementAt(e.Location)
             If item IsNot Nothing Then item.PerformClick()
         End Sub
 
-        ''' <summary>Asks the program for the item's screen tip or tool tip text and shows it.</summary>
-        Protected Sub ShowTipFor(item As RadItem)
+        ''' <summary>Asks the program for the item's screen tip or tool tip text and shows it (over target, or this control).</summary>
+        Protected Sub ShowTipFor(item As RadItem, Optional target As Control = Nothing)
             Dim args As New ScreenTipNeededEventArgs(item)
             OnScreenTipNeeded(Me, args)
             Dim text As String = Nothing
@@ -543,9 +571,9 @@ Namespace Telerik.WinControls
             End If
             If Not String.IsNullOrEmpty(text) Then
                 m_toolTip.InitialDelay = args.Delay
-                m_toolTip.SetToolTip(Me, text)
+                m_toolTip.SetToolTip(If(target, Me), text)
             Else
-                m_toolTip.SetToolTip(Me, Nothing)
+                m_toolTip.SetToolTip(If(target, Me), Nothing)
             End If
         End Sub
 
@@ -740,6 +768,10 @@ Namespace Telerik.WinControls.UI
     ''' </summary>
     Public Class LightVisualElement
         Inherits RadItem
+
+        Public Shared ReadOnly DrawFillProperty As New RadProperty("DrawFill")
+        Public Shared ReadOnly NumberOfColorsProperty As New RadProperty("NumberOfColors")
+        Public Shared ReadOnly TextImageRelationProperty As New RadProperty("TextImageRelation")
 
         Private m_image As Image
 
