@@ -26,13 +26,17 @@ Namespace Enumerations
         Right
     End Enum
 
+    ''' <summary>
+    ''' The text processing mode of the options (0 Primary, 1 Alternate I, 2 Alternate II): the
+    ''' drawing name and the font-change name of one mode share its value.
+    ''' </summary>
     Public Enum AlternateTextProcessingEnumeration
-        RichTextBoxDrawing
-        WordByWordDrawing
-        LineByLineDrawing
-        CharacterByCharacterProcessing
-        WordsInRichText
-        WholeStringAtOnce
+        RichTextBoxDrawing = 0
+        WordByWordDrawing = 1
+        LineByLineDrawing = 2
+        CharacterByCharacterProcessing = 0
+        WordsInRichText = 1
+        WholeStringAtOnce = 2
     End Enum
 
     Public Enum AnswerLineLengthEnumeration

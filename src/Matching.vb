@@ -142,7 +142,7 @@ Public Class SolutionListPromptElement : Inherits SolutionElement
 
     End Sub
 
-    Friend Overrides Function SetLocation(column As PageLayout.PageColumn) As PageLayout.PageColumn
+    Friend Overrides Function SetLocation(column As PageColumn) As PageColumn
         Dim initialX As Decimal = column.CurrentXPosition
         Dim initialY As Decimal = column.CurrentYPosition
         Dim yAxis1 As Decimal
@@ -397,7 +397,7 @@ Public Class SolutionMatchElement : Inherits SolutionElement
 
     End Sub
 
-    Friend Overrides Function SetLocation(column As PageLayout.PageColumn) As PageLayout.PageColumn
+    Friend Overrides Function SetLocation(column As PageColumn) As PageColumn
         Dim initialX As Decimal = column.CurrentXPosition
         Dim initialY As Decimal = column.CurrentYPosition
         Dim yAxis1, yAxis3, y1, y2 As Decimal

@@ -86,19 +86,19 @@ Public Class RichTextLabel
     Public Sub New(ByVal rtf As String, _
                    ByVal text As String, _
                    ByVal width As Decimal, _
-                   ByVal isAnswerKey As Boolean, _
-                   ByVal isHideOnKey As Boolean, _
-                   ByVal lineSpacing As Decimal, _
-                   ByVal answerLineSpacing As Decimal, _
-                   ByVal extraLines As Integer, _
-                   ByVal keyColor As Color, _
-                   ByVal hasUnderline As Boolean, _
-                   ByVal lineColor As Color, _
-                   ByVal allowHiddenText As Boolean, _
-                   ByVal hiddenTextColor As Color, _
-                   ByVal isEvaluationItem As Boolean, _
-                   ByVal hiddenTextLeader As String, _
-                   ByVal allowTrailingLineReturns As Boolean)
+                   Optional ByVal isAnswerKey As Boolean = False, _
+                   Optional ByVal isHideOnKey As Boolean = False, _
+                   Optional ByVal lineSpacing As Decimal = 0, _
+                   Optional ByVal answerLineSpacing As Decimal = 0, _
+                   Optional ByVal extraLines As Integer = 0, _
+                   Optional ByVal keyColor As Color = Nothing, _
+                   Optional ByVal hasUnderline As Boolean = False, _
+                   Optional ByVal lineColor As Color = Nothing, _
+                   Optional ByVal allowHiddenText As Boolean = False, _
+                   Optional ByVal hiddenTextColor As Color = Nothing, _
+                   Optional ByVal isEvaluationItem As Boolean = False, _
+                   Optional ByVal hiddenTextLeader As String = "", _
+                   Optional ByVal allowTrailingLineReturns As Boolean = False)
         Me.Width = width
 
         '' this step validates the rtf to ensure that other steps (like word wrap which depends on clear font) to succeed.

@@ -1,7 +1,7 @@
 Public Class SolutionInstructions
     Inherits SolutionItem
 
-    Friend Sub New(ByVal objDataItem As TestItem, ByVal properties As SolutionItem.solutionproperties, ByVal columnWidth As Decimal, ByVal columnHeight As Decimal)
+    Friend Sub New(ByVal objDataItem As TestItem, ByVal properties As SolutionProperties, ByVal columnWidth As Decimal, ByVal columnHeight As Decimal)
         MyType = "Instructions"
         ' The runtime conversion fails unless the item is an ItemInstructions.
         Dim objInstructions As ItemInstructions = objDataItem

@@ -139,7 +139,7 @@ Public Class SolutionPage
             ' 700 wide gives two columns of 350, and the second starts 350 to the right of the
             ' first.
             myColumnWidth = Me.WorkArea.Width / 2
-            For index = 0 To numberOfColumns - 1 Step 1
+            For index As Integer = 0 To numberOfColumns - 1 Step 1
                 Select Case index
                     Case 0
                         ' Only the left column has hasLines set, so the divider between the

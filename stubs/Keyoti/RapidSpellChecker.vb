@@ -165,7 +165,7 @@ Namespace Keyoti.RapidSpell
             Next
         End Function
 
-        Friend Function FindSuggestions(word As String) As List(Of String)
+        Public Function FindSuggestions(word As String) As List(Of String)
             Dim result = Words.Suggest(word).ToList()
             If _owner.IncludeUserDictionaryInSuggestions Then
                 result.AddRange(_userWords.Where(Function(u) Not result.Contains(u) AndAlso EditDistance(u.ToLowerInvariant(), word.ToLowerInvariant()) <= 2))

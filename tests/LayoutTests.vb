@@ -1,0 +1,129 @@
+''' <summary>
+''' The printed test, the answer sheet and the answer key built from the same few items. The layout
+''' shares the program's settings and measuring boxes, so these tests run alone.
+''' </summary>
+<Xunit.CollectionDefinition("Layout", DisableParallelization:=True)>
+Public Class LayoutCollection
+End Class
+
+<Xunit.Collection("Layout")>
+Public Class LayoutTests
+
+#Region " Helpers "
+
+    Private Shared Function MultipleChoice(number As Integer, correct As Integer, ParamArray choices() As String) As ItemMultipleChoice
+        Dim item As New ItemMultipleChoice With {.TextString1 = "Question " & number, .QuestionNumber = CStr(number), .MarksValue = 1}
+        For i As Integer = 0 To choices.Length - 1
+            item.Choices.Add(New ChoiceItem With {.TextString = choices(i), .SelectedKey = (i = correct)})
+        Next
+        Return item
+    End Function
+
+    Private Shared Function TrueFalse(number As Integer, isTrue As Boolean) As ItemTrueFalse
+        Dim item As New ItemTrueFalse With {.TextString1 = "Statement " & number, .QuestionNumber = CStr(number)}
+        item.Choices(0).SelectedKey = isTrue
+        item.Choices(1).SelectedKey = Not isTrue
+        Return item
+    End Function
+
+    Private Shared Function ShortAnswer(number As Integer, extraLines As Integer, keepTogether As Boolean) As ItemShortAnswer
+        Return New ItemShortAnswer With {.TextString1 = "Explain " & number, .TextString2 = "Answer " & number, .QuestionNumber = CStr(number),
+                                         .ExtraLines = extraLines, .KeepTogether = keepTogether}
+    End Function
+
+    ''' <summary>Instructions, two multiple-choice questions, a true/false and a short answer.</summary>
+    Private Shared Function MixedItems() As TestItemCollection
+        Return New TestItemCollection From {New ItemInstructions With {.TextString1 = "Answer every question."},
+            MultipleChoice(1, 2, "red", "green", "blue"), TrueFalse(2, False), MultipleChoice(3, 0, "one", "two"), ShortAnswer(4, 2, True)}
+    End Function
+
+    Private Shared Function BuildDocument(items As TestItemCollection, Optional columns As DocumentColumnEnumeration = DocumentColumnEnumeration.One) As Document
+        Dim result As New Document
+        result.MyProperties.DocumentLayout.Columns = columns
+        result.DataItems = items
+        result.BuildView(False, False)
+        Return result
+    End Function
+
+    ''' <summary>The page, column and top of a particle: its place in reading order.</summary>
+    Private Shared Function Place(pages As IEnumerable(Of SolutionPage), particle As MyLabel) As Tuple(Of Integer, Integer, Decimal)
+        For Each page As SolutionPage In pages
+            For Each column As PageColumn In page.Columns
+                If column.Particles.Contains(particle) Then Return Tuple.Create(page.Index, column.Index, particle.Top)
+            Next
+        Next
+        Return Nothing
+    End Function
+
+#End Region
+
+    <Fact>
+    Public Sub DocumentNumbersItsQuestionsInReadingOrderOnTwoColumnPages()
+        Using document As Document = BuildDocument(MixedItems(), DocumentColumnEnumeration.Two)
+            Assert.Equal(1, document.Pages.Count)
+            Assert.Equal(2, document.Pages(0).Columns.Count)
+            Assert.Equal(5, document.DocumentItems.Count)
+            Dim questions = document.DocumentItems.Where(Function(item) item.IsQuestion).ToList
+            Assert.Equal({"1.", "2.", "3.", "4."}, questions.Select(Function(item) item.NumberLabel.Text).ToArray)
+            Dim places = questions.Select(Function(item) Place(document.Pages, item.NumberLabel)).ToList
+            Assert.All(places, Sub(p) Assert.NotNull(p))
+            Assert.Equal(places.OrderBy(Function(p) p.Item1).ThenBy(Function(p) p.Item2).ThenBy(Function(p) p.Item3).ToList, places)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KeptTogetherItemMovesToTheNextPageAndLongItemSplits()
+        'measure one extra answer line, then size two kept-together items at 60% of a column each
+        Dim perLine, baseHeight, columnHeight As Decimal
+        Using document As Document = BuildDocument(New TestItemCollection From {ShortAnswer(1, 0, True), ShortAnswer(2, 10, True)})
+            baseHeight = document.DocumentItems(0).Height
+            perLine = (document.DocumentItems(1).Height - baseHeight) / 10
+            columnHeight = document.Pages(0).Columns(0).InnerHeight
+        End Using
+        Dim lines As Integer = CInt(Math.Ceiling((columnHeight * 0.6D - baseHeight) / perLine))
+        Using document As Document = BuildDocument(New TestItemCollection From {ShortAnswer(1, lines, True), ShortAnswer(2, lines, True)})
+            Assert.Equal(2, document.Pages.Count)
+            Assert.Equal(0, document.DocumentItems(0).StartingPageIndex)
+            Assert.Equal(1, document.DocumentItems(1).StartingPageIndex)
+            Assert.Equal(1, document.DocumentItems(1).EndingPageIndex)
+        End Using
+        'an item taller than a whole column runs on into the next one even when kept together
+        Using document As Document = BuildDocument(New TestItemCollection From {ShortAnswer(1, lines * 3, True)})
+            Assert.True(document.DocumentItems(0).EndingPageIndex > document.DocumentItems(0).StartingPageIndex)
+            Assert.Equal(document.DocumentItems(0).EndingPageIndex + 1, document.Pages.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnswerSheetHasOneRowPerQuestionNumberedAsTheDocument()
+        Dim items As TestItemCollection = MixedItems()
+        Using document As Document = BuildDocument(items), answerSheet As New AnswerSheetDocument
+            answerSheet.Properties.UpdateFromDocument(document.MyProperties)
+            answerSheet.DataItems = items
+            answerSheet.BuildView()
+            Dim documentNumbers = document.DocumentItems.Where(Function(item) item.IsQuestion).Select(Function(item) item.NumberLabel.Text).ToArray
+            Assert.Equal(documentNumbers, answerSheet.AnswerSheetItems.Select(Function(item) item.NumberLabel.Text).ToArray)
+            Assert.True(answerSheet.Pages.Count >= 1)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SolutionFillsTheBubbleOfEachCorrectAnswer()
+        Dim items As TestItemCollection = MixedItems()
+        Using document As Document = BuildDocument(items), solution As New SolutionDocument
+            solution.TransferPrintDocument(document.MyPrintDocument)
+            solution.MyProperties.TransferDocumentProperties(document.MyProperties)
+            solution.DataItems = items
+            solution.BuildView(False, False)
+            Assert.True(solution.KeyView)
+            Dim filled = solution.SolutionItems.Where(Function(item) item.IsQuestion AndAlso item.Elements.Count > 0).
+                Select(Function(item) item.Elements.Cast(Of SolutionMultipleChoiceElement).Select(Function(element) element.Ellipse.Filled).ToArray).ToList
+            'question 1: the third choice, question 2 (true/false): false, question 3: the first choice
+            Assert.Equal(3, filled.Count)
+            Assert.Equal({False, False, True}, filled(0))
+            Assert.Equal({False, True}, filled(1))
+            Assert.Equal({True, False}, filled(2))
+        End Using
+    End Sub
+
+End Class
