@@ -220,7 +220,7 @@ Public Class AnswerSheetListWithPrompts
     m_elementNumberingWidth = GetElementNumberingWidth(26, properties.AnswerSheetLayout.ElementNumberingStyle, properties.AnswerSheetLayout.ElementNumberingFormat, properties.AnswerSheetLayout.ElementNumberingFont)
     Dim textWidth As Integer
     Dim maxTextWidth As Integer
-    For Each listItem As ListItem In item.ListItems
+    For Each listItem As ChoiceItem In item.ListItems
       textWidth = RichTextUtilities.GetTextWidth(listItem.TextRtf, listItem.TextString)
       If textWidth > maxTextWidth Then
         maxTextWidth = textWidth

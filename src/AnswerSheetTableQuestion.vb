@@ -34,7 +34,7 @@ Public Class AnswerSheetTableQuestion
         m_elementNumberingWidth = GetElementNumberingWidth(26, properties.AnswerSheetLayout.ElementNumberingStyle, properties.AnswerSheetLayout.ElementNumberingFormat, properties.AnswerSheetLayout.ElementNumberingFont)
 
         Dim itemWidth As Int32 = 0
-        For Each item As ListItem In asItem.ListItems
+        For Each item As ChoiceItem In asItem.ListItems
             Dim itemTempWidth = RichTextUtilities.GetTextWidth(item.TextRtf, item.TextString)
             If itemTempWidth > itemWidth Then itemWidth = itemTempWidth
         Next

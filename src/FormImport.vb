@@ -1155,8 +1155,8 @@ Public Class FormImport
 
     Private Function GetORDItem(ByVal splitout() As String) As TestItem
         Dim result As New ItemOrder
-        Dim myOrderItem As OrderItem = Nothing
-        Dim myListItem As ListItem = Nothing
+        Dim myOrderItem As ChoiceItem = Nothing
+        Dim myListItem As ChoiceItem = Nothing
         If splitout.Length > 1 Then
             result.TextString1 = splitout(1)
             result.TextRtf1 = RichTextUtilities.TextToRtf(result.TextString1)
@@ -1170,9 +1170,9 @@ Public Class FormImport
                 ' Each field from 2 to 25 is one item in its correct position, and item n gets
                 ' order number n before Randomize is called. Empty fields still become items.
                 answerIndex += 1
-                myOrderItem = New OrderItem
+                myOrderItem = New ChoiceItem
                 myOrderItem.TextString = answerIndex
-                myListItem = New ListItem
+                myListItem = New ChoiceItem
                 myListItem.TextString = splitout(index)
                 myListItem.TextRtf = RichTextUtilities.TextToRtf(myListItem.TextString)
 
@@ -1189,7 +1189,7 @@ Public Class FormImport
 
     Private Function GetLSTItem(ByVal splitout() As String) As TestItem
         Dim result As New ItemList
-        Dim myListItem As ListItem = Nothing
+        Dim myListItem As ChoiceItem = Nothing
         If splitout.Length > 1 Then
             result.TextString1 = splitout(1)
             result.TextRtf1 = RichTextUtilities.TextToRtf(result.TextString1)
@@ -1200,7 +1200,7 @@ Public Class FormImport
             ' create up to 25 answers
             If index < 26 Then
                 ' Each field from 2 to 25 becomes one list entry, so there are at most 24.
-                myListItem = New ListItem
+                myListItem = New ChoiceItem
                 myListItem.TextString = splitout(index)
                 myListItem.TextRtf = RichTextUtilities.TextToRtf(myListItem.TextString)
                 result.ListItems.Add(myListItem)
@@ -1638,8 +1638,8 @@ Public Class FormImport
 
     Private Function GetStandardRSOrder(ByVal myImportItem As ImportItem) As TestItem
         Dim result As New ItemOrder
-        Dim myOrderItem As OrderItem = Nothing
-        Dim myListItem As ListItem = Nothing
+        Dim myOrderItem As ChoiceItem = Nothing
+        Dim myListItem As ChoiceItem = Nothing
 
         result.Notes = myImportItem.Info
         result.MarksValue = myImportItem.Points
@@ -1649,8 +1649,8 @@ Public Class FormImport
         Dim myLine = String.Empty
 
         For index = 0 To myImportItem.Answers.Count - 1
-            myListItem = New ListItem
-            myOrderItem = New OrderItem
+            myListItem = New ChoiceItem
+            myOrderItem = New ChoiceItem
             ' Order numbers follow the order of the choices in the file, which is taken as the
             ' correct order before Randomize.
             myOrderItem.TextString = (index + 1).ToString
@@ -2480,6 +2480,7 @@ Public Class FormImport
         Else
             ' set to incorrect default value
             result.Choices(0).SelectedKey = False
+            result.Choices(1).SelectedKey = True
         End If
 
         Return result

@@ -27,7 +27,7 @@ Public Class ItemList
     Friend Overrides Sub Update(objUTestItem As UTestItem)
         MyBase.Update(objUTestItem)
         Dim objUItemList As UItemList
-        Dim objListItem As ListItem
+        Dim objListItem As ChoiceItem
         Try
             objUItemList = CType(objUTestItem, UItemList)
         Catch ex As InvalidCastException
@@ -44,7 +44,7 @@ Public Class ItemList
             ' Entries that are empty or only whitespace are skipped. For example, five boxes with
             ' two filled give two list items.
             If tmpString.Trim <> String.Empty Then
-                objListItem = New ListItem
+                objListItem = New ChoiceItem
                 objListItem.TextRtf = CType(objUItemList.ArrayItemsTextBox(i), System.Windows.Forms.RichTextBox).Rtf
                 objListItem.TextString = CType(objUItemList.ArrayItemsTextBox(i), Keyoti.RapidSpell.AYTRichTextBox).Text
                 objListItem.TextRtl = RichTextUtilities.RtlToBoolean(CType(objUItemList.ArrayItemsTextBox(i), System.Windows.Forms.Control).RightToLeft)
@@ -126,7 +126,7 @@ Public Class ItemList
             MyBase.ApplyFontChangeToText(myFontInfo)
         End If
         If myFontInfo.ApplyTo = "Elements" Then
-            For Each myListItem As ListItem In ListItems
+            For Each myListItem As ChoiceItem In ListItems
                 myListItem.TextRtf = RichTextUtilities.ApplyFontChange(myFontInfo, myListItem.TextRtf, myListItem.TextString)
             Next
         End If
@@ -174,7 +174,7 @@ Public Class ItemList
     Friend Overrides Sub OpenLegacyV2(iterator As Xml.XPath.XPathNodeIterator, textFont As Font, textColor As Color)
         Dim itemCount As Integer = 0
         Dim tmpString As String = String.Empty
-        Dim objListItem As ListItem
+        Dim objListItem As ChoiceItem
         If iterator.Current.HasAttributes Then
             'Work with the child elements (attributes)
             Dim iterChildren = iterator.Current.SelectChildren(Xml.XPath.XPathNodeType.Element)
@@ -203,7 +203,7 @@ Public Class ItemList
                         While iterChildren.MoveNext
                             ' Each ListItems child holds its text in its first attribute.
                             iterChildren.Current.MoveToFirstAttribute()
-                            objListItem = New ListItem
+                            objListItem = New ChoiceItem
                             objListItem.TextString = iterChildren.Current.Value
                             objListItem.TextRtf = RichTextUtilities.LegacyTextToRtf(objListItem.TextString, textFont, textColor)
                             ListItems.Add(objListItem)

@@ -64,7 +64,7 @@ Public Class ItemOrder
         Me.NumberOfActiveItems = myItem.ArrayItemsTextBox.Count
         For i As Integer = 0 To myItem.ArrayItemsTextBox.Count - 1
             If ItemHasText(myItem, i) OrElse ItemHasImage(myItem, i) Then
-                Dim myListItem As New ListItem
+                Dim myListItem As New ChoiceItem
                 myListItem.TextString = CType(myItem.ArrayItemsTextBox(i), AYTRichTextBox).Text
                 myListItem.TextRtf = CType(myItem.ArrayItemsTextBox(i), RichTextBox).Rtf
                 myListItem.TextRtl = RichTextUtilities.RtlToBoolean(CType(myItem.ArrayItemsTextBox(i), Control).RightToLeft)
@@ -77,7 +77,7 @@ Public Class ItemOrder
                 End If
 
                 Me.ListItems.Add(myListItem)
-                Dim myOrderItem As New OrderItem
+                Dim myOrderItem As New ChoiceItem
                 ' Order text is kept for a row only when that row's entry has text or an image.
                 myOrderItem.TextString = myItem.ArrayOrderTextBox(i).Text
                 myOrderItem.TextRtl = RichTextUtilities.RtlToBoolean(myItem.ArrayOrderTextBox(i).RightToLeft)
@@ -225,7 +225,7 @@ Public Class ItemOrder
     Friend Overrides Sub ApplyFontChangeToText(ByVal myFontInfo As FontInfo)
         If myFontInfo.ApplyTo = "Questions" Then MyBase.ApplyFontChangeToText(myFontInfo)
         If myFontInfo.ApplyTo = "Elements" Then
-            For Each li As ListItem In Me.ListItems
+            For Each li As ChoiceItem In Me.ListItems
                 li.TextRtf = RichTextUtilities.ApplyFontChange(myFontInfo, li.TextRtf, li.TextString)
             Next
         End If
@@ -305,13 +305,13 @@ Public Class ItemOrder
                     Case "OrderItems"
                         Dim iterator1 As System.Xml.XPath.XPathNodeIterator = iterator.Current.SelectChildren(XPathNodeType.Element)
                         Do While iterator1.MoveNext()
-                            Dim myOrderItem As New OrderItem
+                            Dim myOrderItem As New ChoiceItem
                             iterator1.Current.MoveToFirstAttribute()
                             myOrderItem.TextString = iterator1.Current.Value
                             Me.OrderItems.Add(myOrderItem)
 
                             iterator1.Current.MoveToNextAttribute()
-                            Dim myListItem As New ListItem
+                            Dim myListItem As New ChoiceItem
                             myListItem.TextString = iterator1.Current.Value
                             myListItem.TextRtf = RichTextUtilities.LegacyTextToRtf(myListItem.TextString, textFont, textColor)
                             Me.ListItems.Add(myListItem)

@@ -4,6 +4,7 @@ Namespace MyCollections
     ''' A list that owns its items: Clone copies every item that can clone itself, and Dispose
     ''' disposes every item that can be disposed.
     ''' </summary>
+    <Serializable()>
     Public Class TCollection(Of T)
         Inherits ObjectModel.Collection(Of T)
         Implements ICloneable, IDisposable

@@ -205,7 +205,7 @@ Public Class ItemTableDesign
         Call XmlUtilities.ReadProperties(myIterator, Me)
         ' The second argument is the container name written by WriteProperties; the third is
         ' the child element name each entry is read from.
-        Columns.ReadXml(myIterator, "Columns", "TableColumn")
+        Columns.ReadXml(myIterator, "Columns", "Column")
         Rows.ReadXml(myIterator, "Rows", "TableRow")
         Cells.ReadXml(myIterator, "Cells", "TableCell")
     End Sub
