@@ -70,19 +70,26 @@ End Class
 Public Class GridColumns
     Public Property DesignEdit As New TCollection(Of GridColumnInfo)
     Public Property DesignEditHideEmpty As Boolean
+    Public Property DesignView As New TCollection(Of GridColumnInfo)
+    Public Property DesignViewHideEmpty As Boolean
 
     Public Function WriteProperties(writer As XmlWriter) As XmlWriter
         If writer Is Nothing Then Return writer
         writer.WriteStartElement("GridColumns")
         writer = XmlUtilities.WriteProperties(writer, Me, String.Empty)
-        writer.WriteStartElement("DesignEdit")
-        For Each info As GridColumnInfo In DesignEdit
-            writer = XmlUtilities.WriteProperties(writer, info, "GridColumnInfo")
-        Next
-        writer.WriteEndElement()
+        WriteColumns(writer, "DesignEdit", DesignEdit)
+        WriteColumns(writer, "DesignView", DesignView)
         writer.WriteEndElement()
         Return writer
     End Function
+
+    Private Shared Sub WriteColumns(writer As XmlWriter, name As String, columns As TCollection(Of GridColumnInfo))
+        writer.WriteStartElement(name)
+        For Each info As GridColumnInfo In columns
+            XmlUtilities.WriteProperties(writer, info, "GridColumnInfo")
+        Next
+        writer.WriteEndElement()
+    End Sub
 
     ''' <summary>
     ''' The saved columns replace those held.
@@ -91,13 +98,18 @@ Public Class GridColumns
         Dim columns As XPathNodeIterator = WriteReadCollections.GetChildElement(iterator, "GridColumns")
         If columns Is Nothing Then Exit Sub
         XmlUtilities.ReadProperties(columns, Me)
-        DesignEdit.Clear()
-        Dim entries As XPathNodeIterator = WriteReadCollections.GetChildElements(columns, "DesignEdit")
+        ReadColumns(columns, "DesignEdit", DesignEdit)
+        ReadColumns(columns, "DesignView", DesignView)
+    End Sub
+
+    Private Shared Sub ReadColumns(columns As XPathNodeIterator, name As String, list As TCollection(Of GridColumnInfo))
+        list.Clear()
+        Dim entries As XPathNodeIterator = WriteReadCollections.GetChildElements(columns, name)
         If entries Is Nothing Then Exit Sub
         While entries.MoveNext
             Dim info As New GridColumnInfo
             XmlUtilities.ReadProperties(entries, info)
-            DesignEdit.Add(info)
+            list.Add(info)
         End While
     End Sub
 End Class

@@ -258,6 +258,7 @@ Partial Public Class UDesignView
                         ' Finally restores the cursor.
                         RadFormWorkspace.LockApplication(True)
                         DoMoveUpCommand(command)
+                        AddUndo(command)
                     Finally
                         RadFormWorkspace.LockApplication(False)
                     End Try
@@ -331,6 +332,7 @@ Partial Public Class UDesignView
                     Try
                         RadFormWorkspace.LockApplication(True)
                         DoMoveDownCommand(command)
+                        AddUndo(command)
                     Finally
                         RadFormWorkspace.LockApplication(False)
                     End Try
@@ -360,6 +362,7 @@ Partial Public Class UDesignView
             ' swaps the two. The index must not be the last item.
             TestItems.Insert(index + 1, ti)
         Next
+        CurrentDataItemIndex = MoveCommand.CurrentItemIndex + 1
         UpdateAll()
         m_delaySelectionUpdates = True
         RadGridView1.ClearSelection()
@@ -746,6 +749,7 @@ Partial Public Class UDesignView
             ti = CType(TestItems(index).Clone, TestItem)
             CopyItems.Add(ti)
         Next
+        CutCommand.CutItems = CType(CopyItems.Clone, TestItemCollection)
 
         Dim format As System.Windows.Forms.DataFormats.Format = System.Windows.Forms.DataFormats.GetFormat(GetType(TestItemCollection).FullName)
         Dim dataObj As IDataObject = New DataObject

@@ -168,6 +168,7 @@ Partial Public Class UDesignView
     Private Sub DoRemoveCommand(command As MyCommand)
         Dim myCommand As RemoveCommand = CType(command, RemoveCommand)
         Dim myIndex As Integer
+        myCommand.DeletedItems.Clear()
         For z As Integer = 0 To myCommand.ItemIndexes.Count - 1
             myIndex = CType(myCommand.ItemIndexes(z), Integer)
             ' The copy is taken before Dispose so undo has a usable item.
@@ -518,6 +519,7 @@ Partial Public Class UDesignView
                 Case "RemoveItem" : UndoRemoveCommand(command)
                 Case "CutItem" : UndoCutCommand(command)
                 Case "InsertItem" : UndoInsertCommand(command)
+                Case "MoveUp", "MoveDown" : UndoMoveCommand(command)
             End Select
         Finally
             ' The lock is released in Finally even if an undo step throws.
@@ -534,6 +536,7 @@ Partial Public Class UDesignView
                 Case "RemoveItem" : DoRemoveCommand(command)
                 Case "CutItem" : DoCutCommand(command)
                 Case "InsertItem" : DoInsertCommand(command)
+                Case "MoveUp", "MoveDown" : RedoMoveCommand(command)
             End Select
         Finally
             RadFormWorkspace.LockApplication(False)
