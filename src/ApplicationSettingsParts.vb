@@ -187,6 +187,13 @@ Public Class ReferenceProperties
     Public Property Text As String = String.Empty
     Public Property RefIsActive As Boolean = True
 
+    Public Sub New()
+    End Sub
+
+    Public Sub New(text As String)
+        Me.Text = text
+    End Sub
+
     Friend Function WriteXml(myWriter As XmlWriter) As XmlWriter Implements IWriteRead.WriteXml
         Return XmlUtilities.WriteProperties(myWriter, Me, "ReferenceProperties")
     End Function

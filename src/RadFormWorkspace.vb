@@ -140,6 +140,7 @@ Public Class RadFormWorkspace
         Dim version = FileUtilities.GetDocumentVersion(filePath)
         Dim doc As New TestDoc(Path.GetFileName(filePath), Path.GetFileNameWithoutExtension(filePath), filePath)
         Dim opened As Boolean
+        MyGlobalVariables.DocumentVersion = version
         Try
             Using New Hourglass
                 If version >= 3 Then
@@ -223,9 +224,9 @@ Public Class RadFormWorkspace
         m_progress = Nothing
     End Sub
 
-    ''' <summary>Tells the user what an edition offers.</summary>
-    Public Sub ShowEditionsPop(text As String, caption As String)
-        MessageBox.Show(Me, text, caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    ''' <summary>Tells the user what an edition offers, as information or else as a warning.</summary>
+    Public Sub ShowEditionsPop(text As String, caption As String, isInformation As Boolean)
+        MessageBox.Show(Me, text, caption, MessageBoxButtons.OK, If(isInformation, MessageBoxIcon.Information, MessageBoxIcon.Warning))
     End Sub
 
     ''' <summary>
