@@ -1,8 +1,8 @@
 Namespace MyCollections
 
     ''' <summary>
-    ''' A list that owns its items: Clone copies every item that can clone itself, and Dispose
-    ''' disposes every item that can be disposed.
+    ''' A list of items: Clone copies every item that can clone itself, and Dispose disposes every
+    ''' item that can be disposed; the items stay in the list.
     ''' </summary>
     <Serializable()>
     Public Class TCollection(Of T)
@@ -29,7 +29,6 @@ Namespace MyCollections
                     disposable.Dispose()
                 End If
             Next
-            Me.Clear()
             GC.SuppressFinalize(Me)
         End Sub
 
