@@ -224,16 +224,16 @@ Public Class RadFormWorkspace
         m_progress = Nothing
     End Sub
 
-    ''' <summary>Tells the user what an edition offers, as information or else as a warning.</summary>
-    Public Sub ShowEditionsPop(text As String, caption As String, isInformation As Boolean)
-        MessageBox.Show(Me, text, caption, MessageBoxButtons.OK, If(isInformation, MessageBoxIcon.Information, MessageBoxIcon.Warning))
-    End Sub
+    ''' <summary>Tells the user what an edition offers; returns whether not to show it again.</summary>
+    Public Function ShowEditionsPop(text As String, caption As String, isWarning As Boolean) As Boolean
+        Return ShowInfoPop(text, caption, isWarning)
+    End Function
 
     ''' <summary>
-    ''' Shows a piece of information with a "Don't show this again" box (checked at first when
-    ''' hideNextTime is set) and returns whether the user checked it.
+    ''' Shows a piece of information, as a warning when isWarning is set, with a "Don't show this
+    ''' again" box, and returns whether the user checked it.
     ''' </summary>
-    Public Function ShowInfoPop(text As String, caption As String, hideNextTime As Boolean) As Boolean
+    Public Function ShowInfoPop(text As String, caption As String, isWarning As Boolean) As Boolean
         Using pop As New Form()
             pop.Text = caption
             pop.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -241,11 +241,13 @@ Public Class RadFormWorkspace
             pop.MinimizeBox = False
             pop.MaximizeBox = False
             pop.ShowInTaskbar = False
-            pop.ClientSize = New Size(420, 200)
-            Dim label As New Label With {.Text = text, .Bounds = New Rectangle(12, 12, 396, 130)}
-            Dim check As New CheckBox With {.Text = "Don't show this again", .Checked = hideNextTime, .Bounds = New Rectangle(12, 160, 250, 24)}
-            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(330, 158, 78, 28)}
-            pop.Controls.AddRange(New Control() {label, check, ok})
+            pop.ClientSize = New Size(460, 200)
+            Dim icon As New PictureBox With {.Bounds = New Rectangle(12, 12, 32, 32),
+                .Image = If(isWarning, SystemIcons.Warning, SystemIcons.Information).ToBitmap()}
+            Dim label As New Label With {.Text = text, .Bounds = New Rectangle(56, 12, 392, 130)}
+            Dim check As New CheckBox With {.Text = "Don't show this again", .Bounds = New Rectangle(12, 160, 250, 24)}
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(370, 158, 78, 28)}
+            pop.Controls.AddRange(New Control() {icon, label, check, ok})
             pop.AcceptButton = ok
             pop.ShowDialog(Me)
             Return check.Checked
