@@ -2429,7 +2429,7 @@ Public Class FormExport
             ' whether or not an exception was thrown.
             If Not rtfTextBox Is Nothing Then
                 If Not rtfTextBox.IsDisposed Then
-                    rtfTextBox.Rtf = Nothing
+                    rtfTextBox.Rtf = String.Empty
                     rtfTextBox.Dispose()
                 End If
             End If
@@ -2518,7 +2518,7 @@ Public Class FormExport
 
             If Not rtfTextBox Is Nothing Then
                 If Not rtfTextBox.IsDisposed Then
-                    rtfTextBox.Rtf = Nothing
+                    rtfTextBox.Rtf = String.Empty
                     rtfTextBox.Dispose()
                 End If
             End If

@@ -2981,7 +2981,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3077,7 +3077,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3123,7 +3123,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3192,7 +3192,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3237,7 +3237,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3283,7 +3283,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3336,7 +3336,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3414,7 +3414,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If
@@ -3472,7 +3472,7 @@ Public Class FormImport
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End If

@@ -170,7 +170,7 @@ Partial Public Class MyLabel
                     ' The handler is removed before disposal so the discarded box keeps no
                     ' delegate pointing to this label.
                     RemoveHandler bufferRichTextBox.ContentsResized, AddressOf MyRichTextBox_ContentsResized
-                    bufferRichTextBox.Rtf = Nothing
+                    bufferRichTextBox.Rtf = String.Empty
                     bufferRichTextBox.Dispose()
                 End If
 
@@ -370,7 +370,7 @@ Partial Public Class MyLabel
             End If
             If Not myRichTextBox Is Nothing Then
                 If Not myRichTextBox.IsDisposed Then
-                    myRichTextBox.Rtf = Nothing
+                    myRichTextBox.Rtf = String.Empty
                     myRichTextBox.Dispose()
                 End If
 

@@ -459,7 +459,7 @@ Public Class MyRichTextLine
             myGraphics.DrawString(myRichTextBox.Text, uiScaledFont, uiScaledTextBrush, Convert.ToSingle(lineStringBufferedLeft), Convert.ToSingle(textTop), myNewStringFormat)
         Finally
             If myRichTextBox IsNot Nothing AndAlso Not myRichTextBox.IsDisposed Then
-                myRichTextBox.Rtf = Nothing
+                myRichTextBox.Rtf = String.Empty
                 myRichTextBox.Dispose()
             End If
         End Try
@@ -545,7 +545,7 @@ Public Class MyRichTextLine
 
         Finally
             If myRichTextBox IsNot Nothing AndAlso Not myRichTextBox.IsDisposed Then
-                myRichTextBox.Rtf = Nothing
+                myRichTextBox.Rtf = String.Empty
                 myRichTextBox.Dispose()
             End If
         End Try
@@ -817,7 +817,7 @@ Public Class MyRichTextLine
 
         Finally
             If myRichTextBox IsNot Nothing AndAlso Not myRichTextBox.IsDisposed Then
-                myRichTextBox.Rtf = Nothing
+                myRichTextBox.Rtf = String.Empty
                 myRichTextBox.Dispose()
             End If
         End Try

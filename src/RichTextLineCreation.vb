@@ -315,7 +315,7 @@ Public Module RichTextLineCreation
 
         Finally
             ' Runs even on failure, so the shared box is left empty for the next call.
-            m_myRichTextBox.Rtf = Nothing
+            m_myRichTextBox.Rtf = String.Empty
         End Try
 
     End Function

@@ -115,7 +115,7 @@ Public Module RichTextUtilities
         Finally
             If myRichTextBox IsNot Nothing Then
                 If myRichTextBox.IsDisposed = False Then
-                    myRichTextBox.Rtf = Nothing
+                    myRichTextBox.Rtf = String.Empty
                     myRichTextBox.Dispose()
                 End If
             End If
@@ -265,7 +265,7 @@ Public Module RichTextUtilities
             Dim currentColor As Color = GetValidColor(myRichTextBox)
             Dim currentText As String = myRichTextBox.SelectedText
             myRichTextBox.SelectedText = String.Empty
-            myRichTextBox.Rtf = Nothing
+            myRichTextBox.Rtf = String.Empty
             If MyGlobalVariables.IsRightToLeft Then
                 myRichTextBox.RightToLeft = RightToLeft.Yes
             Else
@@ -366,7 +366,7 @@ Public Module RichTextUtilities
         Finally
             If myRichTextBox IsNot Nothing Then
                 If myRichTextBox.IsDisposed = False Then
-                    myRichTextBox.Rtf = Nothing
+                    myRichTextBox.Rtf = String.Empty
                     myRichTextBox.Dispose()
                 End If
             End If
@@ -658,7 +658,7 @@ Public Module RichTextUtilities
         Finally
             If myRichTextBox IsNot Nothing Then
                 If myRichTextBox.IsDisposed = False Then
-                    myRichTextBox.Rtf = Nothing
+                    myRichTextBox.Rtf = String.Empty
                     myRichTextBox.Dispose()
                 End If
             End If
@@ -695,7 +695,7 @@ Public Module RichTextUtilities
         Finally
             If myRichTextBox IsNot Nothing Then
                 If myRichTextBox.IsDisposed = False Then
-                    myRichTextBox.Rtf = Nothing
+                    myRichTextBox.Rtf = String.Empty
                     myRichTextBox.Dispose()
                 End If
             End If
@@ -832,11 +832,11 @@ Public Module RichTextUtilities
 
         Finally
             If inputRichTextBox IsNot Nothing Then
-                inputRichTextBox.Rtf = Nothing
+                inputRichTextBox.Rtf = String.Empty
                 inputRichTextBox.Dispose()
             End If
             If outputRichTextBox IsNot Nothing Then
-                outputRichTextBox.Rtf = Nothing
+                outputRichTextBox.Rtf = String.Empty
                 outputRichTextBox.Dispose()
             End If
 

@@ -598,7 +598,7 @@ Public Class TitleGroup
                    If Not tempRichTextBox.IsDisposed Then
                        'Remove and event handler.
                        RemoveHandler tempRichTextBox.ContentsResized, AddressOf Me.MyRichTextBox_ContentsResized
-                       tempRichTextBox.Rtf = Nothing
+                       tempRichTextBox.Rtf = String.Empty
                        tempRichTextBox.Dispose()
                        tempRichTextBox = Nothing
                    End If

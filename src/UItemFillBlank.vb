@@ -748,7 +748,7 @@ Public Class UItemFillBlank
 
         Finally
             If rb IsNot Nothing AndAlso rb.IsDisposed = False Then
-                rb.Rtf = Nothing
+                rb.Rtf = String.Empty
                 rb.Dispose()
             End If
         End Try

@@ -443,7 +443,7 @@ Public Class UTextItem
             Finally
                 ' The scratch box is disposed on both the success and the fallback paths.
                 If rtb IsNot Nothing AndAlso Not rtb.IsDisposed Then
-                    rtb.Rtf = Nothing
+                    rtb.Rtf = String.Empty
                     rtb.Dispose()
                 End If
             End Try
@@ -820,7 +820,7 @@ Public Class UTextItem
             Finally
                 If box Is Nothing Then
                 Else
-                    box.Rtf = Nothing
+                    box.Rtf = String.Empty
                     box.Dispose()
                 End If
             End Try
@@ -907,7 +907,7 @@ Public Class UTextItem
             Finally
                 If box Is Nothing Then
                 Else
-                    box.Rtf = Nothing
+                    box.Rtf = String.Empty
                     box.Dispose()
                 End If
             End Try
@@ -1203,7 +1203,7 @@ Public Class UTextItem
 
             Else
                 ' Only the current box is disposed here.
-                CurrentRichTextBox.Rtf = Nothing
+                CurrentRichTextBox.Rtf = String.Empty
                 CurrentRichTextBox.Dispose()
             End If
         End If
