@@ -381,7 +381,7 @@ Partial Public Class FormTestDesign
         For i As Integer = 0 To number - 1
             If i < itemList.Count Then
                 itemIndex = CInt(itemList(i))
-                row = filteredRows(itemIndex)
+                row = Me.RadGridView1.Rows(itemIndex)
                 row.Cells("columnActive").Value = True
             End If
         Next
@@ -444,7 +444,7 @@ Partial Public Class FormTestDesign
         For Each item As BalancedItems In balancedGroups
             For j As Integer = 0 To item.BalancedCount - 1
                 originalIndex = CInt(item.ItemList(j))
-                row = filteredRows(originalIndex)
+                row = Me.RadGridView1.Rows(originalIndex)
                 row.Cells("columnActive").Value = True
             Next
         Next
@@ -510,7 +510,7 @@ Partial Public Class FormTestDesign
             sampleCount = 0
             For j As Integer = 0 To itemList.Count - 1
                 originalIndex = CInt(itemList(j))
-                row = filteredRows(originalIndex)
+                row = Me.RadGridView1.Rows(originalIndex)
                 If CStr(row.Cells(filteredColumn).Value) = filteredItems(i).Value Then
                     row.Cells("columnActive").Value = True
                     sampleCount += 1
@@ -558,7 +558,7 @@ Partial Public Class FormTestDesign
             Dim row As GridViewRowInfo = Nothing
             For j As Integer = 0 To sampleCount - 1
                 originalIndex = CInt(itemList(j))
-                row = filteredRows(originalIndex)
+                row = Me.RadGridView1.Rows(originalIndex)
                 row.Cells("columnActive").Value = True
             Next
 
