@@ -251,7 +251,7 @@ Public Module RichTextLineCreation
 
                 ' The font is only read when the line has text.
                 If m_myRichTextBox.SelectedText.Length > 0 Then
-                    myRichTextLine.MyDefaultFont = m_myRichTextBox.SelectionFont
+                    myRichTextLine.MyDefaultFont = CType(m_myRichTextBox.SelectionFont.Clone(), Font)
                 End If
                 ' A line starts a paragraph if it is the first line or follows a line ending in a
                 ' line feed. Whitespace-only lines leave that state unchanged.

@@ -898,7 +898,7 @@ Public Class FormPictureEditor
 
     Private Sub CopyImageToClipboard()
         If PictureBoxPreview.Image IsNot Nothing Then
-            Clipboard.SetImage(PictureBoxPreview.Image)
+            Clipboard.SetImage(ImageUtilities.GetClonedImage(PictureBoxPreview.Image))
         End If
         EnableDisableButtonElements()
     End Sub
@@ -1358,6 +1358,7 @@ Public Class FormPictureEditor
         Catch ex As System.Runtime.InteropServices.ExternalException
             Return False
         End Try
+        If clipData Is Nothing Then Return False
 
         ' When file names are on the clipboard, only the first file decides the result, even if a
         ' bitmap is also present. PasteImage checks FileDrop first too. Keep the two methods in
