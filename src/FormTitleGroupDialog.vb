@@ -308,7 +308,7 @@ Public Class FormTitleGroupDialog
         Dim myStringFormat As New System.Drawing.StringFormat
         ' A new bitmap is made on each draw at the picture box's current size. 24bpp has no alpha
         ' channel, so the bitmap is cleared to white before drawing.
-        PictureBox1.Image = New System.Drawing.Bitmap(PictureBox1.Width, PictureBox1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+        PictureBox1.Image = New System.Drawing.Bitmap(PictureBox1.Width, PictureBox1.Height, System.Drawing.Imaging.PixelFormat.Format32bppRgb)
         myGraphics = System.Drawing.Graphics.FromImage(PictureBox1.Image)
         myGraphics.Clear(System.Drawing.Color.White)
         myGraphics.CompositingQuality = Drawing2D.CompositingQuality.Default

@@ -910,7 +910,7 @@ Module ImageUtilities
             Dim destinationRectangle As New Rectangle(0, 0, failsafeTargetWidth, failsafeTargetHeight)
             ' 24bpp has no alpha, so transparent areas end up on the white background cleared
             ' below.
-            myBitmap = New Bitmap(failsafeTargetWidth, failsafeTargetHeight, Imaging.PixelFormat.Format24bppRgb)
+            myBitmap = New Bitmap(failsafeTargetWidth, failsafeTargetHeight, Imaging.PixelFormat.Format32bppRgb)
             If ImageHasNoPresetResolution(myImage) Then
                 myBitmap.SetResolution(96, 96)
             Else
@@ -950,7 +950,7 @@ Module ImageUtilities
         Dim myBitmap As Bitmap = Nothing
         Dim myGraphics As Graphics = Nothing
         Try
-            myBitmap = New Bitmap(originalWidth, originalHeight, PixelFormat.Format24bppRgb)
+            myBitmap = New Bitmap(originalWidth, originalHeight, PixelFormat.Format32bppRgb)
             myBitmap.SetResolution(96, 96)
             myGraphics = Graphics.FromImage(myBitmap)
 
@@ -984,7 +984,7 @@ Module ImageUtilities
             Dim originalHeight As Integer = InchesToPixels(originalImage.Height, 96)
             Dim destinationRectangle As New Rectangle(0, 0, originalWidth, originalHeight)
 
-            myBitmap = New Bitmap(originalWidth, originalHeight, PixelFormat.Format24bppRgb)
+            myBitmap = New Bitmap(originalWidth, originalHeight, PixelFormat.Format32bppRgb)
             myBitmap.SetResolution(96, 96)
             myGraphics = Graphics.FromImage(myBitmap)
 
@@ -1021,7 +1021,7 @@ Module ImageUtilities
             Dim newWidth As Integer = CType(originalImage.Width * x, Integer)
             Dim newHeight As Integer = CType(originalImage.Height * x, Integer)
             Dim destinationRectangle As New Rectangle(0, 0, newWidth, newHeight)
-            myBitmap = New Bitmap(newWidth, newHeight, PixelFormat.Format24bppRgb)
+            myBitmap = New Bitmap(newWidth, newHeight, PixelFormat.Format32bppRgb)
 
             myBitmap.SetResolution(defaultResolution, defaultResolution)
             myGraphics = Graphics.FromImage(myBitmap)
