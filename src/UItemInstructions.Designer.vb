@@ -16,7 +16,7 @@ Partial Class UItemInstructions
 
     Friend WithEvents TextInstructions As MyAytRichTextBox
     Friend WithEvents CheckBoxKeepTogether As Telerik.WinControls.UI.RadCheckBox
-    Friend WithEvents LabelInstructionsText As MyControls.MyRadLabel
+    Friend WithEvents LabelInstructionsText As MyRadLabel
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -29,11 +29,11 @@ Partial Class UItemInstructions
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(UItemInstructions))
         Me.CheckBoxKeepTogether = New Telerik.WinControls.UI.RadCheckBox()
         Me.TextInstructions = New ZallaLor.RalleFen.MyAytRichTextBox()
-        Me.LabelInstructionsText = New ZallaLor.RalleFen.MyControls.MyRadLabel()
-        Me.PanelInstructions = New ZallaLor.RalleFen.MyControls.MyRadPanel()
+        Me.LabelInstructionsText = New ZallaLor.RalleFen.MyRadLabel()
+        Me.PanelInstructions = New ZallaLor.RalleFen.MyRadPanel()
         Me.LabelUsage = New Telerik.WinControls.UI.RadLabel()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.RadButtonEditText = New ZallaLor.RalleFen.MyControls.MyRadButton()
+        Me.RadButtonEditText = New ZallaLor.RalleFen.MyRadButton()
         CType(Me.RadPanelBase, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.RadPanelBase.SuspendLayout()
         CType(Me.CheckBoxKeepTogether, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -189,6 +189,6 @@ Partial Class UItemInstructions
     End Sub
     Friend WithEvents LabelUsage As Telerik.WinControls.UI.RadLabel
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
-    Friend WithEvents RadButtonEditText As MyControls.MyRadButton
-    Friend WithEvents PanelInstructions As MyControls.MyRadPanel
+    Friend WithEvents RadButtonEditText As MyRadButton
+    Friend WithEvents PanelInstructions As MyRadPanel
 End Class

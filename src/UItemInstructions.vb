@@ -46,7 +46,7 @@ Public Class UItemInstructions
             "Tip: To hide text on the test document but show in the solution, wrap the text in double curly braces. Example: {{chapter 7}}. " + vbNewLine + vbNewLine +
             "An editor is available to make adding hidden text easier and can be accessed from the right-click context menu or using the keyboard shortcut (Ctrl+H)."
 
-        Telerik.WinControls.UI.RadExtensions.PrepareRadScreenTip(screenTip, Me.Font)
+        RadExtensions.PrepareRadScreenTip(screenTip, Me.Font)
         LabelInstructionsText.LabelElement.ScreenTip = screenTip
     End Sub
 

@@ -451,6 +451,7 @@ Namespace Telerik.WinControls
         Private ReadOnly m_root As RootRadElement
         Private m_hoverItem As RadItem
         Private ReadOnly m_toolTip As New ToolTip()
+        Private m_behavior As ComponentBehavior
 
         Public Event ScreenTipNeeded As ScreenTipNeededEventHandler
         Public Event ToolTipTextNeeded As ToolTipTextNeededEventHandler
@@ -469,6 +470,14 @@ Namespace Telerik.WinControls
         Public ReadOnly Property RootElement As RootRadElement
             Get
                 Return m_root
+            End Get
+        End Property
+
+        ''' <summary>The control's behaviour; it presents the screen tips of the items.</summary>
+        Public ReadOnly Property Behavior As ComponentBehavior
+            Get
+                If m_behavior Is Nothing Then m_behavior = New ComponentBehavior(Me)
+                Return m_behavior
             End Get
         End Property
 
@@ -533,6 +542,7 @@ Namespace Telerik.WinControls
             If item IsNot m_hoverItem Then
                 If m_hoverItem IsNot Nothing Then m_hoverItem.RaiseMouseLeave()
                 m_hoverItem = item
+                If m_behavior IsNot Nothing Then m_behavior.HideScreenTip()
                 If item IsNot Nothing Then
                     item.RaiseMouseEnter()
                     ShowTipFor(item)
@@ -547,6 +557,7 @@ Namespace Telerik.WinControls
             If m_hoverItem IsNot Nothing Then m_hoverItem.RaiseMouseLeave()
             m_hoverItem = Nothing
             m_toolTip.Hide(Me)
+            If m_behavior IsNot Nothing Then m_behavior.HideScreenTip()
         End Sub
 
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
@@ -561,8 +572,10 @@ Namespace Telerik.WinControls
             Dim args As New ScreenTipNeededEventArgs(item)
             OnScreenTipNeeded(Me, args)
             Dim text As String = Nothing
-            If item.ScreenTip IsNot Nothing Then
-                text = item.ScreenTip.Text
+            If item.ScreenTip IsNot Nothing AndAlso Not String.IsNullOrEmpty(item.ScreenTip.Text) Then
+                m_toolTip.SetToolTip(If(target, Me), Nothing)
+                Behavior.ShowScreenTip(item.ScreenTip, args.Delay)
+                Return
             End If
             If String.IsNullOrEmpty(text) AndAlso ShowItemToolTips Then
                 Dim tipArgs As New ToolTipTextNeededEventArgs(item.ToolTipText)
@@ -584,6 +597,7 @@ Namespace Telerik.WinControls
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then
                 m_toolTip.Dispose()
+                If m_behavior IsNot Nothing Then m_behavior.Dispose()
             End If
             MyBase.Dispose(disposing)
         End Sub
