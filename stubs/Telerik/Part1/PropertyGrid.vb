@@ -627,7 +627,8 @@ Namespace Telerik.WinControls.UI
 
         Protected Overrides Sub OnBackColorChanged(e As EventArgs)
             MyBase.OnBackColorChanged(e)
-            m_grid.ViewBackColor = BackColor
+            ' The hosted grid takes no see-through colour (one inherited from a transparent parent).
+            If BackColor.A = 255 Then m_grid.ViewBackColor = BackColor
         End Sub
 
         ''' <summary>The groups (categories) of the grid.</summary>
