@@ -1097,6 +1097,7 @@ Public Class Document
         Dim myLeft As Integer = e.PageSettings.Margins.Left
         Dim myTop As Integer = e.PageSettings.Margins.Top
         'Print the entire page to the size of the margins of the page.
+        PrintUtilities.PreparePrinterGraphics(e, MyPrintDocument)
         Try
             ' Each page is drawn at a scale of 1, offset by the printer margins. An index past the
             ' last page ends the job instead of failing.

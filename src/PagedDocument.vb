@@ -165,6 +165,7 @@ Public MustInherit Class PagedDocument
     End Sub
 
     Private Sub MyPrintDocumentPrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
+        PrintUtilities.PreparePrinterGraphics(e, MyPrintDocument)
         Try
             Pages(m_printPageCount).Draw(e.Graphics, 1, m_printKey, e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, True)
             Application.DoEvents()

@@ -449,7 +449,22 @@ Public Class RadFormWorkspace
     End Sub
 
     Private Sub MenuCheckPrinter_Click(sender As Object, e As EventArgs) Handles MenuCheckPrinter.Click
+        Dim printer = If(CurrentTest IsNot Nothing, CurrentTest.MyDocumentView.MyDocument.MyPrintDocument.PrinterSettings, CurrentDocumentPrinterSettings)
+        Dim details As New System.Text.StringBuilder()
+        details.AppendLine("Printer: " & printer.PrinterName)
+        details.AppendLine("Installed: " & PrintUtilities.IsValidPrinter(printer.PrinterName))
+        If printer.IsValid Then
+            Dim page = printer.DefaultPageSettings
+            details.AppendLine("Paper: " & page.PaperSize.PaperName & " (" & page.PaperSize.Width & " x " & page.PaperSize.Height & ")")
+            details.AppendLine("Landscape: " & page.Landscape)
+            details.AppendLine("Margins: " & page.Margins.ToString())
+            details.AppendLine("Resolution: " & page.PrinterResolution.X & " x " & page.PrinterResolution.Y)
+            details.AppendLine("Color: " & printer.SupportsColor)
+            details.AppendLine("Duplex: " & printer.CanDuplex)
+            details.AppendLine("Maximum copies: " & printer.MaximumCopies)
+        End If
         Using dialog As New FormCheckPrinter
+            dialog.TextBox1.Text = details.ToString()
             dialog.ShowDialog(Me)
         End Using
     End Sub

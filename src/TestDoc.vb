@@ -2096,7 +2096,9 @@ Public Class TestDoc
             AddHandler myDialog.OnAnswerSheetPrinterChanged, AddressOf MyAnswerSheetView.OnPrinterChanged
             AddHandler myDialog.OnSolutionPrinterChanged, AddressOf MySolutionView.OnPrinterChanged
             If myDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Me.MyDocumentView.MyDocument.MyPrintDocument.PrinterSettings = DeepClone(myDialog.MyDocumentPrinterSettings)
+                ' The dialog's printer settings are the print documents' own: Mono's PrinterSettings.Clone
+                ' would drop the page range.
+                Me.MyDocumentView.MyDocument.MyPrintDocument.PrinterSettings = myDialog.MyDocumentPrinterSettings
                 Me.MyDocumentView.MyDocument.MyPrintDocument.DefaultPageSettings = DeepClone(myDialog.MyDocumentPrinterSettings.DefaultPageSettings)
                 Me.MyDocumentView.MyDocument.MyPrintDocument.PrinterSettings.Collate = False
                 ' Collating is switched on only for index 0. Any other choice leaves the False set
@@ -2121,7 +2123,7 @@ Public Class TestDoc
                 End If
                 '---ANSWER---
                 Me.MyAnswerSheetView.MyAnswerSheet.MyPrintDocument.PrinterSettings =
-                    DeepClone(myDialog.MyAnswerSheetPrinterSettings)
+                    myDialog.MyAnswerSheetPrinterSettings
                 Me.MyAnswerSheetView.MyAnswerSheet.MyPrintDocument.DefaultPageSettings =
                     DeepClone(myDialog.MyAnswerSheetPrinterSettings.DefaultPageSettings)
                 Me.MyAnswerSheetView.MyAnswerSheet.MyPrintDocument.PrinterSettings.Collate = False
@@ -2139,7 +2141,7 @@ Public Class TestDoc
                     End If
                 End If
                 '---SOLUTION---
-                Me.MySolutionView.MySolution.MyPrintDocument.PrinterSettings = DeepClone(myDialog.MySolutionPrinterSettings)
+                Me.MySolutionView.MySolution.MyPrintDocument.PrinterSettings = myDialog.MySolutionPrinterSettings
                 Me.MySolutionView.MySolution.MyPrintDocument.DefaultPageSettings = DeepClone(myDialog.MySolutionPrinterSettings.DefaultPageSettings)
                 Me.MySolutionView.MySolution.MyPrintDocument.PrinterSettings.Collate = False
                 If myDialog.RadDropDownListSolutionCollating.SelectedIndex = 0 Then
