@@ -1,0 +1,95 @@
+''' <summary>
+''' The editor shares the main window's settings, so these tests run alone.
+''' </summary>
+<Xunit.CollectionDefinition("Text editor", DisableParallelization:=True)>
+Public Class TextEditorCollection
+End Class
+
+''' <summary>
+''' Each test opens a text in FormTextEditor through an item editor's EditRtfText, works the editor
+''' as the user would once its text has loaded, and looks at what comes back to the text box.
+''' </summary>
+<Xunit.Collection("Text editor")>
+Public Class TextEditorTests
+
+    ''' <summary>
+    ''' Runs EditRtfText on the box; a timer does the work in the editor once its text is there, and
+    ''' another chooses "±" in Quick Symbols whenever that dialog is open (a timer does not tick
+    ''' while its own Tick runs, and the work runs in one).
+    ''' </summary>
+    Private Shared Function Edit(box As RichTextBox, work As Action(Of FormTextEditor)) As Boolean
+        Dim started As Boolean
+        Dim failure As Exception = Nothing
+        Dim confirmed As Boolean
+        Using editorTimer As New Timer With {.Interval = 50}, symbolsTimer As New Timer With {.Interval = 50}
+            AddHandler symbolsTimer.Tick, Sub()
+                                              Dim symbols As FormSymbols = Application.OpenForms.OfType(Of FormSymbols).FirstOrDefault
+                                              If symbols Is Nothing Then Return
+                                              symbols.RadTextBoxSelection.Text = "±"
+                                              symbols.RadButtonOk.PerformClick()
+                                          End Sub
+            AddHandler editorTimer.Tick, Sub()
+                                             Dim editor As FormTextEditor = Application.OpenForms.OfType(Of FormTextEditor).FirstOrDefault
+                                             If started OrElse editor Is Nothing OrElse editor.AytRichTextBox1.TextLength = 0 Then Return
+                                             started = True
+                                             Try
+                                                 work(editor)
+                                             Catch ex As Exception
+                                                 failure = ex
+                                                 editor.Close()
+                                             End Try
+                                         End Sub
+            editorTimer.Start()
+            symbolsTimer.Start()
+            Using item As New UItemSectionTitle
+                confirmed = item.EditRtfText(box)
+            End Using
+        End Using
+        If failure IsNot Nothing Then Throw failure
+        Return confirmed
+    End Function
+
+    <Fact>
+    Public Sub BoldReachesTheRtfHandedBack()
+        Dim box As New RichTextBox With {.Text = "Hello world"}
+        Dim confirmed As Boolean = Edit(box, Sub(editor)
+                                                 editor.AytRichTextBox1.Select(0, 5)
+                                                 editor.CommandBarButtonBold.PerformClick()
+                                                 editor.ButtonOk.PerformClick()
+                                             End Sub)
+        Assert.True(confirmed)
+        ' The rich text box of Mono ends the RTF it reads with a paragraph mark.
+        Assert.StartsWith("Hello world", box.Text)
+        box.Select(0, 5)
+        Assert.True(box.SelectionFont.Bold)
+        box.Select(6, 5)
+        Assert.False(box.SelectionFont.Bold)
+    End Sub
+
+    <Fact>
+    Public Sub CancelHandsBackNothing()
+        Dim box As New RichTextBox With {.Text = "Hello world"}
+        Dim rtf As String = box.Rtf
+        Dim confirmed As Boolean = Edit(box, Sub(editor)
+                                                 editor.AytRichTextBox1.SelectAll()
+                                                 editor.CommandBarButtonItalic.PerformClick()
+                                                 editor.AytRichTextBox1.SelectedText = "Goodbye"
+                                                 editor.ButtonCancel.PerformClick()
+                                             End Sub)
+        Assert.False(confirmed)
+        Assert.Equal(rtf, box.Rtf)
+    End Sub
+
+    <Fact>
+    Public Sub ChosenSymbolLandsInTheText()
+        Dim box As New RichTextBox With {.Text = "x = 1"}
+        Dim confirmed As Boolean = Edit(box, Sub(editor)
+                                                 editor.AytRichTextBox1.Select(2, 1)
+                                                 editor.CommandBarButtonSymbols.PerformClick()
+                                                 editor.ButtonOk.PerformClick()
+                                             End Sub)
+        Assert.True(confirmed)
+        Assert.StartsWith("x ± 1", box.Text)
+    End Sub
+
+End Class
