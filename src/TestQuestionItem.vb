@@ -1,5 +1,6 @@
 ''' <summary>
-''' Base for the question items. IsQuestion and HasText start True. Update takes the marks and the
+''' Base for the question items. IsQuestion and HasText start True, and the text and the elements take
+''' the default fonts and colours of questions and of elements. Update takes the marks and the
 ''' sample flag from the question editor before each item type reads its own fields.
 ''' </summary>
 <Serializable()> _
@@ -7,6 +8,10 @@ Public MustInherit Class TestQuestionItem : Inherits TestItem
     Public Sub New()
         IsQuestion = True
         HasText = True
+        TextFont = CType(RadFormWorkspace.AppSettings.MyDefaultFonts.Questions.Font.Clone, Font)
+        TextColor = RadFormWorkspace.AppSettings.MyDefaultFonts.Questions.Color
+        ElementFont = CType(RadFormWorkspace.AppSettings.MyDefaultFonts.Elements.Font.Clone, Font)
+        ElementColor = RadFormWorkspace.AppSettings.MyDefaultFonts.Elements.Color
     End Sub
 
     ''' <summary>

@@ -9,6 +9,34 @@ Namespace Keyoti.RapidSpell
         Private Const WM_PAINT As Integer = &HF
         Private _badWords As New List(Of BadWord)
 
+        ''' <summary>
+        ''' The RTF of the box. Mono's RichTextBox writes a \par after every line, the last one too,
+        ''' and reads a final \par as one more, empty line, so each round trip would add a line; the
+        ''' final \par is left out both ways, as the Windows control does.
+        ''' </summary>
+        Public Shadows Property Rtf As String
+            Get
+                Return WithoutFinalPar(MyBase.Rtf)
+            End Get
+            Set(value As String)
+                MyBase.Rtf = WithoutFinalPar(value)
+            End Set
+        End Property
+
+        Public Shadows Property SelectedRtf As String
+            Get
+                Return WithoutFinalPar(MyBase.SelectedRtf)
+            End Get
+            Set(value As String)
+                MyBase.SelectedRtf = WithoutFinalPar(value)
+            End Set
+        End Property
+
+        Private Shared Function WithoutFinalPar(rtf As String) As String
+            If rtf Is Nothing Then Return Nothing
+            Return System.Text.RegularExpressions.Regex.Replace(rtf, "\\par\s*\}\s*$", "}")
+        End Function
+
         Public Property ContextMenuDefault As ContextMenu
         Public Property ContextMenuStripDefault As ContextMenuStrip
         Public Property ShowCutCopyPasteContextMenu As Boolean
