@@ -53,6 +53,8 @@ Public Class RadFormWorkspace
         MyGlobalVariables.CurrentDrawingScaleFactor = MyGlobalVariables.CurrentInterfaceScaleFactor
         MyGlobalVariables.CurrentDrawingCounterScaleFactor = MyGlobalVariables.CurrentInterfaceCounterScaleFactor
 
+        RichTextLineCreation.RichTextBoxSetup()
+        RichTextUtilities.RichTextBoxSetup()
         AppSettings.ReadProperties()
         MyPositionSize.ReadProperties()
         MyGlobalVariables.IsRightToLeft = AppSettings.RtlLayout
@@ -186,8 +188,11 @@ Public Class RadFormWorkspace
     End Sub
 
     Private Sub SelectView(pageName As String)
-        If CurrentTest Is Nothing Then Return
-        CurrentTest.RadPageView1.SelectedPage = CurrentTest.RadPageView1.Pages(pageName)
+        Dim doc = CurrentTest
+        If doc Is Nothing Then Return
+        For Each page In {doc.PageDesignView, doc.PageDocumentView, doc.PageAnswerSheetView, doc.PageSolutionView}
+            If page.Name = pageName Then doc.RadPageView1.SelectedPage = page
+        Next
     End Sub
 
     Private Sub Test_ViewChanged(sender As Object, e As ViewChangedEventArgs)
