@@ -172,6 +172,8 @@ Public Class RadFormWorkspace
         If doc.IsOkToClose() = DialogResult.Cancel Then Return
         doc.CloseViews()
         Dim page = TabControlTests.SelectedTab
+        ' Mono moves the focus out of a removed page while the tab control still counts it.
+        ActiveControl = TabControlTests
         TabControlTests.TabPages.Remove(page)
         page.Dispose()
         UpdateStatusBarInfo(0, 0, 0, 0)

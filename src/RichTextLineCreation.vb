@@ -172,7 +172,9 @@ Public Module RichTextLineCreation
                 End Select
             Next
 
+            MonoRichTextBox.RaiseContentsResized(m_myRichTextBox) ' Mono's box raises no ContentsResized itself
             textLines = GetTextLinesStartAndEnd(m_myRichTextBox, isRightToLeft)
+            MonoRichTextBox.Unwrap(m_myRichTextBox) ' Mono's box selects wrongly across line wraps
 
 
             For Each textLine As TextLineStartAndLength In textLines

@@ -29,6 +29,7 @@ Public Module RichTextUtilities
         myDrawingRichTextBox.WordWrap = False
         myDrawingRichTextBox.ScrollBars = RichTextBoxScrollBars.None
         myDrawingRichTextBox.ShowSelectionMargin = False
+        myDrawingRichTextBox.CreateControl() ' Mono's box lays text out only once it has a handle
     End Sub
 
     ''' <summary>
@@ -130,11 +131,13 @@ Public Module RichTextUtilities
     ''' </summary>
     Friend Function GetTextWidth(ByVal rtf As String, ByVal text As String) As Integer
         Try
-            myDrawingRichTextBox.Rtf = rtf
+            MonoRichTextBox.SetRtf(myDrawingRichTextBox, rtf) ' Mono reads a final \par as one more line
         Catch ex As ArgumentException
             myDrawingRichTextBox.Text = text
         End Try
-        myDrawingRichTextBox.Text &= "ii"
+        ' Added at the end, not through Text, which on Mono sets the whole text in the box's own font.
+        myDrawingRichTextBox.Select(myDrawingRichTextBox.TextLength, 0)
+        myDrawingRichTextBox.SelectedText = "ii"
         myDrawingRichTextBox.Select(0, m_myRichTextBox1.TextLength)
         Dim myPoint As Point = myDrawingRichTextBox.GetPositionFromCharIndex(myDrawingRichTextBox.TextLength - 1)
         Return myPoint.X
@@ -475,7 +478,7 @@ Public Module RichTextUtilities
             End If
 
             Try
-                m_myRichTextBox1.Rtf = rtf
+                MonoRichTextBox.SetRtf(m_myRichTextBox1, rtf) ' Mono reads a final \par as one more line
             Catch ex As ArgumentException
                 m_myRichTextBox1.Text = text
             End Try
@@ -494,7 +497,7 @@ Public Module RichTextUtilities
                 End If
                 If myFontInfo.ApplyColor = True Then m_myRichTextBox1.SelectionColor = myFontInfo.Color
                 m_myRichTextBox2.Select(0, 0)
-                m_myRichTextBox2.SelectedRtf = m_myRichTextBox1.SelectedRtf
+                m_myRichTextBox2.SelectedRtf = MonoRichTextBox.SelectedRtf(m_myRichTextBox1) ' Mono's ends each piece with a \par
                 m_myRichTextBox2.SelectionAlignment = currentAlignment
             Else
                 Dim fontHeight As Integer = FontUtilities.GetFontAscentHeight(m_myRichTextBox1.Font)
@@ -529,7 +532,7 @@ Public Module RichTextUtilities
                     ' and the alignment read from the whole text before any change is applied
                     ' again after each insert.
                     m_myRichTextBox2.Select(i, 0)
-                    m_myRichTextBox2.SelectedRtf = m_myRichTextBox1.SelectedRtf
+                    m_myRichTextBox2.SelectedRtf = MonoRichTextBox.SelectedRtf(m_myRichTextBox1) ' Mono's ends each piece with a \par
                     m_myRichTextBox2.SelectionAlignment = currentAlignment
                 Next
             End If

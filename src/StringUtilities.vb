@@ -231,15 +231,21 @@ Public Module StringUtilities
 
         Dim index As Integer = text.IndexOf(searchValue, comparison)
         Do While index >= 0
-            If Not wholeWord Then Return True
-            Dim endIndex As Integer = index + searchValue.Length
-            Dim startsWord As Boolean = index = 0 OrElse Not IsWordCharacter(text.Substring(index - 1, 1))
-            Dim endsWord As Boolean = endIndex >= text.Length OrElse Not IsWordCharacter(text.Substring(endIndex, 1))
-            If startsWord AndAlso endsWord Then Return True
+            If Not wholeWord OrElse IsWholeWord(text, index, searchValue.Length) Then Return True
             If index + 1 >= text.Length Then Exit Do
             index = text.IndexOf(searchValue, index + 1, comparison)
         Loop
         Return False
+    End Function
+
+    ''' <summary>
+    ''' Whether the length characters at index make a whole word: no word character just before
+    ''' or just after them.
+    ''' </summary>
+    Private Function IsWholeWord(ByVal text As String, ByVal index As Integer, ByVal length As Integer) As Boolean
+        Dim endIndex As Integer = index + length
+        Return (index = 0 OrElse Not IsWordCharacter(text.Substring(index - 1, 1))) AndAlso
+               (endIndex >= text.Length OrElse Not IsWordCharacter(text.Substring(endIndex, 1)))
     End Function
 
     ''' <summary>
@@ -250,22 +256,29 @@ Public Module StringUtilities
         Dim result As New ReplacementInfo With {.RtfString = rtf}
         Using box As New RichTextBox
             Try
-                box.Rtf = rtf
+                MonoRichTextBox.SetRtf(box, rtf)
             Catch ex As ArgumentException
                 Return result
             End Try
             If Not String.IsNullOrEmpty(searchValue) Then
                 Dim position As Integer
+                Dim wholeWord As Boolean = (searchOptions And RichTextBoxFinds.WholeWord) = RichTextBoxFinds.WholeWord
                 Do While position < box.TextLength
-                    Dim found As Integer = box.Find(searchValue, position, searchOptions)
+                    ' Whole words are checked here as PreSearch checks them: Mono's Find takes only
+                    ' spaces, tabs and brackets as the ends of a word.
+                    Dim found As Integer = box.Find(searchValue, position, searchOptions And Not RichTextBoxFinds.WholeWord)
                     If found < 0 Then Exit Do
+                    If wholeWord AndAlso Not IsWholeWord(box.Text, found, searchValue.Length) Then
+                        position = found + 1
+                        Continue Do
+                    End If
                     box.Select(found, searchValue.Length)
                     box.SelectedText = replaceValue
                     result.NumberOfReplacements += 1
                     position = found + replaceValue.Length
                 Loop
             End If
-            result.RtfString = box.Rtf
+            result.RtfString = MonoRichTextBox.GetRtf(box)
             result.Text = box.Text
         End Using
         Return result

@@ -10,27 +10,49 @@ Namespace Keyoti.RapidSpell
         Private _badWords As New List(Of BadWord)
 
         ''' <summary>
-        ''' The RTF of the box. Mono's RichTextBox writes a \par after every line, the last one too,
-        ''' and reads a final \par as one more, empty line, so each round trip would add a line; the
-        ''' final \par is left out both ways, as the Windows control does.
+        ''' The RTF of the box, as the Windows control reads and writes it. RTF ends its last line
+        ''' with a \par, which the Windows control takes as the end of the text; Mono's RichTextBox
+        ''' reads it as a line break with one more, empty line after it, and reads RTF without it
+        ''' into a box whose last character can't be selected. So the RTF is read with its final
+        ''' \par and the extra line break is taken out; and as Mono writes a \par only after a line
+        ''' that ends in a line break, the one for the last line is written back on.
         ''' </summary>
         Public Shadows Property Rtf As String
             Get
-                Return WithoutFinalPar(MyBase.Rtf)
+                Dim value As String = MyBase.Rtf
+                If System.Text.RegularExpressions.Regex.Matches(value, "(?<!\\)\\par\b").Count > Text.Split(ChrW(10)).Length - 1 Then Return value
+                Return System.Text.RegularExpressions.Regex.Replace(value, "\}\s*$", "\par}")
             End Get
             Set(value As String)
-                MyBase.Rtf = WithoutFinalPar(value)
+                MyBase.Rtf = WithFinalPar(value)
+                If Text.EndsWith(vbLf) Then
+                    [Select](TextLength - 1, 1)
+                    SelectedText = String.Empty
+                    ClearUndo()
+                End If
+                [Select](0, 0)
             End Set
         End Property
 
+        ''' <summary>
+        ''' The RTF of the selection. Mono's RichTextBox ends it with a \par even where the selection
+        ''' does not take in the end of a line, as the Windows control does not; and it reads a final
+        ''' \par as a line break.
+        ''' </summary>
         Public Shadows Property SelectedRtf As String
             Get
+                If SelectedText.EndsWith(vbLf) Then Return MyBase.SelectedRtf
                 Return WithoutFinalPar(MyBase.SelectedRtf)
             End Get
             Set(value As String)
                 MyBase.SelectedRtf = WithoutFinalPar(value)
             End Set
         End Property
+
+        Private Shared Function WithFinalPar(rtf As String) As String
+            If rtf Is Nothing OrElse System.Text.RegularExpressions.Regex.IsMatch(rtf, "\\par\s*\}\s*$") Then Return rtf
+            Return System.Text.RegularExpressions.Regex.Replace(rtf, "\}\s*$", "\par}")
+        End Function
 
         Private Shared Function WithoutFinalPar(rtf As String) As String
             If rtf Is Nothing Then Return Nothing

@@ -1,0 +1,88 @@
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' Where Mono's RichTextBox differs from the Windows one in what the program relies on, these do
+''' the job as the Windows box does it.
+''' </summary>
+Friend Module MonoRichTextBox
+
+    Private ReadOnly IsMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    ''' <summary>
+    ''' On Mono, wraps the box's text at its width, lays it out and raises the box's ContentsResized
+    ''' with the size its contents ask for: the box's width and the height of its laid-out text.
+    ''' Mono's box lays its text out only once it has a handle and never raises
+    ''' ContentsResized; the Windows box makes its handle when it is given RTF and raises the event
+    ''' whenever the height of its contents changes.
+    ''' </summary>
+    Friend Sub RaiseContentsResized(box As RichTextBox)
+        If Not IsMono Then Return
+        If Not box.IsHandleCreated Then
+            ' Mono wraps the text of a new handle at the box's first width, not at its width now.
+            box.WordWrap = False
+            box.CreateControl()
+        End If
+        box.WordWrap = True
+        Dim document As Object = GetType(TextBoxBase).GetField("document", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
+        Dim textHeight As Integer = CInt(document.GetType.GetProperty("Height", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(document))
+        Dim e As New ContentsResizedEventArgs(New Rectangle(box.Left, box.Top, box.Width, textHeight))
+        GetType(RichTextBox).GetMethod("OnContentsResized", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, New Object() {e})
+    End Sub
+
+    ''' <summary>
+    ''' On Mono, stops the box wrapping its text once its lines are measured. Across a line wrap
+    ''' Mono's box selects the wrong characters (its SelectionLength counts the wrap as one), and
+    ''' its SelectionAlignment throws NullReferenceException on a wrapped line of the first
+    ''' paragraph.
+    ''' </summary>
+    Friend Sub Unwrap(box As RichTextBox)
+        If IsMono Then box.WordWrap = False
+    End Sub
+
+    ''' <summary>
+    ''' Puts the RTF in the box as the Windows box reads it. RTF ends its last line with a \par,
+    ''' which the Windows box takes as the end of the text; Mono's box reads it as a line break with
+    ''' one more, empty line after it, and reads RTF without it into a box whose last character
+    ''' can't be selected. So on Mono the RTF is read with its final \par and the extra line break
+    ''' is taken out.
+    ''' </summary>
+    Friend Sub SetRtf(box As RichTextBox, rtf As String)
+        If Not IsMono Then
+            box.Rtf = rtf
+            Return
+        End If
+        box.Rtf = WithFinalPar(rtf)
+        If box.Text.EndsWith(vbLf) Then
+            box.Select(box.TextLength - 1, 1)
+            box.SelectedText = String.Empty
+        End If
+        box.Select(0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' The RTF of the box as the Windows box writes it, with a \par after every line: Mono's box
+    ''' writes one only after a line that ends in a line break, and SetRtf leaves the last line
+    ''' without one.
+    ''' </summary>
+    Friend Function GetRtf(box As RichTextBox) As String
+        Dim rtf As String = box.Rtf
+        If Not IsMono OrElse Regex.Matches(rtf, "(?<!\\)\\par\b").Count > box.Text.Split(ChrW(10)).Length - 1 Then Return rtf
+        Return Regex.Replace(rtf, "\}\s*$", "\par}")
+    End Function
+
+    ''' <summary>
+    ''' The RTF of the box's selection as the Windows box writes it: Mono's box ends it with a \par
+    ''' even where the selection does not take in the end of a line.
+    ''' </summary>
+    Friend Function SelectedRtf(box As RichTextBox) As String
+        If Not IsMono OrElse box.SelectedText.EndsWith(vbLf) Then Return box.SelectedRtf
+        Return Regex.Replace(box.SelectedRtf, "\\par\s*\}\s*$", "}")
+    End Function
+
+    Private Function WithFinalPar(rtf As String) As String
+        If Regex.IsMatch(rtf, "\\par\s*\}\s*$") Then Return rtf
+        Return Regex.Replace(rtf, "\}\s*$", "\par}")
+    End Function
+
+End Module
