@@ -15,7 +15,7 @@ Public Class AnswerSheetList
     Friend Sub New(objDataItem As TestItem, properties As AnswerSheetProperties, columnWidth As Decimal, numberingSpacing As Decimal)
         MyBase.New()
         MyType = "List"
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         m_indent = ScalingUtilities.ScaleDrawingValue(properties.AnswerSheetLayout.SubIndent)
 
         'Use clone because we don't want to change the original data item, that will mess up other printing items and subsequent answer sheets.

@@ -19,7 +19,7 @@ Public Class AnswerSheetLongAnswer
 
     Friend Sub New(objDataItem As TestItem, properties As AnswerSheetProperties, columnWidth As Decimal, numberingSpacing As Decimal)
         MyType = "Long Answer"
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         'Use clone because we don't want to change the original data item, that will mess up other printing items and subsequent answer sheets.
         Dim asItem As ItemLongAnswer = DirectCast(objDataItem.Clone, ItemLongAnswer)
         SetupNewQuestion(asItem, properties, columnWidth)

@@ -14,7 +14,7 @@ Public Class AnswerSheetMultiPart
 
     Friend Sub New(objDataItem As TestItem, properties As AnswerSheetProperties, columnWidth As Decimal, numberingSpacing As Decimal)
         MyType = "Multi-Part"
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         m_indent = ScalingUtilities.ScaleDrawingValue(properties.AnswerSheetLayout.SubIndent)
 
         'Use clone because we don't want to change the original data item, that will mess up other printing items and subsequent answer sheets.

@@ -16,7 +16,7 @@ Public Class AnswerSheetTableQuestion
     Friend Sub New(objDataItem As TestItem, properties As AnswerSheetProperties, columnWidth As Decimal, numberingSpacing As Decimal)
         MyBase.New()
         MyType = "List"
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         m_indent = ScalingUtilities.ScaleDrawingValue(properties.AnswerSheetLayout.SubIndent)
 
 

@@ -15,7 +15,7 @@ Public Class DocumentChecklist
     Friend Sub New(ByVal objDataItem As TestItem, ByVal properties As DocumentProperties, ByVal columnWidth As Decimal, ByVal columnHeight As Decimal, ByVal numberingSpacing As Decimal)
         MyType = "Checklist"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         ' The setting is one less than the column count: 0 gives one column, 1 gives two.
         NumberOfElementsColumns = properties.MyQuestionItems.CLColumns + 1
         ElementsLayout = properties.MyQuestionItems.CLElementsLayout

@@ -16,7 +16,7 @@ Public Class DocumentListWithPrompts
     Friend Sub New(ByVal objDataItem As TestItem, ByVal properties As DocumentProperties, ByVal columnWidth As Decimal, ByVal columnHeight As Decimal, ByVal numberingSpacing As Decimal)
         MyType = "List with Prompts"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         ' The setting is one less than the column count: 0 gives one column, 2 gives three.
         NumberOfElementsColumns = properties.MyQuestionItems.LPColumns + 1
         ElementsLayout = properties.MyQuestionItems.LPElementsLayout

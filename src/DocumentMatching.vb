@@ -20,7 +20,7 @@ Public Class DocumentMatching
         MyType = "Matching"
         IsQuestion = True
 
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         ' The setting is stored one less than the column count, so 0 gives one column and 2
         ' gives three.

@@ -19,7 +19,7 @@ Public Class DocumentMultipleChoice
         MyType = "Multiple Choice"
         IsQuestion = True
 
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         ElementsLayout = CInt(properties.MyQuestionItems.MCElementsLayout)
 

@@ -19,7 +19,7 @@ Public Class DocumentOrder
         MyType = "Order"
         IsQuestion = True
 
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         ' The setting is stored one less than the column count, so 0 gives one column.
         NumberOfElementsColumns = CInt(properties.MyQuestionItems.ORColumns + 1)

@@ -24,7 +24,7 @@ Public Class DocumentStatements
     Friend Sub New(ByVal objDataItem As TestItem, ByVal properties As DocumentProperties, ByVal columnWidth As Decimal, ByVal columnHeight As Decimal, ByVal numberingSpacing As Decimal)
         MyType = "Statements"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         ' The setting is one less than the column count: 0 gives one column.
         NumberOfElementsColumns = properties.MyQuestionItems.STColumns + 1
         ElementsLayout = properties.MyQuestionItems.STElementsLayout

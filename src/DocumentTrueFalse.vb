@@ -20,7 +20,7 @@ Public Class DocumentTrueFalse
         MyType = "True False"
         IsQuestion = True
 
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         NumberOfElementsColumns = CInt(properties.MyQuestionItems.TFColumns + 1)
         m_columnLayout = CInt(properties.MyQuestionItems.TFColumns)

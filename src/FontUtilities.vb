@@ -131,7 +131,7 @@ Public Module FontUtilities
         Dim selectionStart As Integer = myRichTextBox.SelectionStart
         Dim selectionLength As Integer = myRichTextBox.SelectionLength
 
-        myRichTextBox.SelectAll()
+        myRichTextBox.Select(0, myRichTextBox.TextLength) ' not SelectAll, which on Mono selects nothing in a box without a handle
         If myRichTextBox.SelectionFont IsNot Nothing Then
             ' One font for the whole text.
             If myRichTextBox.TextLength > 0 Then result = myRichTextBox.SelectionFont

@@ -79,7 +79,7 @@ Public Class LabelCollection
     ''' Linear search that returns the first label with a matching Key, or Nothing when none
     ''' matches.
     ''' </summary>
-    Public ReadOnly Property Item(ByVal key As String) As MyLabel
+    Default Public Overloads ReadOnly Property Item(ByVal key As String) As MyLabel
         Get
             For Each Label As MyLabel In Me
                 If Label.Key = key Then Return Label

@@ -111,6 +111,7 @@ Partial Public Class MyLabel
         Try
 
             bufferRichTextBox = New RichTextBox
+            bufferRichTextBox.CreateControl() ' Mono lays text out only in a box with a handle, at the width it has then
             AddHandler bufferRichTextBox.ContentsResized, AddressOf MyRichTextBox_ContentsResized
             bufferRichTextBox.ScrollBars = RichTextBoxScrollBars.None
             bufferRichTextBox.ShowSelectionMargin = False
@@ -122,7 +123,8 @@ Partial Public Class MyLabel
             bufferRichTextBox.Text = text
             ' This must stay before the width and height lines, which rely on ContentsResized
             ' having already set m_myRichTextBoxHeight.
-            bufferRichTextBox.Rtf = bufferRichTextBox.Rtf                           'Expand the rich text box
+            MonoRichTextBox.SetRtf(bufferRichTextBox, bufferRichTextBox.Rtf)        'Expand the rich text box (Mono reads a final \par back as one more line)
+            MonoRichTextBox.RaiseContentsResized(bufferRichTextBox) ' Mono's box raises no ContentsResized itself
             bufferRichTextBox.Width = CInt(width * MyGlobalVariables.CurrentDrawingPersistedScaleFactor) - ScalingUtilities.ScaleDrawingValue(2)
             bufferRichTextBox.Height = CInt(m_myRichTextBoxHeight * MyGlobalVariables.CurrentDrawingPersistedScaleFactor)
             If MyGlobalVariables.IsRightToLeft Then bufferRichTextBox.RightToLeft = Windows.Forms.RightToLeft.Yes
@@ -146,6 +148,7 @@ Partial Public Class MyLabel
                 myLine = bufferRichTextBox.GetLineFromCharIndex(myIndex)
                 If myLine <> myStartLine Then
                     myStartLine = myLine
+                    bufferRichTextBox.Select(myStartIndex, 0) ' Mono's box may empty a selection ending at a line start on the line where the last one ended
                     bufferRichTextBox.Select(myStartIndex, myIndex - myStartIndex)
                     myString = bufferRichTextBox.SelectedText
                     myStartIndex = myIndex

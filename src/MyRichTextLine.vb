@@ -775,6 +775,7 @@ Public Class MyRichTextLine
         End If
 
         Dim myRichTextBox As RichTextBox = New RichTextBox()
+        myRichTextBox.CreateControl() ' Mono gives character positions only in a created box; Windows creates it when the Rtf is set
 
         Try
             'Set the layout...

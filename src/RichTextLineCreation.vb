@@ -30,6 +30,7 @@ Public Module RichTextLineCreation
         m_rtbLineHeight.ShowSelectionMargin = False
         m_rtbLineHeight.Rtf = "{\rtf1\fbidis\ansi\ansicpg1252\deff0{\fonttbl{\f0\fnil\fcharset0 Segoe UI;}}\uc1\pard\ltrpar\lang4105\ltrch\expndtw20\f0\fs24 ZZZ}"
 
+        m_myRichTextBox.CreateControl() ' Mono lays text out only in a box with a handle; made later, it resets the text to the box's font
         m_myRichTextBox.WordWrap = True
         m_myRichTextBox.ScrollBars = RichTextBoxScrollBars.None
         m_myRichTextBox.ShowSelectionMargin = False

@@ -16,7 +16,7 @@ Inherits SolutionItem
         MyBase.New()
         MyType = "Multiple Choice"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         ElementsLayout = properties.MyQuestionItems.MCElementsLayout
 
         Dim objMCDataItem As ItemMultipleChoice = DirectCast(objDataItem, ItemMultipleChoice)

@@ -15,7 +15,7 @@ Inherits SolutionItem
         MyBase.New()
         MyType = "Order"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
         ' ORColumns is stored one lower than the column count, so 0 gives one column.
         NumberOfElementsColumns = properties.MyQuestionItems.ORColumns + 1
         ElementsLayout = properties.MyQuestionItems.ORElementsLayout

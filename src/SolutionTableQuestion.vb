@@ -14,7 +14,7 @@ Public Class SolutionTableQuestion
         MyBase.New()
         MyType = "Table Question"
         IsQuestion = True
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         Dim datItem As ItemTableQuestion
         datItem = DirectCast(objDataItem, ItemTableQuestion)

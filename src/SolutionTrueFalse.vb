@@ -14,7 +14,7 @@ Public Class SolutionTrueFalse
         ' TFColumns counts from zero, so a value of 1 gives 2 element columns.
         NumberOfElementsColumns = CInt(properties.MyQuestionItems.TFColumns) + 1
 
-        NumberingSpacing = numberingSpacing
+        Me.NumberingSpacing = numberingSpacing
 
         Dim datItem As ItemTrueFalse
         m_columnLayout = CInt(properties.MyQuestionItems.TFColumns)

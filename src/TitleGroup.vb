@@ -573,6 +573,7 @@ Public Class TitleGroup
            Dim tempRichTextBox As RichTextBox = Nothing
            Try
                tempRichTextBox = New RichTextBox
+               tempRichTextBox.CreateControl() ' Mono lays text out only in a box with a handle, at the width it has then
 
                'Add an event handler to fire when done resizing.
                AddHandler tempRichTextBox.ContentsResized, AddressOf Me.MyRichTextBox_ContentsResized
@@ -585,10 +586,11 @@ Public Class TitleGroup
                tempRichTextBox.Width = 10 'Very small initially.
                tempRichTextBox.Font = myFont
                tempRichTextBox.Text = myText
-               tempRichTextBox.Rtf = tempRichTextBox.Rtf
+               MonoRichTextBox.SetRtf(tempRichTextBox, tempRichTextBox.Rtf) ' Mono reads the final \par back as one more line
 
                'Now set the proper width and get the height.
                tempRichTextBox.Width = CInt(width * MyGlobalVariables.CurrentDrawingPersistedScaleFactor) - ScalingUtilities.ScaleDrawingValue(2)
+               MonoRichTextBox.RaiseContentsResized(tempRichTextBox) ' Mono's box raises no ContentsResized itself
 
                ' If ContentsResized did not fire, this still holds the height from the previous
                ' measurement, because the field is never reset.
