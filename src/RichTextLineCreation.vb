@@ -319,6 +319,7 @@ Public Module RichTextLineCreation
         Finally
             ' Runs even on failure, so the shared box is left empty for the next call.
             m_myRichTextBox.Rtf = String.Empty
+            m_myRichTextBox.SelectionBackColor = m_myRichTextBox.BackColor ' Mono's box would give the next RTF it reads the last background set (a hidden-text tag)
         End Try
 
     End Function

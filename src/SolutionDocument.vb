@@ -57,8 +57,8 @@ Public Class SolutionDocument
     End Sub
 
     ''' <summary>
-    ''' Builds the answer-key items from DataItems and lays them out on pages. Item types with no
-    ''' answer-key form are left out. A thumbnail covers only the first 21 items.
+    ''' Builds the answer-key items from DataItems and lays them out on pages. Item types that are
+    ''' not used on the answer key are left out. A thumbnail covers only the first 21 items.
     ''' </summary>
     Public Sub BuildView(startEndProgress As Boolean, isThumbnail As Boolean)
         If startEndProgress Then RadFormWorkspace.ProgressStart("Please wait while the answer key pages are formatted.")
@@ -90,8 +90,10 @@ Public Class SolutionDocument
             counter += 1
             If isThumbnail AndAlso counter > 21 Then Exit For
             If Not dataItem.IsActive Then Continue For
-            Dim solutionItem As SolutionItem
+            Dim solutionItem As DocumentItem
             Select Case dataItem.MyInternalName.ToUpperInvariant
+                Case "FILL-IN-THE-BLANKS"
+                    solutionItem = New SolutionFillBlank(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "MULTIPLE CHOICE"
                     multipleChoiceCount += 1
                     solutionItem = New SolutionMultipleChoice(dataItem, MyProperties, columnWidth, columnHeight, numberWidth, maxChoices, Utilities.IsEvenNumber(multipleChoiceCount), letters, ellipseDiameter)
@@ -103,10 +105,16 @@ Public Class SolutionDocument
                     solutionItem = New SolutionChecklist(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "SHORT ANSWER"
                     solutionItem = New SolutionShortAnswer(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
+                Case "LONG ANSWER"
+                    solutionItem = New SolutionLongAnswer(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
+                Case "DIAGRAM"
+                    solutionItem = New SolutionDiagram(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "LIST"
                     solutionItem = New SolutionList(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "LIST WITH PROMPTS"
                     solutionItem = New SolutionListWithPrompts(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
+                Case "MULTI-PART"
+                    solutionItem = New SolutionMultiPart(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "ORDER"
                     solutionItem = New SolutionOrder(dataItem, MyProperties, columnWidth, columnHeight, numberWidth)
                 Case "MATCHING"
@@ -121,10 +129,14 @@ Public Class SolutionDocument
                     solutionItem = New SolutionTextBlock(dataItem, MyProperties, columnWidth, columnHeight)
                 Case "TEXT BLOCK WITH BORDER"
                     solutionItem = New SolutionTextBlockBorder(dataItem, MyProperties, columnWidth, columnHeight)
+                Case "PICTURE"
+                    solutionItem = New SolutionPicture(dataItem, MyProperties, columnWidth, columnHeight)
+                Case "VERTICAL SPACING"
+                    solutionItem = New DocumentSpacing(dataItem)
                 Case "PAGE BREAK"
                     solutionItem = New SolutionPageBreak(dataItem)
                     columnWidth = ColumnWidthFor(solutionItem.Columns)
-                Case Else
+                Case Else 'section titles and dividers are for the test document and answer sheet only
                     Continue For
             End Select
             solutionItem.KeepTogether = dataItem.KeepTogether

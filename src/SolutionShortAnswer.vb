@@ -141,6 +141,7 @@ Public Class SolutionShortAnswer
 	End Function
 
 	Private Function SetLocationWithAnswerPicture(ByVal column As PageColumn, ByVal newColumnDelegate As DelegateNewDocumentColumn) As PageColumn
+		If m_isAnswerPictureTextAligned Then Return PlaceTextWithPicture(column, newColumnDelegate, RichLabels("answer"), m_answerPicture, InnerColumnWidth) 'beside the text nothing was placed
 		If Not m_isAnswerPictureTextAligned Then
 			If m_answerPicture.Alignment = "Top Left" Or m_answerPicture.Alignment = "Top Center" Or m_answerPicture.Alignment = "Top Right" Then
 				' The picture gets its own column break only when the item is not kept

@@ -126,4 +126,29 @@ Public Class LayoutTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SolutionFillsEachBlankWithItsWordInTheKeyColor()
+        Dim blank As New ItemFillBlank With {.TextString1 = "The sun [1]_____ in the east.", .QuestionNumber = "1"}
+        Using box As New RichTextBox
+            box.Text = blank.TextString1
+            blank.TextRtf1 = box.Rtf
+            box.Text = "rises"
+            blank.Words.Add(New WordItem With {.WordText = "rises", .WordRtf = box.Rtf})
+        End Using
+        Dim items As New TestItemCollection From {blank}
+        Using document As Document = BuildDocument(items), solution As New SolutionDocument, box As New RichTextBox
+            solution.TransferPrintDocument(document.MyPrintDocument)
+            solution.MyProperties.TransferDocumentProperties(document.MyProperties)
+            solution.DataItems = items
+            solution.BuildView(False, False)
+            Dim line As MyRichTextLine = solution.SolutionItems(0).RichLabels("question").RichTextLines(0)
+            Assert.Equal("The sun [1]rises in the east.", line.Text)
+            box.Rtf = line.Rtf
+            box.Select(11, 5)
+            Assert.Equal(solution.MyProperties.SolutionLayout.KeyTextColor.ToArgb, box.SelectionColor.ToArgb)
+            box.Select(4, 3)
+            Assert.NotEqual(solution.MyProperties.SolutionLayout.KeyTextColor.ToArgb, box.SelectionColor.ToArgb)
+        End Using
+    End Sub
+
 End Class
