@@ -91,6 +91,11 @@ Public Class RadFormWorkspace
                 Return
             End If
         Next
+        ' The views keep their layout (panel ratios, grid columns) in the settings as they close.
+        For Each page As TabPage In TabControlTests.TabPages
+            Dim doc = TryCast(page.Controls(0), TestDoc)
+            If doc IsNot Nothing Then doc.CloseViews()
+        Next
         If BlockSaveAppSettings Then Return
         Dim bounds = If(Me.WindowState = FormWindowState.Normal, Me.Bounds, Me.RestoreBounds)
         AppSettings.AppScreen = String.Join(",", bounds.Left, bounds.Top, bounds.Width, bounds.Height,
@@ -364,6 +369,9 @@ Public Class RadFormWorkspace
     ''' <summary>Raises the version of the current test by one after a randomization.</summary>
     Public Sub IncrementTestVersionAfterRandomization()
         If CurrentTest Is Nothing Then Return
+        ' The callers have already raised the design view's counter, and IncrementTestVersioning
+        ' raises it again with the test's own: it takes the test's first so that both end up equal.
+        CurrentTest.MyDesignView.CurrentTestVersion = CurrentTest.MyProperties.CurrentTestVersion
         CurrentTest.IncrementTestVersioning(1)
     End Sub
 
@@ -441,6 +449,7 @@ Public Class RadFormWorkspace
 
     Private Sub MenuSaveAsTemplate_Click(sender As Object, e As EventArgs) Handles MenuSaveAsTemplate.Click
         If CurrentTest IsNot Nothing Then CurrentTest.SaveAsTemplate()
+        UpdateSaveButtonState()
     End Sub
 
     Private Sub MenuClose_Click(sender As Object, e As EventArgs) Handles MenuClose.Click

@@ -498,11 +498,11 @@ Public Class UItemFillBlank
 
 
         'Replace the numbered blank with the selected text (which may include bold, underlining, etc
-        rtBox.Rtf = TextAnswer.SelectedRtf
+        MonoRichTextBox.SetRtf(rtBox, TextAnswer.SelectedRtf) ' Mono reads a final \par as one more line
         rtBox.Select(0, 1)
         Dim foreColor As System.Drawing.Color = rtBox.SelectionColor
 
-        rtBox.Rtf = Regex.Replace(rtBox.Rtf, "\[.*?\]", "")
+        MonoRichTextBox.SetRtf(rtBox, Regex.Replace(rtBox.Rtf, "\[.*?\]", ""))
 
 
         'remove the yellow marker ink
@@ -512,7 +512,7 @@ Public Class UItemFillBlank
             rtBox.SelectionBackColor = Color.White
         Next
 
-        rtBox.SelectAll()
+        rtBox.Select(0, rtBox.TextLength) ' not SelectAll, which on Mono selects nothing in a box without a handle
 
         wordText = rtBox.SelectedText
 
@@ -716,7 +716,7 @@ Public Class UItemFillBlank
             rb = New RichTextBox
 
             Try
-                rb.Rtf = rtf
+                MonoRichTextBox.SetRtf(rb, rtf) ' Mono reads a final \par as one more line
             Catch ex As ArgumentException
                 Return rtf
             End Try
@@ -725,7 +725,7 @@ Public Class UItemFillBlank
             'Need to do this because any words that were inside brackets will have tags with numbers inside them
             'It must be replaced with a character that will not have any text removed and will be interpreted as a word-character so pre-inserted spaces will not be removed later
 
-            rb.Rtf = Regex.Replace(rb.Rtf, "\[.*?\]", "[#]")
+            MonoRichTextBox.SetRtf(rb, Regex.Replace(rb.Rtf, "\[.*?\]", "[#]"))
             m_editNumbering = 0
 
             While (i < rb.TextLength - 1)
@@ -785,7 +785,7 @@ Public Class UItemFillBlank
 
             'If a word was deleted, get rid of the item here
             Try
-                myFindRtb.Rtf = TextQuestion.Rtf
+                MonoRichTextBox.SetRtf(myFindRtb, TextQuestion.Rtf) ' Mono reads a final \par as one more line
             Catch ex As ArgumentException
                 myFindRtb.Text = TextQuestion.Text
             End Try
@@ -808,15 +808,15 @@ Public Class UItemFillBlank
             'Need to do this because any words that were inside brackets will have tags with numbers inside them
             'It must be replaced with a character that will not have any text removed and will be 
             'interpreted as a word-character so pre-inserted spaces will not be removed later
-            myFindRtb.Rtf = ReorderNumbering(myFindRtb.Rtf)
+            MonoRichTextBox.SetRtf(myFindRtb, ReorderNumbering(myFindRtb.Rtf))
 
             m_blockTextChange = True
             TextQuestion.Rtf = myFindRtb.Rtf
             TextQuestion.SelectionStart = currentPosition
             m_blockTextChange = False
 
-            myFindRtb.Rtf = Regex.Replace(myFindRtb.Rtf, "\[.*?\]", "[#]")
-            myFindRtb.Rtf = Regex.Replace(myFindRtb.Rtf, "_", "")
+            MonoRichTextBox.SetRtf(myFindRtb, Regex.Replace(myFindRtb.Rtf, "\[.*?\]", "[#]"))
+            MonoRichTextBox.SetRtf(myFindRtb, Regex.Replace(myFindRtb.Rtf, "_", ""))
 
             For j As Integer = 0 To WordItems.Count - 1
 
@@ -826,13 +826,14 @@ Public Class UItemFillBlank
                     blankText = "[#]"
 
                     editNumber = (j + 1)
-                    myReplaceRtb.Rtf = WordItems(j).WordRtf
+                    MonoRichTextBox.SetRtf(myReplaceRtb, WordItems(j).WordRtf)
                     myReplaceRtb.SelectionStart = 0
                     myReplaceRtb.SelectedText = "[" & editNumber & "]"
-                    myReplaceRtb.SelectAll()
+                    myReplaceRtb.Select(0, myReplaceRtb.TextLength) ' not SelectAll, which on Mono selects nothing in a box without a handle
 
                     answerText = "[" & editNumber & "]" & WordItems(j).WordText
                     find = myFindRtb.Find(blankText, find, sf)
+                    If find <> -1 Then myFindRtb.Select(find, blankText.Length) ' Mono's Find does not select what it finds
 
                     If find <> -1 Then
 
@@ -840,9 +841,10 @@ Public Class UItemFillBlank
                             Continue For
                         End If
 
-                        myFindRtb.SelectedRtf = myReplaceRtb.SelectedRtf
+                        myFindRtb.SelectedRtf = MonoRichTextBox.SelectedRtf(myReplaceRtb) ' Mono's ends it with a \par
 
                         answerStart = myFindRtb.Find(answerText, find, sf)
+                        If answerStart <> -1 Then myFindRtb.Select(answerStart, answerText.Length)
 
                         If answerStart <> -1 Then
                             highlightedStart = answerStart

@@ -297,7 +297,7 @@ Public Class UQuestionItemRows
             Exit Sub
         End If
         Try
-            box.Rtf = rtf
+            MonoRichTextBox.SetRtf(box, rtf) ' through the base class Mono would read the final \par as one more line
         Catch ex As ArgumentException
             box.Text = text
         End Try

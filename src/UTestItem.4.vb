@@ -297,7 +297,7 @@ Partial Public Class UTestItem
             EditTextWindow.ShowDialog()
             myDialogResult = EditTextWindow.DialogResult
             If myDialogResult = Windows.Forms.DialogResult.OK Then
-                myTextBox.Rtf = EditTextWindow.AytRichTextBox1.Rtf
+                MonoRichTextBox.SetRtf(myTextBox, EditTextWindow.AytRichTextBox1.Rtf) ' through the base class Mono would read the final \par as one more line
                 EditRtfText = True
                 ' New words go to both the workspace dictionary and this panel's dictionary, so
                 ' both spell checkers stay in step.

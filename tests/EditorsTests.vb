@@ -195,4 +195,37 @@ Public Class EditorsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A row loaded from stored RTF reads back without an added line (Mono's box reads a final \par
+    ''' as one more line), so saving and opening a test again keeps its text.
+    ''' </summary>
+    <Fact>
+    Public Sub RowTextKeepsItsLinesThroughRoundTrips()
+        Dim list As ItemList = Prepared(New ItemList)
+        Using box As New RichTextBox With {.Text = "red"}
+            list.ListItems.Add(New ChoiceItem With {.TextString = "red", .TextRtf = box.Rtf})
+        End Using
+        For i As Integer = 1 To 2
+            Using editor As New UItemList
+                list = RoundTrip(list, editor, Sub()
+                                               End Sub)
+            End Using
+        Next
+        Assert.Equal("red", list.ListItems.Single.TextString)
+    End Sub
+
+    ''' <summary>Typing keeps the question as typed, and a picked word becomes a numbered blank.</summary>
+    <Fact>
+    Public Sub FillBlankTakesTypingAndPicksAWord()
+        Using editor As New UItemFillBlank
+            editor.SetValues(Prepared(New ItemFillBlank))
+            editor.PostLoad()
+            editor.TextQuestion.Text = "The cat sat."
+            editor.TextQuestion.Select(5, 0)
+            editor.GetType.GetMethod("RemoveWords", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, Nothing)
+            Assert.Equal("The [1]___ sat.", editor.TextQuestion.Text)
+            Assert.Equal("The [1]cat sat.", editor.TextAnswer.Text)
+        End Using
+    End Sub
+
 End Class

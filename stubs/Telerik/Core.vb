@@ -552,6 +552,12 @@ Namespace Telerik.WinControls
             End If
         End Sub
 
+        ''' <summary>A disabled control gets no mouse leave, so its tip goes when it is disabled.</summary>
+        Protected Overrides Sub OnEnabledChanged(e As EventArgs)
+            MyBase.OnEnabledChanged(e)
+            If Not Enabled AndAlso m_behavior IsNot Nothing Then m_behavior.HideScreenTip()
+        End Sub
+
         Protected Overrides Sub OnMouseLeave(e As EventArgs)
             MyBase.OnMouseLeave(e)
             If m_hoverItem IsNot Nothing Then m_hoverItem.RaiseMouseLeave()

@@ -494,8 +494,13 @@ Namespace Telerik.WinControls.UI
             m_tree.EndUpdate()
         End Sub
 
+        ''' <summary>Expands every node; the tree keeps its place and selection (Mono's scrolls to the last node).</summary>
         Public Sub ExpandAll()
+            Dim top = If(m_tree.TopNode, If(m_tree.Nodes.Count > 0, m_tree.Nodes(0), Nothing))
+            Dim selected = m_tree.SelectedNode
             m_tree.ExpandAll()
+            If top IsNot Nothing Then m_tree.TopNode = top
+            m_tree.SelectedNode = selected
         End Sub
 
         Public Sub CollapseAll()

@@ -39,9 +39,11 @@ Namespace Telerik.WinControls.UI
         Inherits PropertyGridItemBase
 
         Private ReadOnly m_gridItem As GridItem
+        Private ReadOnly m_grid As PropertyGrid
 
-        Friend Sub New(gridItem As GridItem)
+        Friend Sub New(gridItem As GridItem, Optional grid As PropertyGrid = Nothing)
             m_gridItem = gridItem
+            m_grid = grid
         End Sub
 
         Public Overrides ReadOnly Property Name As String
@@ -61,6 +63,10 @@ Namespace Telerik.WinControls.UI
                 Return m_gridItem.Expanded
             End Get
             Set(value As Boolean)
+                ' A collapsed group takes the selection of an item in it, as in the Windows grid
+                ' (Mono's leaves the item's editor showing).
+                If Not value AndAlso m_grid IsNot Nothing AndAlso m_grid.SelectedGridItem IsNot Nothing AndAlso
+                   m_grid.SelectedGridItem.Parent Is m_gridItem Then m_grid.SelectedGridItem = m_gridItem
                 m_gridItem.Expanded = value
             End Set
         End Property
@@ -638,7 +644,7 @@ Namespace Telerik.WinControls.UI
                 If root Is Nothing Then Return New List(Of PropertyGridGroupItem)()
                 Return root.GridItems.Cast(Of GridItem)().
                     Where(Function(g) g.GridItemType = GridItemType.Category).
-                    Select(Function(g) New PropertyGridGroupItem(g)).ToList()
+                    Select(Function(g) New PropertyGridGroupItem(g, m_grid)).ToList()
             End Get
         End Property
 
@@ -675,7 +681,7 @@ Namespace Telerik.WinControls.UI
             Get
                 Dim g = m_grid.SelectedGridItem
                 If g Is Nothing Then Return Nothing
-                If g.GridItemType = GridItemType.Category Then Return New PropertyGridGroupItem(g)
+                If g.GridItemType = GridItemType.Category Then Return New PropertyGridGroupItem(g, m_grid)
                 If g.PropertyDescriptor Is Nothing Then Return Nothing
                 Return New PropertyGridItem(g.PropertyDescriptor, PropertyGridItem.OwnerOf(g), g)
             End Get
@@ -686,6 +692,10 @@ Namespace Telerik.WinControls.UI
         End Sub
 
         Public Sub CollapseAllGridItems()
+            ' The group of a selected item takes the selection, as in the Windows grid (Mono's leaves
+            ' the item's editor showing over the collapsed groups).
+            Dim item = m_grid.SelectedGridItem
+            If item IsNot Nothing AndAlso item.Parent IsNot Nothing AndAlso item.Parent.GridItemType = GridItemType.Category Then m_grid.SelectedGridItem = item.Parent
             m_grid.CollapseAllGridItems()
         End Sub
 
@@ -704,9 +714,29 @@ Namespace Telerik.WinControls.UI
             m_grid.ResetSelectedProperty()
         End Sub
 
+        ''' <summary>
+        ''' Shows the values again; the groups stay as they were and the selected item stays selected
+        ''' (Mono's grid expands all and selects its first item).
+        ''' </summary>
         Public Overrides Sub Refresh()
+            Dim collapsed = Groups.Where(Function(g) Not g.Expanded).Select(Function(g) g.Label).ToList()
+            Dim path As New List(Of String)
+            Dim item = m_grid.SelectedGridItem
+            While item IsNot Nothing AndAlso item.Parent IsNot Nothing
+                path.Insert(0, item.Label)
+                item = item.Parent
+            End While
             MyBase.Refresh()
             m_grid.Refresh()
+            For Each group In Groups.Where(Function(g) collapsed.Contains(g.Label))
+                group.Expanded = False
+            Next
+            item = RootGridItem()
+            For Each label In path
+                If item Is Nothing Then Exit For
+                item = item.GridItems.Cast(Of GridItem)().FirstOrDefault(Function(g) g.Label = label)
+            Next
+            If item IsNot Nothing AndAlso path.Count > 0 AndAlso item IsNot m_grid.SelectedGridItem Then m_grid.SelectedGridItem = item
         End Sub
 
         ''' <summary>The editor the program chose for the selected property, if it is not the grid's own.</summary>

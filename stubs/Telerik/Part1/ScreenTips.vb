@@ -44,6 +44,7 @@ Namespace Telerik.WinControls
 
         Private ReadOnly m_timer As New Timer()
         Private m_tip As RadScreenTipElement
+        Private m_owner As Control
 
         Public Sub New()
             FormBorderStyle = FormBorderStyle.None
@@ -64,6 +65,7 @@ Namespace Telerik.WinControls
             Dim ownerForm = owner.FindForm()
             If ownerForm IsNot Nothing AndAlso ownerForm IsNot Me.Owner Then Me.Owner = ownerForm
             m_tip = tip
+            m_owner = owner
             m_timer.Stop()
             m_timer.Interval = Math.Max(1, delay)
             m_timer.Start()
@@ -103,13 +105,19 @@ Namespace Telerik.WinControls
 
         Private Sub Timer_Tick(sender As Object, e As EventArgs)
             m_timer.Stop()
-            If m_tip Is Nothing Then Return
+            If m_tip Is Nothing OrElse Not m_owner.Enabled Then Return
             Dim captionRect, textRect As Rectangle
             Using g = CreateGraphics()
                 ClientSize = LayoutTip(g, captionRect, textRect)
             End Using
             Location = Cursor.Position + New Size(0, 20)
+            ' Mono takes the focus from the owner's form to a form it shows; a tip must leave it.
+            Dim focused As Control = m_owner.FindForm()
+            While TypeOf focused Is ContainerControl AndAlso DirectCast(focused, ContainerControl).ActiveControl IsNot Nothing
+                focused = DirectCast(focused, ContainerControl).ActiveControl
+            End While
             Show()
+            If focused IsNot Nothing AndAlso Not focused.Focused Then focused.Focus()
             Invalidate()
         End Sub
 

@@ -270,7 +270,7 @@ Namespace Telerik.WinControls.UI
                 Case SplitPanelSizeMode.Absolute
                     Return False
                 Case SplitPanelSizeMode.Relative
-                    Return If(SideBySide, info.RelativeRatio.Width, info.RelativeRatio.Height) <= 0
+                    Return False
                 Case Else
                     Return True
             End Select
@@ -290,7 +290,7 @@ Namespace Telerik.WinControls.UI
             For i = 0 To shown.Count - 1
                 Dim info = shown(i).SizeInfo
                 If flexible(i) Then Continue For
-                If info.SizeMode = SplitPanelSizeMode.Relative Then
+                If info.SizeMode = SplitPanelSizeMode.Relative AndAlso If(SideBySide, info.RelativeRatio.Width, info.RelativeRatio.Height) > 0 Then
                     sizes(i) = CInt(total * If(SideBySide, info.RelativeRatio.Width, info.RelativeRatio.Height))
                 Else
                     sizes(i) = Length(info.AbsoluteSize)
@@ -298,10 +298,14 @@ Namespace Telerik.WinControls.UI
             Next
             Dim flexCount = flexible.Count(Function(f) f)
             Dim rest = total - sizes.Sum()
+            ' Without a flexible panel the document container takes what is left.
+            Dim main = shown.FindIndex(Function(p) TypeOf p Is DocumentContainer)
             If flexCount > 0 Then
                 For i = 0 To shown.Count - 1
                     If flexible(i) Then sizes(i) = Math.Max(0, rest \ flexCount)
                 Next
+            ElseIf main >= 0 Then
+                sizes(main) = Math.Max(0, sizes(main) + rest)
             ElseIf sizes.Sum() > 0 Then
                 Dim sum = sizes.Sum()
                 For i = 0 To shown.Count - 1
@@ -313,9 +317,12 @@ Namespace Telerik.WinControls.UI
                 sizes(i) = Math.Max(sizes(i), Length(info.MinimumSize))
                 If Length(info.MaximumSize) > 0 Then sizes(i) = Math.Min(sizes(i), Length(info.MaximumSize))
             Next
-            ' What the limits left over goes to the first flexible panel, or else the last one.
-            Dim taker = Array.IndexOf(flexible, True)
-            If taker < 0 Then taker = shown.Count - 1
+            ' What the limits left over goes to the first flexible panel or the document container
+            ' that has no largest size, or else the last one.
+            Dim taker = shown.Count - 1
+            For i = shown.Count - 1 To 0 Step -1
+                If Length(shown(i).SizeInfo.MaximumSize) = 0 AndAlso (flexible(i) OrElse i = main) Then taker = i
+            Next
             sizes(taker) = Math.Max(0, sizes(taker) + total - sizes.Sum())
             Dim pos = If(SideBySide, area.Left, area.Top)
             For i = 0 To shown.Count - 1
@@ -359,7 +366,7 @@ Namespace Telerik.WinControls.UI
             ' then the panel after it shrinks.
             Dim before = shown(index)
             Dim after = shown(index + 1)
-            If IsFlexible(before) AndAlso Not IsFlexible(after) Then
+            If (IsFlexible(before) OrElse TypeOf before Is DocumentContainer) AndAlso Not IsFlexible(after) Then
                 m_dragPanel = after
                 m_dragSign = -1
             Else
