@@ -944,7 +944,7 @@ Public Class Document
             ' In metric regions, the margins are converted before the dialog is shown. Cancel
             ' converts them back with the units reversed, while OK keeps them as the dialog
             ' returned them.
-            If RegionInfo.CurrentRegion.IsMetric Then
+            If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then ' Mono's dialog converts the margins itself
                 'Convert hundredths to thousands
                 objDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert(objDialog.PageSettings.Margins, Printing.PrinterUnit.ThousandthsOfAnInch, Printing.PrinterUnit.HundredthsOfAMillimeter)
             End If
@@ -954,7 +954,7 @@ Public Class Document
                     dgResult = DialogResult.OK
                     Return DialogResult.OK
                 Else
-                    If RegionInfo.CurrentRegion.IsMetric Then
+                    If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                         'conver thousands back to hundredths
                         objDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert(objDialog.PageSettings.Margins, Printing.PrinterUnit.HundredthsOfAMillimeter, Printing.PrinterUnit.ThousandthsOfAnInch)
                     End If

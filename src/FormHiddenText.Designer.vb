@@ -23,7 +23,7 @@ Partial Class FormHiddenText
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.LabelInfo = New Telerik.WinControls.UI.RadLabel()
-        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
+        Me.RichTextBox1 = New Keyoti.RapidSpell.AYTRichTextBox()
         Me.ButtonOk = New ZallaLor.RalleFen.MyRadButton()
         Me.ButtonCancel = New ZallaLor.RalleFen.MyRadButton()
         CType(Me.LabelInfo, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -93,7 +93,7 @@ Partial Class FormHiddenText
     End Sub
 
     Friend WithEvents LabelInfo As Telerik.WinControls.UI.RadLabel
-    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents RichTextBox1 As Keyoti.RapidSpell.AYTRichTextBox
     Friend WithEvents ButtonOk As ZallaLor.RalleFen.MyRadButton
     Friend WithEvents ButtonCancel As ZallaLor.RalleFen.MyRadButton
 End Class

@@ -85,13 +85,13 @@ Partial Class FormImportWizard
         '
         Me.LabelLayout.Location = New System.Drawing.Point(12, 108)
         Me.LabelLayout.Name = "LabelLayout"
-        Me.LabelLayout.Size = New System.Drawing.Size(420, 48)
+        Me.LabelLayout.Size = New System.Drawing.Size(420, 64)
         Me.LabelLayout.TabIndex = 6
         Me.LabelLayout.Text = "One question a line: the question, its choices, then the letter of the correct choice." & ControlChars.NewLine & "Example: Which planet has the moon Ganymede?,Saturn,Jupiter,Neptune,B"
         '
         'ButtonOk
         '
-        Me.ButtonOk.Location = New System.Drawing.Point(226, 166)
+        Me.ButtonOk.Location = New System.Drawing.Point(226, 182)
         Me.ButtonOk.Name = "ButtonOk"
         Me.ButtonOk.Size = New System.Drawing.Size(100, 25)
         Me.ButtonOk.TabIndex = 7
@@ -100,7 +100,7 @@ Partial Class FormImportWizard
         'ButtonCancel
         '
         Me.ButtonCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.ButtonCancel.Location = New System.Drawing.Point(332, 166)
+        Me.ButtonCancel.Location = New System.Drawing.Point(332, 182)
         Me.ButtonCancel.Name = "ButtonCancel"
         Me.ButtonCancel.Size = New System.Drawing.Size(100, 25)
         Me.ButtonCancel.TabIndex = 8
@@ -112,7 +112,7 @@ Partial Class FormImportWizard
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.CancelButton = Me.ButtonCancel
-        Me.ClientSize = New System.Drawing.Size(444, 203)
+        Me.ClientSize = New System.Drawing.Size(444, 219)
         Me.Controls.Add(Me.LabelFile)
         Me.Controls.Add(Me.TextBoxFile)
         Me.Controls.Add(Me.ButtonBrowse)

@@ -141,6 +141,12 @@ Public Class FormPrintDialog
     ''' at page 2, odd pages at page 1, both go on to the last page), and keeps the choices.
     ''' </summary>
     Private Sub ButtonOk_Click(sender As Object, e As EventArgs) Handles ButtonOk.Click
+        ' A number typed into a box counts, as when the Windows box's Value is read: Mono's box
+        ' leaves it out of Value until the box validates its text, which this click does not do.
+        For Each box As NumericUpDown In m_copies.Concat(m_keyCopies).Concat(m_fromPages).Concat(m_toPages)
+            Dim typed As Decimal
+            If box IsNot Nothing AndAlso Decimal.TryParse(box.Text, typed) Then box.Value = Math.Min(Math.Max(typed, box.Minimum), box.Maximum)
+        Next
         For part As Integer = 0 To 2
             Dim printer As PrinterSettings = m_printerSettings(part)
             Dim fromPage As Integer = CInt(Math.Min(m_fromPages(part).Value, m_toPages(part).Value))

@@ -78,8 +78,9 @@ Partial Public Class FormTextEditor
     End Sub
 
     Private Sub AddFontList()
-        For Each family As FontFamily In FontFamily.Families
-            CommandBarDropDownListFonts.Items.Add(family.Name)
+        ' Mono lists a family once for each of its font files, and unsorted.
+        For Each name As String In FontFamily.Families.Select(Function(f) f.Name).Distinct().OrderBy(Function(n) n)
+            CommandBarDropDownListFonts.Items.Add(name)
         Next
     End Sub
 
@@ -645,7 +646,7 @@ Partial Public Class FormTextEditor
     ''' the end is reached.
     ''' </summary>
     Private Sub FindNext(findWhat As String, options As RichTextBoxFinds)
-        Dim box As RichTextBox = AytRichTextBox1
+        Dim box As MyAytRichTextBox = AytRichTextBox1 ' its Find takes whole words as the Windows box does
         Dim start As Integer = box.SelectionStart + box.SelectionLength
         Dim found As Integer = If(start < box.TextLength, box.Find(findWhat, start, options), -1)
         If found < 0 AndAlso start > 0 Then found = box.Find(findWhat, 0, options)
@@ -673,7 +674,7 @@ Partial Public Class FormTextEditor
     End Sub
 
     Private Sub m_findReplace_OnReplaceAll(sender As Object, e As ReplaceAllEventArgs) Handles m_findReplace.OnReplaceAll
-        Dim box As RichTextBox = AytRichTextBox1
+        Dim box As MyAytRichTextBox = AytRichTextBox1
         Dim replacements As Integer = 0
         Dim position As Integer = box.Find(e.FindWhat, 0, e.SearchOptions)
         While position >= 0

@@ -45,7 +45,7 @@ Public Class ItemList
             ' two filled give two list items.
             If tmpString.Trim <> String.Empty Then
                 objListItem = New ChoiceItem
-                objListItem.TextRtf = CType(objUItemList.ArrayItemsTextBox(i), System.Windows.Forms.RichTextBox).Rtf
+                objListItem.TextRtf = objUItemList.ArrayItemsTextBox(i).Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
                 objListItem.TextString = CType(objUItemList.ArrayItemsTextBox(i), Keyoti.RapidSpell.AYTRichTextBox).Text
                 objListItem.TextRtl = RichTextUtilities.RtlToBoolean(CType(objUItemList.ArrayItemsTextBox(i), System.Windows.Forms.Control).RightToLeft)
                 ListItems.Add(objListItem)

@@ -37,7 +37,7 @@ Public Class ItemLongAnswer
             Return
         End Try
 
-        TextRtf2 = CType(objUItemLongAnswer.TextAnswer, System.Windows.Forms.RichTextBox).Rtf
+        TextRtf2 = objUItemLongAnswer.TextAnswer.Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
         TextString2 = CType(objUItemLongAnswer.TextAnswer, Keyoti.RapidSpell.AYTRichTextBox).Text
 
         ' The images are cloned from the editor so this item does not share image objects with the

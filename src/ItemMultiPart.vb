@@ -53,10 +53,10 @@ Public Class ItemMultiPart
             objMultiPartItem = New MultiPartItem
             ' Rtf keeps the formatting. The plain Text stored next to it is what search and
             ' spelling read, so both must come from the same box.
-            objMultiPartItem.TextQuestionRtf = CType(objUItemMultiPart.ArrayQuestionTextBox(i), RichTextBox).Rtf
+            objMultiPartItem.TextQuestionRtf = objUItemMultiPart.ArrayQuestionTextBox(i).Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
             objMultiPartItem.TextQuestionString = CType(objUItemMultiPart.ArrayQuestionTextBox(i), AYTRichTextBox).Text
             objMultiPartItem.TextQuestionRtl = RichTextUtilities.RtlToBoolean(CType(objUItemMultiPart.ArrayQuestionTextBox.Item(i), Control).RightToLeft)
-            objMultiPartItem.TextAnswerRtf = CType(objUItemMultiPart.ArrayAnswerTextBox(i), RichTextBox).Rtf
+            objMultiPartItem.TextAnswerRtf = objUItemMultiPart.ArrayAnswerTextBox(i).Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
             objMultiPartItem.TextAnswerString = CType(objUItemMultiPart.ArrayAnswerTextBox(i), AYTRichTextBox).Text
             objMultiPartItem.TextAnswerRtl = RichTextUtilities.RtlToBoolean(CType(objUItemMultiPart.ArrayAnswerTextBox.Item(i), Control).RightToLeft)
             objMultiPartItem.KeepTogether = objUItemMultiPart.ArrayCheckBoxKeepTogether(i).Checked

@@ -75,7 +75,7 @@ Public Class ItemMultipleChoice
             If ItemHasText(myItem, i) OrElse ItemHasImage(myItem, i) Then
                 Dim myChoiceItem As New ChoiceItem
                 myChoiceItem.TextString = CType(myItem.ArrayItemsTextBox(i), AYTRichTextBox).Text
-                myChoiceItem.TextRtf = CType(myItem.ArrayItemsTextBox(i), RichTextBox).Rtf
+                myChoiceItem.TextRtf = myItem.ArrayItemsTextBox(i).Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
                 myChoiceItem.TextRtl = RichTextUtilities.RtlToBoolean(CType(myItem.ArrayItemsTextBox(i), Control).RightToLeft)
                 myChoiceItem.SelectedKey = myItem.ArrayButtonAnswer(i).IsChecked
                 ' CInt of a Boolean gives -1 for True and 0 for False, so Active is -1 or 0 here.

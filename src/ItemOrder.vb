@@ -66,7 +66,7 @@ Public Class ItemOrder
             If ItemHasText(myItem, i) OrElse ItemHasImage(myItem, i) Then
                 Dim myListItem As New ChoiceItem
                 myListItem.TextString = CType(myItem.ArrayItemsTextBox(i), AYTRichTextBox).Text
-                myListItem.TextRtf = CType(myItem.ArrayItemsTextBox(i), RichTextBox).Rtf
+                myListItem.TextRtf = myItem.ArrayItemsTextBox(i).Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
                 myListItem.TextRtl = RichTextUtilities.RtlToBoolean(CType(myItem.ArrayItemsTextBox(i), Control).RightToLeft)
                 If ItemHasImage(myItem, i) Then
                     myListItem.Image = ImageUtilities.GetClonedImage(myItem.ItemImages(i).Image)

@@ -80,6 +80,41 @@ Friend Module MonoRichTextBox
         Return Regex.Replace(box.SelectedRtf, "\\par\s*\}\s*$", "}")
     End Function
 
+    ''' <summary>
+    ''' On Mono, the RTF its writer gave for the text, with the text's characters written as the
+    ''' Windows box writes them. Mono writes a character above 127 as \' and its code in hex
+    ''' however long the code is, doubles that backslash when the same run holds a \, { or }, and
+    ''' leaves a } or { unescaped once earlier escapes have made the run longer. The text says which
+    ''' characters those are; after the header each is written as \'hh or \uN?, and braces are
+    ''' escaped (Mono writes no groups of its own there).
+    ''' </summary>
+    Friend Function WithTextEscaped(rtf As String, text As String) As String
+        Dim start As Integer = rtf.IndexOf("Mono RichTextBox;}", StringComparison.Ordinal)
+        If Not IsMono OrElse start < 0 Then Return rtf
+        start += "Mono RichTextBox;}".Length
+        Dim wide As List(Of Char) = text.Where(Function(c) AscW(c) > 127).ToList()
+        Dim last As Integer = rtf.LastIndexOf("}"c)
+        Dim result As New System.Text.StringBuilder(rtf.Substring(0, start))
+        Dim i As Integer = start, k As Integer = 0
+        While i < last
+            Dim quote As Integer = If(rtf(i) <> "\"c, -1, If(rtf(i + 1) = "'"c, i + 1, If(rtf(i + 1) = "\"c AndAlso rtf(i + 2) = "'"c, i + 2, -1)))
+            Dim code As Integer = If(k < wide.Count, AscW(wide(k)), 0)
+            If quote > 0 AndAlso k < wide.Count AndAlso String.CompareOrdinal(rtf, quote + 1, Hex(code), 0, Hex(code).Length) = 0 Then
+                result.Append(If(code < 256, "\'" & code.ToString("x2"), "\u" & If(code > 32767, code - 65536, code) & "?"))
+                i = quote + 1 + Hex(code).Length
+                k += 1
+            ElseIf rtf(i) = "\"c Then
+                result.Append(rtf, i, 2)
+                i += 2
+            Else
+                If rtf(i) = "{"c OrElse rtf(i) = "}"c Then result.Append("\"c)
+                result.Append(rtf(i))
+                i += 1
+            End If
+        End While
+        Return result.Append(rtf.Substring(last)).ToString()
+    End Function
+
     Private Function WithFinalPar(rtf As String) As String
         If Regex.IsMatch(rtf, "\\par\s*\}\s*$") Then Return rtf
         Return Regex.Replace(rtf, "\}\s*$", "\par}")

@@ -166,6 +166,9 @@ Public Class RadFormWorkspace
             UpdateRecentMenu()
             Return Nothing
         End If
+        ' The design view and the views take the version the test was saved with.
+        doc.MyDesignView.CurrentTestVersion = doc.MyProperties.CurrentTestVersion
+        doc.IncrementTestVersioning(0)
         AddTest(doc)
         UpdateRecentMenu()
         Return doc

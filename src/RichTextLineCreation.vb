@@ -241,7 +241,7 @@ Public Module RichTextLineCreation
 
                 myRichTextLine.Alignment = m_myRichTextBox.SelectionAlignment
 
-                myRichTextLine.Rtf = m_myRichTextBox.SelectedRtf
+                myRichTextLine.Rtf = MonoRichTextBox.WithTextEscaped(m_myRichTextBox.SelectedRtf, m_myRichTextBox.SelectedText) ' Mono writes some characters wrongly
                 myRichTextLine.Text = m_myRichTextBox.SelectedText
                 lineHeight = textLine.LineHeight
                 myRichTextLine.TextHeight = lineHeight

@@ -35,7 +35,7 @@ Public Class TestQuestionItem1
             ' For an editor of another type, only the base update applies.
             Exit Sub
         End Try
-        Me.TextRtf1 = CType(objUItemQuestion1.TextQuestion, RichTextBox).Rtf
+        Me.TextRtf1 = objUItemQuestion1.TextQuestion.Rtf ' the box's own Rtf: Mono's RichTextBox writes braces and characters above 255 wrongly
         Me.TextString1 = CType(objUItemQuestion1.TextQuestion, AYTRichTextBox).Text
 
         ' Both images are set or cleared together, so the picture and its original never get out

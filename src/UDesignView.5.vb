@@ -285,7 +285,7 @@ Partial Public Class UDesignView
                 ShowItem(True)
                 ' The version number goes up only when the dialog was accepted with randomizing
                 ' on.
-                If form.IsRandomized Then CurrentTestVersion += 1
+                If form.IsRandomized Then CurrentTestVersion += 1 : RadFormWorkspace.IncrementTestVersionAfterRandomization() ' the test's own counter, which is saved, too
                 UpdateInfo()
                 '#1626 Repaint control
                 ToggleRedrawSwitches()

@@ -142,6 +142,18 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub TypedCopiesCount()
+        Dim test As TestDoc = NewTest(3)
+        Dim keeper As PageKeeper = Print(test, Sub(dialog)
+                                                   dialog.RadDropDownListDocumentPages.SelectedIndex = 0
+                                                   dialog.NumericUpDownDocumentCopies.Text = "2"
+                                                   dialog.NumericUpDownAnswerSheetCopies.Value = 0
+                                                   dialog.NumericUpDownSolutionCopies.Value = 0
+                                               End Sub)
+        Assert.Equal({"2x" & test.MyDocumentView.MyDocument.Pages.Count}, keeper.Printed("Document"))
+    End Sub
+
+    <Fact>
     Public Sub ThreeRandomizedJobsPrintTheQuestionsInThreeOrders()
         Workspace.AppSettings.MyRandomizeSettings.RandomizeSelection = 0
         Workspace.AppSettings.MyRandomizeSettings.RandomizeQuestionPosition = True

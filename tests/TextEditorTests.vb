@@ -92,4 +92,16 @@ Public Class TextEditorTests
         Assert.StartsWith("x ± 1", box.Text)
     End Sub
 
+    <Fact>
+    Public Sub SymbolsAndHiddenTextSurviveTheRtf()
+        ' Mono's RichTextBox writes characters above 255, and braces after them, wrongly.
+        Const text As String = "Is {{pi}} π → café?"
+        Using box As New MyAytRichTextBox With {.Text = text}, copy As New RichTextBox
+            copy.Rtf = box.Rtf
+            Assert.StartsWith(text, copy.Text)
+            copy.Rtf = MonoRichTextBox.WithTextEscaped(DirectCast(box, RichTextBox).Rtf, box.Text)
+            Assert.StartsWith(text, copy.Text)
+        End Using
+    End Sub
+
 End Class

@@ -87,6 +87,25 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceChangesTheTextFindNextSelected()
+        Dim view As UDesignView = DesignView(Title("a cat here"), Title("no match"))
+        Run(view, "FindNext", "cat", 3, RichTextBoxFinds.None)
+        Run(view, "Replace", "dog")
+        Assert.Equal("a dog here", view.CurrentUTestItem.GetAllTextBoxes()(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub RandomizingRaisesBothVersionCountersOnce()
+        Workspace.NewTest()
+        Dim test As TestDoc = Workspace.CurrentTest
+        ' PerformRandomization raises the design view's counter, then asks the main window.
+        test.MyDesignView.CurrentTestVersion += 1
+        Workspace.IncrementTestVersionAfterRandomization()
+        Assert.Equal(2, test.MyDesignView.CurrentTestVersion)
+        Assert.Equal(2, test.MyProperties.CurrentTestVersion)
+    End Sub
+
+    <Fact>
     Public Sub SpellingChangeAllReachesEveryItem()
         Dim view As UDesignView = DesignView(Title("Teh start"), Title("middle"), Title("Teh end, Teh"))
         Dim checker As Keyoti.RapidSpell.RapidSpellChecker = Workspace.MySpellChecker.RapidSpellChecker

@@ -19,7 +19,7 @@ Namespace Keyoti.RapidSpell
         ''' </summary>
         Public Shadows Property Rtf As String
             Get
-                Dim value As String = MyBase.Rtf
+                Dim value As String = WithTextEscaped(MyBase.Rtf, Text)
                 If System.Text.RegularExpressions.Regex.Matches(value, "(?<!\\)\\par\b").Count > Text.Split(ChrW(10)).Length - 1 Then Return value
                 Return System.Text.RegularExpressions.Regex.Replace(value, "\}\s*$", "\par}")
             End Get
@@ -41,13 +41,64 @@ Namespace Keyoti.RapidSpell
         ''' </summary>
         Public Shadows Property SelectedRtf As String
             Get
-                If SelectedText.EndsWith(vbLf) Then Return MyBase.SelectedRtf
-                Return WithoutFinalPar(MyBase.SelectedRtf)
+                Dim value As String = WithTextEscaped(MyBase.SelectedRtf, SelectedText)
+                If SelectedText.EndsWith(vbLf) Then Return value
+                Return WithoutFinalPar(value)
             End Get
             Set(value As String)
                 MyBase.SelectedRtf = WithoutFinalPar(value)
             End Set
         End Property
+
+        ''' <summary>
+        ''' Finds the text from start on and selects it, as the Windows control does (Mono's
+        ''' RichTextBox does not select it, and with WholeWord it misses a word before punctuation
+        ''' and finds nothing when MatchCase is set too, so whole words are checked here).
+        ''' </summary>
+        Public Shadows Function Find(str As String, start As Integer, options As RichTextBoxFinds) As Integer
+            Dim found As Integer = MyBase.Find(str, start, options And Not RichTextBoxFinds.WholeWord)
+            While found >= 0 AndAlso options.HasFlag(RichTextBoxFinds.WholeWord) AndAlso
+                  ((found > 0 AndAlso Char.IsLetterOrDigit(Text(found - 1))) OrElse
+                   (found + str.Length < TextLength AndAlso Char.IsLetterOrDigit(Text(found + str.Length))))
+                found = If(found + 1 < TextLength, MyBase.Find(str, found + 1, options And Not RichTextBoxFinds.WholeWord), -1)
+            End While
+            If found >= 0 AndAlso Not options.HasFlag(RichTextBoxFinds.NoHighlight) Then [Select](found, str.Length)
+            Return found
+        End Function
+
+        ''' <summary>
+        ''' Mono's RTF writer writes a character above 127 as \' and its code in hex however long
+        ''' the code is, doubles that backslash when the same run holds a \, { or }, and leaves a
+        ''' } or { unescaped once earlier escapes have made the run longer. The text says which
+        ''' characters those are, so after the header each is written as RTF readers read it: \'hh
+        ''' or \uN?, and braces escaped (the text has no groups of its own).
+        ''' </summary>
+        Private Shared Function WithTextEscaped(rtf As String, text As String) As String
+            Dim start As Integer = rtf.IndexOf("Mono RichTextBox;}", StringComparison.Ordinal)
+            If start < 0 Then Return rtf
+            start += "Mono RichTextBox;}".Length
+            Dim wide As List(Of Char) = text.Where(Function(c) AscW(c) > 127).ToList()
+            Dim last As Integer = rtf.LastIndexOf("}"c)
+            Dim result As New System.Text.StringBuilder(rtf.Substring(0, start))
+            Dim i As Integer = start, k As Integer = 0
+            While i < last
+                Dim quote As Integer = If(rtf(i) <> "\"c, -1, If(rtf(i + 1) = "'"c, i + 1, If(rtf(i + 1) = "\"c AndAlso rtf(i + 2) = "'"c, i + 2, -1)))
+                Dim code As Integer = If(k < wide.Count, AscW(wide(k)), 0)
+                If quote > 0 AndAlso k < wide.Count AndAlso String.CompareOrdinal(rtf, quote + 1, Hex(code), 0, Hex(code).Length) = 0 Then
+                    result.Append(If(code < 256, "\'" & code.ToString("x2"), "\u" & If(code > 32767, code - 65536, code) & "?"))
+                    i = quote + 1 + Hex(code).Length
+                    k += 1
+                ElseIf rtf(i) = "\"c Then
+                    result.Append(rtf, i, 2)
+                    i += 2
+                Else
+                    If rtf(i) = "{"c OrElse rtf(i) = "}"c Then result.Append("\"c)
+                    result.Append(rtf(i))
+                    i += 1
+                End If
+            End While
+            Return result.Append(rtf.Substring(last)).ToString()
+        End Function
 
         Private Shared Function WithFinalPar(rtf As String) As String
             If rtf Is Nothing OrElse System.Text.RegularExpressions.Regex.IsMatch(rtf, "\\par\s*\}\s*$") Then Return rtf

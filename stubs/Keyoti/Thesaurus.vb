@@ -108,7 +108,9 @@ Namespace Keyoti.Thesaurus.Windows
 
         Private Function FindWord(box As TextBoxBase, ByRef word As String, ByRef start As Integer) As Boolean
             If box.SelectionLength > 0 Then
+                ' Mono's box takes the punctuation after a word into a double-click's selection.
                 word = box.SelectedText.Trim()
+                word = word.Trim(word.Where(Function(c) Not Char.IsLetterOrDigit(c)).ToArray())
                 start = box.SelectionStart + box.SelectedText.IndexOf(word, StringComparison.Ordinal)
             Else
                 Dim found = GetWord(box.SelectionStart, box.Text)
