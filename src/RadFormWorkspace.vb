@@ -147,6 +147,8 @@ Public Class RadFormWorkspace
         Dim version = FileUtilities.GetDocumentVersion(filePath)
         Dim doc As New TestDoc(Path.GetFileName(filePath), Path.GetFileNameWithoutExtension(filePath), filePath)
         Dim opened As Boolean
+        ' The readers take the version of the file being read; it is the current one again after.
+        Dim currentVersion As Integer = MyGlobalVariables.DocumentVersion
         MyGlobalVariables.DocumentVersion = version
         Try
             Using New Hourglass
@@ -158,6 +160,8 @@ Public Class RadFormWorkspace
             End Using
         Catch ex As Xml.XmlException
             opened = False
+        Finally
+            MyGlobalVariables.DocumentVersion = currentVersion
         End Try
         If Not opened Then
             doc.Dispose()
