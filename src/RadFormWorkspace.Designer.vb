@@ -21,14 +21,14 @@ Partial Class RadFormWorkspace
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.MenuFile = New System.Windows.Forms.ToolStripMenuItem("&File")
-        Me.MenuNew = New System.Windows.Forms.ToolStripMenuItem("&New", Nothing, Nothing, Keys.Control Or Keys.N)
-        Me.MenuOpen = New System.Windows.Forms.ToolStripMenuItem("&Open...", Nothing, Nothing, Keys.Control Or Keys.O)
+        Me.MenuNew = New System.Windows.Forms.ToolStripMenuItem("&New") With {.ShortcutKeys = Keys.Control Or Keys.N}
+        Me.MenuOpen = New System.Windows.Forms.ToolStripMenuItem("&Open...") With {.ShortcutKeys = Keys.Control Or Keys.O}
         Me.MenuRecent = New System.Windows.Forms.ToolStripMenuItem("&Recent Tests")
-        Me.MenuSave = New System.Windows.Forms.ToolStripMenuItem("&Save", Nothing, Nothing, Keys.Control Or Keys.S)
+        Me.MenuSave = New System.Windows.Forms.ToolStripMenuItem("&Save") With {.ShortcutKeys = Keys.Control Or Keys.S}
         Me.MenuSaveAs = New System.Windows.Forms.ToolStripMenuItem("Save &As...")
         Me.MenuSaveAsTemplate = New System.Windows.Forms.ToolStripMenuItem("Save as &Template...")
-        Me.MenuClose = New System.Windows.Forms.ToolStripMenuItem("&Close", Nothing, Nothing, Keys.Control Or Keys.W)
-        Me.MenuPrint = New System.Windows.Forms.ToolStripMenuItem("&Print...", Nothing, Nothing, Keys.Control Or Keys.P)
+        Me.MenuClose = New System.Windows.Forms.ToolStripMenuItem("&Close") With {.ShortcutKeys = Keys.Control Or Keys.W}
+        Me.MenuPrint = New System.Windows.Forms.ToolStripMenuItem("&Print...") With {.ShortcutKeys = Keys.Control Or Keys.P}
         Me.MenuPageSetup = New System.Windows.Forms.ToolStripMenuItem("Page Set&up...")
         Me.MenuCheckPrinter = New System.Windows.Forms.ToolStripMenuItem("Printer &Details...")
         Me.MenuOptions = New System.Windows.Forms.ToolStripMenuItem("Op&tions...")
@@ -43,15 +43,15 @@ Partial Class RadFormWorkspace
         Me.MenuMoveUp = New System.Windows.Forms.ToolStripMenuItem("Move Item U&p")
         Me.MenuMoveDown = New System.Windows.Forms.ToolStripMenuItem("Move Item Do&wn")
         Me.MenuView = New System.Windows.Forms.ToolStripMenuItem("&View")
-        Me.MenuDesignView = New System.Windows.Forms.ToolStripMenuItem("&Design View", Nothing, Nothing, Keys.F5)
-        Me.MenuDocumentView = New System.Windows.Forms.ToolStripMenuItem("D&ocument View", Nothing, Nothing, Keys.F6)
-        Me.MenuAnswerSheetView = New System.Windows.Forms.ToolStripMenuItem("&Answer Sheet View", Nothing, Nothing, Keys.F7)
-        Me.MenuSolutionView = New System.Windows.Forms.ToolStripMenuItem("&Solution View", Nothing, Nothing, Keys.F8)
+        Me.MenuDesignView = New System.Windows.Forms.ToolStripMenuItem("&Design View") With {.ShortcutKeys = Keys.F5}
+        Me.MenuDocumentView = New System.Windows.Forms.ToolStripMenuItem("D&ocument View") With {.ShortcutKeys = Keys.F6}
+        Me.MenuAnswerSheetView = New System.Windows.Forms.ToolStripMenuItem("&Answer Sheet View") With {.ShortcutKeys = Keys.F7}
+        Me.MenuSolutionView = New System.Windows.Forms.ToolStripMenuItem("&Solution View") With {.ShortcutKeys = Keys.F8}
         Me.MenuTools = New System.Windows.Forms.ToolStripMenuItem("&Tools")
         Me.MenuDesignEdit = New System.Windows.Forms.ToolStripMenuItem("Design &Editor...")
         Me.MenuRandomize = New System.Windows.Forms.ToolStripMenuItem("&Randomize...")
-        Me.MenuSearch = New System.Windows.Forms.ToolStripMenuItem("&Find and Replace...", Nothing, Nothing, Keys.Control Or Keys.H)
-        Me.MenuSpellcheck = New System.Windows.Forms.ToolStripMenuItem("&Spelling...", Nothing, Nothing, Keys.F7 Or Keys.Shift)
+        Me.MenuSearch = New System.Windows.Forms.ToolStripMenuItem("&Find and Replace...") With {.ShortcutKeys = Keys.Control Or Keys.H}
+        Me.MenuSpellcheck = New System.Windows.Forms.ToolStripMenuItem("&Spelling...") With {.ShortcutKeys = Keys.F7 Or Keys.Shift}
         Me.MenuChangeFont = New System.Windows.Forms.ToolStripMenuItem("Test &Fonts...")
         Me.MenuReorder = New System.Windows.Forms.ToolStripMenuItem("Reorder &Choices...")
         Me.MenuReport = New System.Windows.Forms.ToolStripMenuItem("Re&port...")
@@ -59,7 +59,7 @@ Partial Class RadFormWorkspace
         Me.MenuImport = New System.Windows.Forms.ToolStripMenuItem("&Import...")
         Me.MenuExport = New System.Windows.Forms.ToolStripMenuItem("E&xport...")
         Me.MenuHelp = New System.Windows.Forms.ToolStripMenuItem("&Help")
-        Me.MenuHelpContents = New System.Windows.Forms.ToolStripMenuItem("&Contents", Nothing, Nothing, Keys.F1)
+        Me.MenuHelpContents = New System.Windows.Forms.ToolStripMenuItem("&Contents") With {.ShortcutKeys = Keys.F1}
         Me.TabControlTests = New System.Windows.Forms.TabControl()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.StatusLabelInfo = New System.Windows.Forms.ToolStripStatusLabel()

@@ -173,6 +173,8 @@ Public Class RadFormWorkspace
         ' The design view and the views take the version the test was saved with.
         doc.MyDesignView.CurrentTestVersion = doc.MyProperties.CurrentTestVersion
         doc.IncrementTestVersioning(0)
+        ' A test opened from the templates folder, where Save as Template writes, is a template.
+        doc.IsTemplate = String.Equals(Path.GetDirectoryName(filePath), FileUtilities.AcquireTemplatesFolder(False))
         AddTest(doc)
         UpdateRecentMenu()
         Return doc
@@ -188,8 +190,11 @@ Public Class RadFormWorkspace
         ActiveControl = TabControlTests
         TabControlTests.TabPages.Remove(page)
         page.Dispose()
+        ' Mono leaves hidden a page that takes the removed one's index, and raises no SelectedIndexChanged.
+        If TabControlTests.SelectedTab IsNot Nothing Then TabControlTests.SelectedTab.Show()
         UpdateStatusBarInfo(0, 0, 0, 0)
-        UpdateSaveButtonState()
+        TabControlTests_SelectedIndexChanged(TabControlTests, EventArgs.Empty)
+        UpdateRecentMenu()
     End Sub
 
     Private Sub UpdateRecentMenu()
@@ -303,6 +308,8 @@ Public Class RadFormWorkspace
         If MessageBox.Show(Me, "Do you want to save your changes to " & doc.TestFileNameNoExt & " now?", "Save Reminder",
                            MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             doc.Save()
+            UpdateSaveButtonState()
+            UpdateRecentMenu()
         End If
         SetSaveReminderInterval(AppSettings.SaveReminder)
     End Sub
@@ -468,7 +475,10 @@ Public Class RadFormWorkspace
     End Sub
 
     Private Sub MenuPageSetup_Click(sender As Object, e As EventArgs) Handles MenuPageSetup.Click
-        If CurrentTest IsNot Nothing Then CurrentTest.MyDocumentView.MyDocument.PageSetup()
+        ' As the document view's own Page Setup button: the document is laid out again on the new pages.
+        If CurrentTest IsNot Nothing AndAlso CurrentTest.MyDocumentView.MyDocument.PageSetup() = DialogResult.OK Then
+            CurrentTest.MyDocumentView.OnPrinterChanged(Me, EventArgs.Empty)
+        End If
     End Sub
 
     Private Sub MenuCheckPrinter_Click(sender As Object, e As EventArgs) Handles MenuCheckPrinter.Click
@@ -573,6 +583,7 @@ Public Class RadFormWorkspace
         UpdateBackstageButtonState()
         UpdateSaveButtonState()
         UpdateDesignUndoButtonState()
+        ComboBoxZoom.Enabled = CurrentTest IsNot Nothing AndAlso CurrentTest.RadPageView1.SelectedPage IsNot CurrentTest.PageDesignView
         If CurrentTest IsNot Nothing Then CurrentTest.MyDesignView.UpdateInfo()
     End Sub
 

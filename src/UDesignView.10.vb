@@ -66,6 +66,7 @@ Partial Public Class UDesignView
             Utilities.ShowInfoMessage(Me, "Export services are available in the Starter, Basic, and Professional editions.")
             Return
         End If
+        UpdateCurrentUTestItem()
         Using FormExport As New FormExport(TestItems)
             FormExport.ShowDialog(Me)
         End Using

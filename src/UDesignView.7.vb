@@ -206,6 +206,7 @@ Partial Public Class UDesignView
             ' Items are reordered only when the dialog returns OK; Using disposes the form either
             ' way.
             If res = DialogResult.OK Then
+                UpdateCurrentUTestItem()
                 ReorderMultipleChoice()
             End If
         End Using

@@ -110,6 +110,67 @@ Public Class WorkspaceTests
     End Sub
 
     <Fact>
+    Public Sub ExportRightAfterAnEditHoldsTheEdit()
+        Workspace.NewTest()
+        Dim view As UDesignView = Workspace.CurrentTest.MyDesignView
+        view.TestItems.Add(Question("Old?", "Paris", "Rome"))
+        view.RadResetGridView()
+        view.MoveTo(0)
+        DirectCast(view.CurrentUTestItem, UItemMultipleChoice).TextQuestion.Text = "Capital of France?"
+        Dim filePath As String = Path.Combine(Path.GetTempPath(), "export-after-edit.txt")
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim exportForm = Application.OpenForms.OfType(Of FormExport).FirstOrDefault
+                                       If exportForm Is Nothing Then Return
+                                       timer.Stop()
+                                       exportForm.GetType.GetMethod("ExportDataGift", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(exportForm, {filePath})
+                                       exportForm.Close()
+                                   End Sub
+            timer.Start()
+            view.Export()
+        End Using
+        Assert.Contains("Capital of France?", File.ReadAllText(filePath))
+        Workspace.CurrentTest.TestIsChanged = False
+        Workspace.CloseTest()
+    End Sub
+
+    <Fact>
+    Public Sub AfterClosingOneOfTwoTestsTheStatusBarShowsTheOthersCounts()
+        Workspace.NewTest()
+        Dim first As TestDoc = Workspace.CurrentTest
+        first.MyDesignView.TestItems.Add(Question("One?", "a", "b"))
+        first.MyDesignView.TestItems.Add(Question("Two?", "a", "b"))
+        Workspace.NewTest()
+        Workspace.CurrentTest.MyDesignView.TestItems.Add(Question("Three?", "a", "b"))
+        Workspace.TabControlTests.SelectedTab = CType(first.Parent, TabPage)
+        first.TestIsChanged = False
+        Workspace.CloseTest()
+        Assert.StartsWith("Items: 1   Questions: 1", Workspace.StatusLabelInfo.Text)
+        Workspace.CurrentTest.TestIsChanged = False
+        Workspace.CloseTest()
+    End Sub
+
+    <Fact>
+    Public Sub ErrorEscapingAnEventReachesTheErrorReport()
+        ' The program's start, made as the program makes it, joins its handlers to the running program.
+        Assert.NotNull(Global.ZallaLor.RalleFen.My.MyProject.Application)
+        Dim report As String = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim reportForm = Application.OpenForms.OfType(Of FormExceptions).FirstOrDefault
+                                       If reportForm Is Nothing Then Return
+                                       timer.Stop()
+                                       report = reportForm.ErrorTitle & reportForm.ErrorReport
+                                       reportForm.Close()
+                                   End Sub
+            timer.Start()
+            Application.OnThreadException(New InvalidOperationException("The command failed."))
+        End Using
+        Assert.Contains("System.InvalidOperationException: The command failed.", report)
+        Assert.Contains("DESCRIPTION: The command failed.", report)
+    End Sub
+
+    <Fact>
     Public Sub OlderFormatTestOpens()
         Dim filePath As String = Path.Combine(Path.GetTempPath(), "older-test.tst")
         File.WriteAllText(filePath,
