@@ -252,8 +252,9 @@ Public Module RichTextLineCreation
 
                 myTotalHeight += myRichTextLine.Height
 
-                ' The font is only read when the line has text.
-                If m_myRichTextBox.SelectedText.Length > 0 Then
+                ' The font is only read when the line has text in one font (a line that mixes fonts has no
+                ' SelectionFont, and Mono's box has none where the size or style changes either).
+                If m_myRichTextBox.SelectedText.Length > 0 AndAlso m_myRichTextBox.SelectionFont IsNot Nothing Then
                     myRichTextLine.MyDefaultFont = CType(m_myRichTextBox.SelectionFont.Clone(), Font)
                 End If
                 ' A line starts a paragraph if it is the first line or follows a line ending in a

@@ -87,6 +87,7 @@ Partial Public Class UDesignView
             End If
 
             uItem.Dock = DockStyle.Fill
+            uItem.CreateControl() ' Mono's rich text boxes drop the fonts of RTF given them before their handles are made
             ' PreLoad and SetValues run before the editor joins the panel, and PostLoad runs only
             ' after it has been added.
             uItem.PreLoad()

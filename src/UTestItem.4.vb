@@ -290,7 +290,7 @@ Partial Public Class UTestItem
         Dim myDialogResult As Windows.Forms.DialogResult
         Using EditTextWindow As New FormTextEditor()
             EditTextWindow.AytRichTextBox1.Font = myTextBox.Font
-            EditTextWindow.MyRtf = myTextBox.Rtf
+            EditTextWindow.MyRtf = CType(myTextBox, MyAytRichTextBox).Rtf ' through the base class Mono's own writer garbles characters above U+00FF
             EditTextWindow.MyText = myTextBox.Text
             EditTextWindow.AytRichTextBox1.MaxLength = myTextBox.MaxLength
             EditTextWindow.AutoSpellCheck = My.Forms.RadFormWorkspace.AppSettings.AutoSpellcheck

@@ -72,6 +72,16 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
+    Public Sub QuestionMixingFontsOnALineIsLaidOutAsTallAsItsLargestWord()
+        Dim mixed As ItemMultipleChoice = MultipleChoice(2, 0, "red", "green")
+        mixed.TextString1 = "Big and small"
+        mixed.TextRtf1 = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs48\b Big\fs24\b0  and small\par}"
+        Using document As Document = BuildDocument(New TestItemCollection From {MultipleChoice(1, 0, "red", "green"), mixed})
+            Assert.True(document.DocumentItems(1).Height > document.DocumentItems(0).Height)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub KeptTogetherItemMovesToTheNextPageAndLongItemSplits()
         'measure one extra answer line, then size two kept-together items at 60% of a column each
         Dim perLine, baseHeight, columnHeight As Decimal

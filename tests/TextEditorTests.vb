@@ -17,7 +17,7 @@ Public Class TextEditorTests
     ''' another chooses "±" in Quick Symbols whenever that dialog is open (a timer does not tick
     ''' while its own Tick runs, and the work runs in one).
     ''' </summary>
-    Private Shared Function Edit(box As RichTextBox, work As Action(Of FormTextEditor)) As Boolean
+    Private Shared Function Edit(box As MyAytRichTextBox, work As Action(Of FormTextEditor)) As Boolean
         Dim started As Boolean
         Dim failure As Exception = Nothing
         Dim confirmed As Boolean
@@ -51,7 +51,7 @@ Public Class TextEditorTests
 
     <Fact>
     Public Sub BoldReachesTheRtfHandedBack()
-        Dim box As New RichTextBox With {.Text = "Hello world"}
+        Dim box As New MyAytRichTextBox With {.Text = "Hello world"}
         Dim confirmed As Boolean = Edit(box, Sub(editor)
                                                  editor.AytRichTextBox1.Select(0, 5)
                                                  editor.CommandBarButtonBold.PerformClick()
@@ -68,7 +68,7 @@ Public Class TextEditorTests
 
     <Fact>
     Public Sub CancelHandsBackNothing()
-        Dim box As New RichTextBox With {.Text = "Hello world"}
+        Dim box As New MyAytRichTextBox With {.Text = "Hello world"}
         Dim rtf As String = box.Rtf
         Dim confirmed As Boolean = Edit(box, Sub(editor)
                                                  editor.AytRichTextBox1.SelectAll()
@@ -82,7 +82,7 @@ Public Class TextEditorTests
 
     <Fact>
     Public Sub ChosenSymbolLandsInTheText()
-        Dim box As New RichTextBox With {.Text = "x = 1"}
+        Dim box As New MyAytRichTextBox With {.Text = "x = 1"}
         Dim confirmed As Boolean = Edit(box, Sub(editor)
                                                  editor.AytRichTextBox1.Select(2, 1)
                                                  editor.CommandBarButtonSymbols.PerformClick()

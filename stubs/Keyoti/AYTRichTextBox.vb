@@ -15,11 +15,12 @@ Namespace Keyoti.RapidSpell
         ''' reads it as a line break with one more, empty line after it, and reads RTF without it
         ''' into a box whose last character can't be selected. So the RTF is read with its final
         ''' \par and the extra line break is taken out; and as Mono writes a \par only after a line
-        ''' that ends in a line break, the one for the last line is written back on.
+        ''' that ends in a line break, the one for the last line is written back on. The alignment of
+        ''' centred and right-aligned paragraphs, which Mono's writer leaves out, is written too.
         ''' </summary>
         Public Shadows Property Rtf As String
             Get
-                Dim value As String = WithTextEscaped(MyBase.Rtf, Text)
+                Dim value As String = WithParagraphAlignment(WithTextEscaped(MyBase.Rtf, Text))
                 If System.Text.RegularExpressions.Regex.Matches(value, "(?<!\\)\\par\b").Count > Text.Split(ChrW(10)).Length - 1 Then Return value
                 Return System.Text.RegularExpressions.Regex.Replace(value, "\}\s*$", "\par}")
             End Get
@@ -98,6 +99,35 @@ Namespace Keyoti.RapidSpell
                 End If
             End While
             Return result.Append(rtf.Substring(last)).ToString()
+        End Function
+
+        ''' <summary>
+        ''' Mono's RTF writer leaves out the alignment of each paragraph, though its reader takes it.
+        ''' Its box keeps the alignment on each of its lines (a paragraph wrapped at the box's width
+        ''' takes several), so where a paragraph is centred or right-aligned each paragraph's \ql, \qc
+        ''' or \qr is written after the \pard or \par that starts it.
+        ''' </summary>
+        Private Function WithParagraphAlignment(rtf As String) As String
+            If Not rtf.Contains("Mono RichTextBox;}") Then Return rtf
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Dim document As Object = GetType(TextBoxBase).GetField("document", flags).GetValue(Me)
+            Dim lineCount As Integer = CInt(document.GetType.GetProperty("Lines", flags).GetValue(document))
+            Dim alignments As New List(Of HorizontalAlignment)
+            Dim startsParagraph As Boolean = True
+            For number As Integer = 1 To lineCount
+                Dim line As Object = document.GetType.GetMethod("GetLine", flags).Invoke(document, New Object() {number})
+                If startsParagraph Then alignments.Add(CType(line.GetType.GetField("alignment", flags).GetValue(line), HorizontalAlignment))
+                startsParagraph = line.GetType.GetField("ending", flags).GetValue(line).ToString() <> "Wrap"
+            Next
+            If alignments.All(Function(alignment) alignment = HorizontalAlignment.Left) Then Return rtf
+            Dim paragraph As Integer = 0
+            Return System.Text.RegularExpressions.Regex.Replace(rtf, "(?<!\\)\\pard?\b ?",
+                Function(found)
+                    If paragraph >= alignments.Count Then Return found.Value
+                    Dim code As String = {"\ql ", "\qr ", "\qc "}(alignments(paragraph))
+                    paragraph += 1
+                    Return found.Value.TrimEnd() & code
+                End Function)
         End Function
 
         Private Shared Function WithFinalPar(rtf As String) As String
