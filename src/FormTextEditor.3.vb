@@ -589,10 +589,10 @@ Partial Public Class FormTextEditor
     End Sub
 
     ''' <summary>
-    ''' The dialog's Add reaches this handler too, through RapidSpellDialogCoupler1. The caller
-    ''' reads SpellCheckWordAdded to bring its own checkers up to date.
+    ''' A word added from the context menu or from the spelling dialog. The caller reads
+    ''' SpellCheckWordAdded to bring its own checkers up to date.
     ''' </summary>
-    Private Sub RapidSpellAsYouType1_WordAdded(sender As Object, e As Keyoti.RapidSpell.WordAddedEventArgs) Handles RapidSpellAsYouType1.WordAdded
+    Private Sub RapidSpellAsYouType1_WordAdded(sender As Object, e As Keyoti.RapidSpell.WordAddedEventArgs) Handles RapidSpellAsYouType1.WordAdded, RapidSpellDialog1.WordAdded
         SpellCheckWordAdded = True
         RadFormWorkspace.UpdateUserDictionary()
     End Sub

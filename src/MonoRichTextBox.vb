@@ -63,10 +63,10 @@ Friend Module MonoRichTextBox
     ''' <summary>
     ''' The RTF of the box as the Windows box writes it, with a \par after every line: Mono's box
     ''' writes one only after a line that ends in a line break, and SetRtf leaves the last line
-    ''' without one.
+    ''' without one. Its text's characters are written as WithTextEscaped gives them.
     ''' </summary>
     Friend Function GetRtf(box As RichTextBox) As String
-        Dim rtf As String = box.Rtf
+        Dim rtf As String = WithTextEscaped(box.Rtf, box.Text)
         If Not IsMono OrElse Regex.Matches(rtf, "(?<!\\)\\par\b").Count > box.Text.Split(ChrW(10)).Length - 1 Then Return rtf
         Return Regex.Replace(rtf, "\}\s*$", "\par}")
     End Function
@@ -78,6 +78,24 @@ Friend Module MonoRichTextBox
     Friend Function SelectedRtf(box As RichTextBox) As String
         If Not IsMono OrElse box.SelectedText.EndsWith(vbLf) Then Return box.SelectedRtf
         Return Regex.Replace(box.SelectedRtf, "\\par\s*\}\s*$", "}")
+    End Function
+
+    ''' <summary>
+    ''' Puts the source box's selection, with its formatting, in place of the target box's
+    ''' selection, as the Windows box does when given the source's SelectedRtf. Mono's box gives RTF
+    ''' put there the formatting of the text around it, misplaces its line breaks and fails on a
+    ''' final \par, so on Mono nothing is copied (CopiedRtf then reads the source box).
+    ''' </summary>
+    Friend Sub CopySelection(source As RichTextBox, target As RichTextBox)
+        If Not IsMono Then target.SelectedRtf = source.SelectedRtf
+    End Sub
+
+    ''' <summary>
+    ''' The RTF of the target box that CopySelection filled from the source box; on Mono, where it
+    ''' copies nothing, the RTF of the source box itself, with its text written as Windows does.
+    ''' </summary>
+    Friend Function CopiedRtf(source As RichTextBox, target As RichTextBox) As String
+        Return If(IsMono, GetRtf(source), target.Rtf)
     End Function
 
     ''' <summary>

@@ -486,7 +486,7 @@ Public Module RichTextUtilities
             Dim charOffsetRatio As Integer
             Dim isSubscript As Boolean
             Dim isSameOverallFont As Boolean = HasSameFont(m_myRichTextBox1)
-            m_myRichTextBox1.SelectAll()
+            m_myRichTextBox1.Select(0, m_myRichTextBox1.TextLength) ' Mono's SelectAll selects nothing in text ending in a line break
             Dim currentAlignment As HorizontalAlignment = m_myRichTextBox1.SelectionAlignment
 
             ' When every character shares one font, the whole text is changed and copied in one
@@ -497,7 +497,7 @@ Public Module RichTextUtilities
                 End If
                 If myFontInfo.ApplyColor = True Then m_myRichTextBox1.SelectionColor = myFontInfo.Color
                 m_myRichTextBox2.Select(0, 0)
-                m_myRichTextBox2.SelectedRtf = MonoRichTextBox.SelectedRtf(m_myRichTextBox1) ' Mono's ends each piece with a \par
+                MonoRichTextBox.CopySelection(m_myRichTextBox1, m_myRichTextBox2) ' Mono's box can't take the pieces
                 m_myRichTextBox2.SelectionAlignment = currentAlignment
             Else
                 Dim fontHeight As Integer = FontUtilities.GetFontAscentHeight(m_myRichTextBox1.Font)
@@ -532,14 +532,14 @@ Public Module RichTextUtilities
                     ' and the alignment read from the whole text before any change is applied
                     ' again after each insert.
                     m_myRichTextBox2.Select(i, 0)
-                    m_myRichTextBox2.SelectedRtf = MonoRichTextBox.SelectedRtf(m_myRichTextBox1) ' Mono's ends each piece with a \par
+                    MonoRichTextBox.CopySelection(m_myRichTextBox1, m_myRichTextBox2) ' Mono's box can't take the pieces
                     m_myRichTextBox2.SelectionAlignment = currentAlignment
                 Next
             End If
 
             If m_myRichTextBox2.TextLength = 0 Then m_myRichTextBox2.Text = String.Empty
 
-            Return m_myRichTextBox2.Rtf
+            Return MonoRichTextBox.CopiedRtf(m_myRichTextBox1, m_myRichTextBox2)
 
         Finally
         End Try

@@ -60,7 +60,7 @@ Public Module SpellingUtilities
     ''' </summary>
     Public Function ApplyChangeAllToRtf(ByVal badWord As String, ByVal newWord As String, ByVal rtf As String) As String
         Dim box As RichTextBox = m_changeAllRichTextBox
-        box.Rtf = rtf
+        MonoRichTextBox.SetRtf(box, rtf) ' Mono reads a final \par as one more line
         ' From the last occurrence back, so the positions still to change do not move.
         Dim index As Integer = box.Text.LastIndexOf(badWord, StringComparison.Ordinal)
         While index >= 0
@@ -75,7 +75,7 @@ Public Module SpellingUtilities
             If index = 0 Then Exit While
             index = box.Text.LastIndexOf(badWord, index - 1, StringComparison.Ordinal)
         End While
-        Return box.Rtf
+        Return MonoRichTextBox.GetRtf(box)
     End Function
 
 End Module

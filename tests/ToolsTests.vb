@@ -106,13 +106,23 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
-    Public Sub SpellingChangeAllReachesEveryItem()
-        Dim view As UDesignView = DesignView(Title("Teh start"), Title("middle"), Title("Teh end, Teh"))
+    Public Sub SpellingChangeAllReachesTheItemInTheEditorAndTheOthersWithNoExtraLine()
+        Dim view As New UDesignView
+        view.CreateControl() ' as on its page in the window, where the editor is made as it joins the view
+        ' The first item, open in the editor, ends in an empty line (as Change All used to leave one).
+        For Each text As String In {"Teh start" & vbLf, "middle", "Teh end, Teh"}
+            view.TestItems.Add(New ItemMultipleChoice With {.TextString1 = text, .TextRtf1 = Rtf(text)})
+        Next
+        view.RadResetGridView()
+        view.MoveTo(0)
         Dim checker As Keyoti.RapidSpell.RapidSpellChecker = Workspace.MySpellChecker.RapidSpellChecker
         ' The check has stopped on the first bad word, selected in the open item's text box.
         checker.Check(view.TestItems(0).TextString1)
         Assert.Equal("Teh", checker.NextBadWord().Word)
-        view.GetType.GetField("m_currentSpellCheckTextBox", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(view, view.CurrentUTestItem.GetAllTextBoxes()(0))
+        Dim questionBox As MyAytRichTextBox = view.CurrentUTestItem.GetAllTextBoxes()(0)
+        view.GetType.GetField("m_currentSpellCheckTextBox", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(view, questionBox)
+        DirectCast(view.CurrentUTestItem, UTextItem).RichTextBoxGotFocus(questionBox, EventArgs.Empty)
+        questionBox.Select(0, 3)
 
         Using form As New FormSpelling("Teh")
             AddHandler form.OnChangeAll, Sub(sender, e) Run(view, "OnChangeAll", sender, e)
@@ -121,14 +131,20 @@ Public Class ToolsTests
             ClosingMessages(Sub() form.ButtonChangeAll.PerformClick())
         End Using
 
-        Assert.Equal("The start", view.TestItems(0).TextString1)
-        Assert.Equal("middle", view.TestItems(1).TextString1)
-        Assert.Equal("The end, The", view.TestItems(2).TextString1)
+        Assert.Equal({"The start" & vbLf, "middle", "The end, The"}, view.TestItems.Select(Function(item) item.TextString1).ToArray)
+        Assert.Equal("The start" & vbLf, view.CurrentUTestItem.GetAllTextBoxes()(0).Text)
+        For Each item As TestItem In view.TestItems
+            Using box As New MyAytRichTextBox With {.Rtf = item.TextRtf1}
+                Assert.Equal(item.TextString1, box.Text)
+            End Using
+        Next
     End Sub
 
     <Fact>
     Public Sub FontChangeReachesEveryItem()
-        Dim question As New ItemLongAnswer With {.TextString1 = "Why?", .TextRtf1 = Rtf("Why?"), .TextString2 = "Because.", .TextRtf2 = Rtf("Because.")}
+        ' The answer is two paragraphs, its first word bold.
+        Dim answer As String = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs24\b Because\b0 .\par It is.\par}"
+        Dim question As New ItemLongAnswer With {.TextString1 = "Why?", .TextRtf1 = Rtf("Why?"), .TextString2 = "Because." & vbLf & "It is.", .TextRtf2 = answer}
         Dim view As UDesignView = DesignView(Title("One"), question, Title("Two"))
         Dim fonts As DefaultFonts = CType(Workspace.AppSettings.MyDefaultFonts.Clone, DefaultFonts)
         fonts.Questions.Font = New Font(FontFamily.GenericSansSerif, 20)
@@ -148,13 +164,21 @@ Public Class ToolsTests
         Run(view, "ApplyFontChanges", newFonts)
 
         For Each rtfText As String In {view.TestItems(0).TextRtf1, question.TextRtf1, question.TextRtf2, view.TestItems(2).TextRtf1}
-            Using box As New RichTextBox With {.Rtf = rtfText}
-                box.SelectAll()
-                Assert.Equal(20.0F, box.SelectionFont.SizeInPoints)
+            Using box As New MyAytRichTextBox With {.Rtf = rtfText}
                 Assert.NotEqual(String.Empty, box.Text)
+                For i As Integer = 0 To box.TextLength - 1
+                    box.Select(i, 1)
+                    Assert.Equal(20.0F, box.SelectionFont.SizeInPoints)
+                Next
             End Using
         Next
-        Assert.Equal("Because.", question.TextString2)
+        Using box As New MyAytRichTextBox With {.Rtf = question.TextRtf2}
+            Assert.Equal("Because." & vbLf & "It is.", box.Text)
+            box.Select(0, 1)
+            Assert.True(box.SelectionFont.Bold)
+            box.Select(9, 1)
+            Assert.False(box.SelectionFont.Bold)
+        End Using
     End Sub
 
 End Class

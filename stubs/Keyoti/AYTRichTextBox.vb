@@ -27,13 +27,23 @@ Namespace Keyoti.RapidSpell
             Set(value As String)
                 MyBase.Rtf = WithFinalPar(value)
                 If Text.EndsWith(vbLf) Then
+                    ' The extra line break goes as part of reading the RTF: no SelectionChanged is
+                    ' raised for it (Mono's box can't give the SelectionFont at that moment).
+                    _takingOutLineBreak = True
                     [Select](TextLength - 1, 1)
                     SelectedText = String.Empty
+                    _takingOutLineBreak = False
                     ClearUndo()
                 End If
                 [Select](0, 0)
             End Set
         End Property
+
+        Private _takingOutLineBreak As Boolean
+
+        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+            If Not _takingOutLineBreak Then MyBase.OnSelectionChanged(e)
+        End Sub
 
         ''' <summary>
         ''' The RTF of the selection. Mono's RichTextBox ends it with a \par even where the selection

@@ -220,11 +220,11 @@ Namespace Keyoti.RapidSpell
             RaiseEvent WordAdded(Me, New WordAddedEventArgs(word))
         End Sub
 
-        ''' <summary>Called by the dialog coupled to this component after it added a word.</summary>
-        Friend Sub OnWordAddedElsewhere(word As String)
-            RapidSpellChecker.AddWord(word)
+        ''' <summary>Called by the dialog coupled to this component after it added a word to the user
+        ''' dictionary: the word is read from there, and the boxes are checked again.</summary>
+        Friend Sub OnWordAddedElsewhere()
+            RapidSpellChecker.LoadUserDictionary()
             ForceCheckAll()
-            RaiseEvent WordAdded(Me, New WordAddedEventArgs(word))
         End Sub
 
         Friend Sub Recheck(box As AYTRichTextBox)

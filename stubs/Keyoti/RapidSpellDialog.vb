@@ -50,6 +50,9 @@ Namespace Keyoti.RapidSpell
 
         Friend Property Coupler As RapidSpellAYTDialogCoupler
 
+        ''' <summary>Raised when the user adds a word to the user dictionary.</summary>
+        Public Event WordAdded(sender As Object, e As WordAddedEventArgs)
+
         ''' <summary>Checks TextBoxBaseToCheck from its start, asking about each misspelt word.</summary>
         Public Sub Check()
             Dim box = TextBoxBaseToCheck
@@ -82,7 +85,8 @@ Namespace Keyoti.RapidSpell
                             ayt?.RapidSpellChecker.IgnoreList.Add(bad.Word)
                         Case SpellingForm.Action.Add
                             engine.AddWord(bad.Word)
-                            ayt?.OnWordAddedElsewhere(bad.Word)
+                            ayt?.OnWordAddedElsewhere()
+                            RaiseEvent WordAdded(Me, New WordAddedEventArgs(bad.Word))
                         Case SpellingForm.Action.Change
                             position = Replace(box, bad, form.NewWord)
                         Case SpellingForm.Action.ChangeAll
