@@ -2999,7 +2999,7 @@ Public Class FormImport
 
         Try
             rtb = New System.Windows.Forms.RichTextBox
-            rtb.Rtf = rtf
+            MonoRichTextBox.SetRtf(rtb, rtf) ' Mono reads a final \par as one more line
 
             ' check that we have a blank for each answer
             ' if not, then delete the answer
@@ -3021,8 +3021,8 @@ Public Class FormImport
             Next
 
             'convert all underscore blocks to "#"
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[.*?\]", "[#]")
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "_", "")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[.*?\]", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "_", ""))
 
 
             ' handle case where [and] are at beginning and end of fill blank
@@ -3040,12 +3040,14 @@ Public Class FormImport
                     answerText = "[" + uniqueIndexText + "]" + wordItems(wordIndex).WordText
                     ' iterate thru Rtf loading Rtf into rich text box
                     answerIndex = rtb.Find(answerString, answerIndex, rtbFinds)
+                    If answerIndex <> -1 Then rtb.Select(answerIndex, answerString.Length) ' Mono's Find does not select what it finds
                     If answerIndex <> -1 Then
                         If rtb.SelectionLength <> 0 Then
                             ' replace the underscore block
                             rtb.SelectedText = answerText
                             ' find inserted text
                             secondIndex = rtb.Find(answerText, answerIndex, rtbFinds)
+                            If secondIndex <> -1 Then rtb.Select(secondIndex, answerText.Length)
                             If secondIndex <> -1 Then
                                 answerLength = rtb.SelectionLength
                                 answerLengthModifier = 0
@@ -3132,6 +3134,7 @@ Public Class FormImport
     End Function
 
     Private Function GetFillBlankAnswerForStandardImport(ByVal originalRtf As String) As String
+        Dim answerStart As Integer
         Dim answerFound As String = String.Empty
         Dim rtb As System.Windows.Forms.RichTextBox = Nothing
         Dim answerNumber As Integer
@@ -3141,7 +3144,7 @@ Public Class FormImport
         Dim selectionIndex2 As Integer
         Try
             rtb = New System.Windows.Forms.RichTextBox
-            rtb.Rtf = originalRtf
+            MonoRichTextBox.SetRtf(rtb, originalRtf) ' Mono reads a final \par as one more line
             ' get the answer text
             ' mark bracket text to color #FE0101
             For selectionIndex = 0 To rtb.Text.Length - 1
@@ -3150,22 +3153,23 @@ Public Class FormImport
                 rtb.Select(selectionIndex, 1)
                 If rtb.SelectedText = "[" Then
                     bracketIndex = True
+                    answerStart = selectionIndex + 1
                 Else
                     If rtb.SelectedText = "]" Then
                         bracketIndex = False
-                    Else
-                        If bracketIndex Then
-                            rtb.SelectionColor = System.Drawing.Color.FromArgb(254, 1, 1)
-                        End If
+                        ' Coloured as one run: Mono's RTF reader drops the colour of a run of one
+                        ' letter, and colouring letter by letter gives each letter its own run.
+                        rtb.Select(answerStart, selectionIndex - answerStart)
+                        rtb.SelectionColor = System.Drawing.Color.FromArgb(254, 1, 1)
                     End If
                 End If
             Next
 
             ' remove the ending brackets "]"
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", "")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]"))
 
             ' create answer string in blanks
             Do While selectionIndex2 < rtb.TextLength - 1
@@ -3345,6 +3349,7 @@ Public Class FormImport
     End Function
 
     Private Function GetFillBlankAnswerForGIFTImport(ByVal originalRtf As String) As String
+        Dim answerStart As Integer
         Dim answer As String = String.Empty
         Dim rtb As System.Windows.Forms.RichTextBox = Nothing
         Dim answerNumber As Integer
@@ -3355,7 +3360,7 @@ Public Class FormImport
 
         Try
             rtb = New System.Windows.Forms.RichTextBox
-            rtb.Rtf = originalRtf
+            MonoRichTextBox.SetRtf(rtb, originalRtf) ' Mono reads a final \par as one more line
 
             ' change braces to brackets
             For selectionIndex = 0 To rtb.TextLength - 1
@@ -3373,25 +3378,26 @@ Public Class FormImport
                 rtb.Select(selectionIndex, 1)
                 If rtb.SelectedText = "[" Then
                     bracketIndex = True
+                    answerStart = selectionIndex + 1
                 Else
                     If rtb.SelectedText = "]" Then
                         bracketIndex = False
-                    Else
-                        If bracketIndex Then
-                            rtb.SelectionColor = System.Drawing.Color.FromArgb(254, 1, 1)
-                        End If
+                        ' Coloured as one run: Mono's RTF reader drops the colour of a run of one
+                        ' letter, and colouring letter by letter gives each letter its own run.
+                        rtb.Select(answerStart, selectionIndex - answerStart)
+                        rtb.SelectionColor = System.Drawing.Color.FromArgb(254, 1, 1)
                     End If
                 End If
             Next
 
             ' remove the ending brackets "]"
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", "")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", ""))
 
             ' remove the equals
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\=", "")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\=", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]")
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]"))
 
             Do While selectionIndex2 < rtb.TextLength - 1
                 rtb.Select(selectionIndex2, 1)

@@ -203,6 +203,15 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
+    Public Sub ImportedFillInTheBlanksExportToGiftWithTheirBlankWords()
+        Dim gift = Import("ReadLinesGIFT", Lines("::Q1::", "Paris is the capital of {=France}."))
+        Dim blackboard = Import("ImportDataDelimitedBlackboard", Lines("FIB_PLUS" & vbTab & "City [1], river [2]" & vbTab & "1" & vbTab & "Paris" & vbTab & "2" & vbTab & "Seine"))
+        Dim text As String = Export("ExportDataGift", gift(0), blackboard(0))
+        Assert.Contains("Paris is the capital of {=France}.", text)
+        Assert.Contains("City {=Paris}, river {=Seine}", text)
+    End Sub
+
+    <Fact>
     Public Sub GiftWithCommentsSplitsOnCommentsAndDropsEmptySegments()
         Dim items = Import("ReadLinesGIFT", Lines(
             "// first", "::Q1::Capital of France?{=Paris ~Rome}",
