@@ -3,14 +3,15 @@ Imports System.Xml.XPath
 
 ''' <summary>
 ''' The folders last used for tests, exports, templates, reports and clip art. An empty folder
-''' means the default one under the user's documents.
+''' means the default one under the user's documents; clip art starts in the folder installed with
+''' the program, which the picture editor opens.
 ''' </summary>
 Public Class DefaultFolders
     Public Property TestsFolder As String = String.Empty
     Public Property ExportFolder As String = String.Empty
     Public Property TemplatesFolder As String = String.Empty
     Public Property ReportFolder As String = String.Empty
-    Public Property ClipartFolder As String = String.Empty
+    Public Property ClipartFolder As String = FileUtilities.AcquireOriginalClipartFolder()
 
     Public Function WriteProperties(writer As XmlWriter) As XmlWriter
         If writer IsNot Nothing Then writer = XmlUtilities.WriteProperties(writer, Me, "DefaultFolders")

@@ -7,8 +7,8 @@ End Class
 
 ''' <summary>
 ''' A picture item's editor opens the picture editor from its Picture button; a timer works the
-''' editor (and the size dialog it opens) as the user would, once the clipart folder the test makes
-''' is listed, and ends with OK.
+''' editor (and the size dialog it opens) as the user would, once the clipart the program ships is
+''' listed, and ends with OK.
 ''' </summary>
 <Xunit.Collection("Picture editor")>
 Public Class PictureEditorTests
@@ -25,15 +25,8 @@ Public Class PictureEditorTests
     ''' editor after the picture editor has closed.
     ''' </summary>
     Private Shared Function EditThroughItem(picture As Image, work As Action(Of FormPictureEditor, FormImageResize)) As UItemPicture
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "clipart-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Using apple As New Bitmap(120, 60)
-            Using g As Graphics = Graphics.FromImage(apple)
-                g.Clear(Color.Red)
-            End Using
-            apple.SetResolution(96, 96)
-            apple.Save(Path.Combine(folder, "apple.png"), Imaging.ImageFormat.Png)
-        End Using
+        ' The clipart the program ships, which the build puts beside it (and beside the tests).
+        Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Clipart")
         Dim oldFolder As String = Workspace.AppSettings.MyDefaultFolders.ClipartFolder
         Workspace.AppSettings.MyDefaultFolders.ClipartFolder = folder
 
@@ -59,7 +52,6 @@ Public Class PictureEditorTests
             End Using
         Finally
             Workspace.AppSettings.MyDefaultFolders.ClipartFolder = oldFolder
-            Directory.Delete(folder, True)
         End Try
         Return itemEditor
     End Function
@@ -90,10 +82,12 @@ Public Class PictureEditorTests
     End Sub
 
     <Fact>
-    Public Sub PictureFromClipartFolderComesBackToItem()
+    Public Sub PictureFromTheShippedClipartComesBackToItem()
+        Dim chosen As String = Nothing
         Dim itemEditor As UItemPicture = EditThroughItem(Nothing,
             Sub(editor, sizeDialog)
                 If editor.ModifiedOriginalImage Is Nothing Then
+                    chosen = editor.ListViewClipart.Items(0).Tag.ToString
                     editor.ListViewClipart.Items(0).Selected = True
                 Else
                     editor.RadButtonOK.PerformClick()
@@ -101,8 +95,10 @@ Public Class PictureEditorTests
             End Sub)
 
         Dim picture As Bitmap = CType(itemEditor.QuestionImage, Bitmap)
-        Assert.Equal(New Size(120, 60), picture.Size)
-        Assert.Equal(Color.Red.ToArgb, picture.GetPixel(60, 30).ToArgb)
+        Using shipped As New Bitmap(chosen)
+            Assert.Equal(shipped.Size, picture.Size)
+            Assert.Equal(shipped.GetPixel(10, 10).ToArgb, picture.GetPixel(10, 10).ToArgb)
+        End Using
         Assert.NotNull(itemEditor.PictureBoxQuestion.Image)
     End Sub
 
