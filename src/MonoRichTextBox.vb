@@ -8,6 +8,7 @@ Imports System.Text.RegularExpressions
 Friend Module MonoRichTextBox
 
     Private ReadOnly IsMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    Private ReadOnly KernedFonts As Hashtable = If(IsMono, CType(GetType(TextBoxBase).Assembly.GetType("System.Windows.Forms.Line").GetField("kerning_fonts", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Hashtable), Nothing)
 
     ''' <summary>
     ''' On Mono, wraps the box's text at its width, lays it out and raises the box's ContentsResized
@@ -23,6 +24,7 @@ Friend Module MonoRichTextBox
             box.WordWrap = False
             box.CreateControl()
         End If
+        ForgetKernedFonts()
         box.WordWrap = True
         Dim document As Object = GetType(TextBoxBase).GetField("document", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
         Dim textHeight As Integer = CInt(document.GetType.GetProperty("Height", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(document))
@@ -132,6 +134,17 @@ Friend Module MonoRichTextBox
         End While
         Return result.Append(rtf.Substring(last)).ToString()
     End Function
+
+    ''' <summary>
+    ''' On Mono, has its boxes place the characters of the lines they lay out next by the width of
+    ''' each character. Mono's box takes the font of a line as kerned once the line is not as wide
+    ''' as its characters together, as a line that mixes fonts never is, and from then on places
+    ''' each character of a line starting in that font at the width of all the text before it in the
+    ''' character's own font: the characters after a change of font are misplaced.
+    ''' </summary>
+    Friend Sub ForgetKernedFonts()
+        If IsMono Then KernedFonts.Clear()
+    End Sub
 
     Private Function WithFinalPar(rtf As String) As String
         If Regex.IsMatch(rtf, "\\par\s*\}\s*$") Then Return rtf

@@ -805,6 +805,7 @@ Public Class MyRichTextLine
 
             myRichTextBox.SelectionIndent = Me.Indent
             myRichTextBox.SelectionHangingIndent = Me.HangingIndent
+            MonoRichTextBox.ForgetKernedFonts() ' setting the alignment lays the line out again
             myRichTextBox.SelectionAlignment = Me.Alignment
 
             'Get the characters from the richtext box...

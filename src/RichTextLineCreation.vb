@@ -192,6 +192,7 @@ Public Module RichTextLineCreation
                 myRichTextLine.HiddenTextColor = hiddenTextColor
 
                 ' Negative starts or lengths from the measurement are treated as 0.
+                m_myRichTextBox.SelectionLength = 0 ' Mono's box selects nothing when the new selection starts where the last one ended
                 If textLine.SelectionStart < 0 Then
 
                     m_myRichTextBox.SelectionStart = 0

@@ -82,6 +82,46 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
+    Public Sub QuestionOfThreeParagraphsIsLaidOutWithALineForEach()
+        Dim item As ItemTrueFalse = TrueFalse(1, True)
+        item.TextString1 = "Alpha line one" & vbLf & "Bravo line two" & vbLf & "Charlie line three"
+        item.TextRtf1 = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs24 Alpha line one\par Bravo line two\par Charlie line three\par}"
+        Using document As Document = BuildDocument(New TestItemCollection From {item})
+            Dim lines = document.DocumentItems(0).RichLabels("question").RichTextLines.Cast(Of MyRichTextLine)
+            Assert.Equal({"Alpha line one", "Bravo line two", "Charlie line three"}, lines.Select(Function(line) line.Text.TrimEnd(ChrW(10))).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CharactersOfALineWithABoldWordAreDrawnLeftToRight()
+        'each word in its own colour, the third one bold: the inks of the words must follow one another
+        Dim colours() As Color = {Color.Red, Color.Lime, Color.Blue, Color.Magenta, Color.Cyan}
+        Dim item As ItemTrueFalse = TrueFalse(1, True)
+        item.TextString1 = "Find the area of this"
+        item.TextRtf1 = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}{\colortbl ;" & String.Join("", colours.Select(Function(c) $"\red{c.R}\green{c.G}\blue{c.B};")) &
+            "}\pard\f0\fs48\cf1 Find \cf2 the \cf3\b area\b0  \cf4 of \cf5 this\par}"
+        Using document As Document = BuildDocument(New TestItemCollection From {item}), picture As New Bitmap(1600, 100), drawing As Graphics = Graphics.FromImage(picture)
+            Dim line As MyRichTextLine = document.DocumentItems(0).RichLabels("question").RichTextLines(0)
+            drawing.Clear(Color.White)
+            line.Draw(drawing, 1D, 0, CInt(line.Top) - 20, New StringFormat With {.FormatFlags = StringFormatFlags.NoClip}, False, False)
+            Dim firstX() As Integer = Enumerable.Repeat(Integer.MaxValue, 5).ToArray, lastX(4) As Integer
+            For x As Integer = 0 To picture.Width - 1
+                For y As Integer = 0 To picture.Height - 1
+                    Dim pixel As Color = picture.GetPixel(x, y)
+                    Dim word As Integer = Array.FindIndex(colours, Function(c) Math.Abs(CInt(pixel.R) - c.R) + Math.Abs(CInt(pixel.G) - c.G) + Math.Abs(CInt(pixel.B) - c.B) < 60)
+                    If word >= 0 Then
+                        firstX(word) = Math.Min(firstX(word), x)
+                        lastX(word) = x
+                    End If
+                Next
+            Next
+            For word As Integer = 0 To 3
+                Assert.True(lastX(word) < firstX(word + 1), $"word {word + 1} ends at {lastX(word)}, word {word + 2} starts at {firstX(word + 1)}")
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub KeptTogetherItemMovesToTheNextPageAndLongItemSplits()
         'measure one extra answer line, then size two kept-together items at 60% of a column each
         Dim perLine, baseHeight, columnHeight As Decimal
