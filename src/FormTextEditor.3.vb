@@ -157,7 +157,7 @@ Partial Public Class FormTextEditor
         Dim box As RichTextBox = AytRichTextBox1
         Dim blocked As Boolean = m_blockEvents
         m_blockEvents = True
-        Dim selectionFont As Font = box.SelectionFont
+        Dim selectionFont As Font = MonoRichTextBox.SelectionFont(box)
         If selectionFont IsNot Nothing Then
             SetChecked(CommandBarButtonBold, selectionFont.Bold)
             SetChecked(CommandBarButtonItalic, selectionFont.Italic)
@@ -309,8 +309,9 @@ Partial Public Class FormTextEditor
     ''' </summary>
     Private Sub ChangeSelectionFont(change As Func(Of Font, Integer, Font))
         Dim box As RichTextBox = AytRichTextBox1
-        If box.SelectionFont IsNot Nothing Then
-            box.SelectionFont = change(box.SelectionFont, box.SelectionCharOffset)
+        Dim selectionFont As Font = MonoRichTextBox.SelectionFont(box)
+        If selectionFont IsNot Nothing Then
+            box.SelectionFont = change(selectionFont, box.SelectionCharOffset)
         Else
             Dim selectionStart As Integer = box.SelectionStart
             Dim selectionLength As Integer = box.SelectionLength
@@ -320,6 +321,7 @@ Partial Public Class FormTextEditor
                     scratch.Select(i, 1)
                     If scratch.SelectionFont IsNot Nothing Then scratch.SelectionFont = change(scratch.SelectionFont, scratch.SelectionCharOffset)
                 Next
+                MonoRichTextBox.CombineRuns(scratch)
                 scratch.Select(0, selectionLength)
                 ReplaceSelection(scratch.SelectedRtf, True)
             End Using

@@ -97,7 +97,9 @@ Friend Module MonoRichTextBox
     ''' copies nothing, the RTF of the source box itself, with its text written as Windows does.
     ''' </summary>
     Friend Function CopiedRtf(source As RichTextBox, target As RichTextBox) As String
-        Return If(IsMono, GetRtf(source), target.Rtf)
+        If Not IsMono Then Return target.Rtf
+        CombineRuns(source)
+        Return GetRtf(source)
     End Function
 
     ''' <summary>
@@ -144,6 +146,55 @@ Friend Module MonoRichTextBox
     ''' </summary>
     Friend Sub ForgetKernedFonts()
         If IsMono Then KernedFonts.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' The font of the box's selection as the Windows box gives it: Nothing where the selection
+    ''' mixes fonts, and for an empty selection the font of the character before it. Mono's box
+    ''' takes the selection's length from the last SelectionLength set, not from a selection made
+    ''' with the mouse or keys, and compares the fonts of its first line only, so it gives the font
+    ''' of the text before a selection, and a font for a selection that mixes them.
+    ''' </summary>
+    Friend Function SelectionFont(box As RichTextBox) As Font
+        If Not IsMono Then Return box.SelectionFont
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim document As Object = GetType(TextBoxBase).GetField("document", flags).GetValue(box)
+        Dim first As Integer = If(box.SelectionLength > 0, box.SelectionStart, Math.Max(box.SelectionStart - 1, 0))
+        Dim result As Font = Nothing
+        For index As Integer = first To Math.Max(first, box.SelectionStart + box.SelectionLength - 1)
+            Dim found() As Object = {index, Nothing, Nothing, 0}
+            document.GetType.GetMethod("CharIndexToLineTag", flags).Invoke(document, found)
+            If result Is Nothing Then
+                result = found(2).Font
+            ElseIf Not result.Equals(found(2).Font) Then
+                Return Nothing
+            End If
+        Next
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' On Mono, joins each run of the box's text to the next where both have one font and colour,
+    ''' and takes out empty runs. Mono's box keeps every run that a change of format made, as the
+    ''' Windows box does not, so text formatted a character at a time is written as runs of one
+    ''' character, and Mono's RTF reader drops the font and colour of such a run.
+    ''' </summary>
+    Friend Sub CombineRuns(box As RichTextBox)
+        If Not IsMono Then Return
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim document As Object = GetType(TextBoxBase).GetField("document", flags).GetValue(box)
+        For number As Integer = 1 To CInt(document.GetType.GetProperty("Lines", flags).GetValue(document))
+            Dim line As Object = document.GetType.GetMethod("GetLine", flags).Invoke(document, New Object() {number})
+            Dim tag As Object = line.GetType.GetField("tags", flags).GetValue(line)
+            While tag.Next IsNot Nothing
+                If tag.Next.Length = 0 Then
+                    tag.Next = tag.Next.Next
+                    If tag.Next IsNot Nothing Then tag.Next.Previous = tag
+                ElseIf Not tag.Combine(tag.Next) Then
+                    tag = tag.Next
+                End If
+            End While
+        Next
     End Sub
 
     Private Function WithFinalPar(rtf As String) As String

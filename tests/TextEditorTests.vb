@@ -67,6 +67,42 @@ Public Class TextEditorTests
     End Sub
 
     <Fact>
+    Public Sub StylesAddUpOnAWordChosenWithTheMouseAndAMixedSelectionKeepsThem()
+        Dim box As New MyAytRichTextBox With {.Text = "Find the area of this circle"}
+        Edit(box, Sub(editor)
+                      ' a double click on "area", as the user chooses a word
+                      Dim text As RichTextBox = editor.AytRichTextBox1
+                      Dim place As Point = text.GetPositionFromCharIndex(10)
+                      For Each handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseUp"}
+                          GetType(Control).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                              Invoke(text, New Object() {New MouseEventArgs(MouseButtons.Left, 1, place.X + 2, place.Y + 2, 0)})
+                      Next
+                      Assert.Equal("area ", text.SelectedText)
+                      editor.CommandBarButtonBold.PerformClick()
+                      editor.CommandBarButtonItalic.PerformClick()
+                      ' "circle" in another face and size, all of the text made italic, then "the area" underlined
+                      text.Select(22, 6)
+                      editor.CommandBarDropDownListFonts.Text = "DejaVu Serif"
+                      editor.CommandBarDropDownListFontSize.Text = "24"
+                      text.Select(0, 4)
+                      editor.CommandBarButtonSelectAll.PerformClick()
+                      editor.CommandBarButtonItalic.PerformClick()
+                      text.Select(5, 8)
+                      editor.CommandBarButtonUnderline.PerformClick()
+                      editor.ButtonOk.PerformClick()
+                  End Sub)
+        box.Select(9, 4)
+        Assert.Equal(FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline, box.SelectionFont.Style)
+        box.Select(5, 3)
+        Assert.Equal(FontStyle.Italic Or FontStyle.Underline, box.SelectionFont.Style)
+        For Each word As Integer() In {({0, 4}), ({14, 8}), ({22, 6})}
+            box.Select(word(0), word(1))
+            Assert.Equal(FontStyle.Italic, box.SelectionFont.Style)
+        Next
+        Assert.Equal({"DejaVu Serif", "24"}, {box.SelectionFont.Name, box.SelectionFont.Size.ToString})
+    End Sub
+
+    <Fact>
     Public Sub CancelHandsBackNothing()
         Dim box As New MyAytRichTextBox With {.Text = "Hello world"}
         Dim rtf As String = box.Rtf

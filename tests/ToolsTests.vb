@@ -142,21 +142,22 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub FontChangeReachesEveryItem()
-        ' The answer is two paragraphs, its first word bold.
-        Dim answer As String = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs24\b Because\b0 .\par It is.\par}"
-        Dim question As New ItemLongAnswer With {.TextString1 = "Why?", .TextRtf1 = Rtf("Why?"), .TextString2 = "Because." & vbLf & "It is.", .TextRtf2 = answer}
+        ' The answer is two paragraphs, a word of the first bold.
+        Dim answer As String = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs24 It is \b so\b0 .\par Because.\par}"
+        Dim question As New ItemLongAnswer With {.TextString1 = "Why?", .TextRtf1 = Rtf("Why?"), .TextString2 = "It is so." & vbLf & "Because.", .TextRtf2 = answer}
         Dim view As UDesignView = DesignView(Title("One"), question, Title("Two"))
         Dim fonts As DefaultFonts = CType(Workspace.AppSettings.MyDefaultFonts.Clone, DefaultFonts)
-        fonts.Questions.Font = New Font(FontFamily.GenericSansSerif, 20)
+        fonts.Questions.Font = New Font("DejaVu Serif", 20)
         fonts.SectionTitles.Font = New Font(FontFamily.GenericSansSerif, 20)
 
         Dim newFonts As DefaultFonts
         Using form As New FormGlobalFont With {.CurrentDefaultFonts = fonts}
             form.Show()
-            ' Questions and section titles: their size is applied to the test.
+            ' Questions and section titles: their size is applied to the test, and the questions' face.
             For Each part As Integer In {3, 6}
                 form.ListBoxParts.SelectedIndex = part
                 form.CheckBoxSize.Checked = True
+                form.CheckBoxFace.Checked = (part = 3)
             Next
             form.ButtonOk.PerformClick()
             newFonts = form.NewDefaultFonts
@@ -173,10 +174,11 @@ Public Class ToolsTests
             End Using
         Next
         Using box As New MyAytRichTextBox With {.Rtf = question.TextRtf2}
-            Assert.Equal("Because." & vbLf & "It is.", box.Text)
-            box.Select(0, 1)
+            Assert.Equal("It is so." & vbLf & "Because.", box.Text)
+            box.Select(6, 2)
             Assert.True(box.SelectionFont.Bold)
-            box.Select(9, 1)
+            Assert.Equal("DejaVu Serif", box.SelectionFont.Name)
+            box.Select(0, 5)
             Assert.False(box.SelectionFont.Bold)
         End Using
     End Sub

@@ -48,7 +48,9 @@ Namespace Keyoti.RapidSpell
         ''' <summary>
         ''' The RTF of the selection. Mono's RichTextBox ends it with a \par even where the selection
         ''' does not take in the end of a line, as the Windows control does not; and it reads a final
-        ''' \par as a line break.
+        ''' \par as a line break. It can give the text after RTF put in place of the selection the
+        ''' format of the RTF's last run, so there the text goes in plain (where it differs from the
+        ''' selection's) and each of its runs then takes its font and colour.
         ''' </summary>
         Public Shadows Property SelectedRtf As String
             Get
@@ -57,7 +59,28 @@ Namespace Keyoti.RapidSpell
                 Return WithoutFinalPar(value)
             End Get
             Set(value As String)
-                MyBase.SelectedRtf = WithoutFinalPar(value)
+                If Type.GetType("Mono.Runtime") Is Nothing Then
+                    MyBase.SelectedRtf = WithoutFinalPar(value)
+                    Return
+                End If
+                Dim start As Integer = SelectionStart
+                Using source As New RichTextBox With {.Rtf = WithFinalPar(value)}
+                    Dim inserted As String = If(source.Text.EndsWith(vbLf), source.Text.Substring(0, source.TextLength - 1), source.Text)
+                    If SelectedText <> inserted Then SelectedText = inserted
+                    Dim runStart As Integer = 0
+                    For i As Integer = 1 To inserted.Length
+                        source.Select(runStart, 1)
+                        Dim font As Font = source.SelectionFont, color As Color = source.SelectionColor
+                        If i < inserted.Length Then source.Select(i, 1)
+                        If i = inserted.Length OrElse Not font.Equals(source.SelectionFont) OrElse color <> source.SelectionColor Then
+                            [Select](start + runStart, i - runStart)
+                            SelectionFont = font
+                            SelectionColor = color
+                            runStart = i
+                        End If
+                    Next
+                    [Select](start + inserted.Length, 0)
+                End Using
             End Set
         End Property
 

@@ -532,6 +532,7 @@ Namespace Telerik.WinControls.UI
             End Get
             Set(value As String)
                 m_combo.Text = value
+                If String.IsNullOrEmpty(value) Then m_combo.SelectedIndex = -1 ' a list of fixed choices keeps its choice when given no text
             End Set
         End Property
 
