@@ -771,8 +771,8 @@ Public Class FormImport
                         ' handle answer line
                         Dim myAnswer As ImportItemAnswer
                         myAnswer = New ImportItemAnswer
-                        ' Choice text keeps its letter and any leading "*". Only the "*" is
-                        ' removed later.
+                        ' Choice text keeps its letter and any leading "*" until the choice is
+                        ' made, where both are removed.
                         myAnswer.Text = line.Trim
                         myImportItem.Answers.Add(myAnswer)
                         ' check if too many choices
@@ -843,7 +843,7 @@ Public Class FormImport
             myAnswerText = myImportItem.Answers(answerIndex).Text
             If Not previouslyMarkedCorrect Then
                 ' Choices come from nonblank lines, so a first character always exists. "*B. Rome"
-                ' becomes the selected choice "B. Rome", keeping its letter.
+                ' becomes the selected choice "Rome".
                 If myAnswerText.Substring(0, 1) = "*" Then
                     myChoice.SelectedKey = True
                     ' remove indicator character in answer string
@@ -856,6 +856,7 @@ Public Class FormImport
                     myChoice.SelectedKey = True
                 End If
             End If
+            myAnswerText = myAnswerText.Substring(GetAnswerLetterLength(myAnswerText)).Trim
             myChoice.TextString = myAnswerText
             myChoice.TextRtf = RichTextUtilities.TextToRtf(myChoice.TextString)
             result.Choices.Add(myChoice)
@@ -890,6 +891,7 @@ Public Class FormImport
                     myChoice.SelectedKey = True
                 End If
             End If
+            myAnswerText = myAnswerText.Substring(GetAnswerLetterLength(myAnswerText)).Trim
             myChoice.TextString = myAnswerText
             myChoice.TextRtf = RichTextUtilities.TextToRtf(myChoice.TextString)
             result.Choices.Add(myChoice)

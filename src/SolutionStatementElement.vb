@@ -82,8 +82,8 @@ Public Class SolutionStatementElement
         End If
 
         ' The two bubbles always receive opposite values derived from isFalse.
-        Ellipse1 = New MyEllipse(ellipseDiameter, properties.SolutionLayout.BubbleColor, properties.SolutionLayout.KeyBubbleColor, properties.SolutionLayout.BubblesVisible, isFalse)
-        Ellipse2 = New MyEllipse(ellipseDiameter, properties.SolutionLayout.BubbleColor, properties.SolutionLayout.KeyBubbleColor, properties.SolutionLayout.BubblesVisible, Not isFalse)
+        Ellipse1 = New MyEllipse(ellipseDiameter, properties.SolutionLayout.BubbleColor, properties.SolutionLayout.KeyBubbleColor, properties.SolutionLayout.BubblesVisible, Not isFalse)
+        Ellipse2 = New MyEllipse(ellipseDiameter, properties.SolutionLayout.BubbleColor, properties.SolutionLayout.KeyBubbleColor, properties.SolutionLayout.BubblesVisible, isFalse)
 
         Me.RichTextLabel = New RichTextLabel(rtfString, textString, richTextWidth, False, False, Me.LineSpacing, 0, 0, _
                                              properties.SolutionLayout.KeyTextColor, False, _

@@ -117,14 +117,14 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
-    Public Sub ModifiedAikenTakesTheStarredChoiceSkipsShortLabelsAndKeepsLetters()
+    Public Sub ModifiedAikenTakesTheStarredChoiceSkipsShortLabelsAndTakesOffLetters()
         Dim items = Import("ReadLinesModifiedAiken", Lines(
             "Q1", "Which number is even?", "A. 3", "*B. 4", "C. 5", "",
             "Grass is green.", "*A. True", "B. False"))
 
         Assert.Equal(2, items.Count)
         Assert.Equal("Which number is even?", items(0).TextString1)
-        Assert.Equal({"A. 3", "B. 4", "C. 5"}, Texts(items(0)))
+        Assert.Equal({"3", "4", "5"}, Texts(items(0)))
         Assert.Equal({False, True, False}, Keys(items(0)))
         Assert.IsType(Of ItemTrueFalse)(items(1))
         Assert.Equal({True, False}, Keys(items(1)))
@@ -287,7 +287,9 @@ Public Class ImportExportTests
         Dim back = Import("ReadLinesAiken", Export("ExportDataAiken", items))
         Assert.Equal({False, True}, Keys(back(0)))
         Assert.Equal({False, True}, Keys(back(1)))
-        Assert.Equal({False, True}, Keys(Import("ReadLinesModifiedAiken", modified)(0)))
+        Dim modifiedBack = Import("ReadLinesModifiedAiken", modified)
+        Assert.Equal({False, True}, Keys(modifiedBack(0)))
+        Assert.Equal({"Rome", "Paris"}, Texts(modifiedBack(0)))
     End Sub
 
     <Fact>

@@ -177,6 +177,23 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
+    Public Sub SolutionFillsTheFirstBubbleOfATrueStatementAndTheSecondOfAFalseOne()
+        Dim statements As New ItemStatements With {.TextString1 = "Which are prime?", .QuestionNumber = "1"}
+        For Each statement As Tuple(Of String, Boolean) In {Tuple.Create("Two", False), Tuple.Create("Four", True)}
+            statements.StatementItems.Add(New StatementItem With {.TextString = statement.Item1, .IsFalse = statement.Item2})
+        Next
+        Dim items As New TestItemCollection From {statements}
+        Using document As Document = BuildDocument(items), solution As New SolutionDocument
+            solution.TransferPrintDocument(document.MyPrintDocument)
+            solution.MyProperties.TransferDocumentProperties(document.MyProperties)
+            solution.DataItems = items
+            solution.BuildView(False, False)
+            Dim bubbles = solution.SolutionItems(0).Elements.OfType(Of SolutionStatementElement).Select(Function(element) {element.Ellipse1.Filled, element.Ellipse2.Filled}).ToList
+            Assert.Equal({({True, False}), ({False, True})}, bubbles)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SolutionFillsEachBlankWithItsWordInTheKeyColor()
         Dim blank As New ItemFillBlank With {.TextString1 = "The sun [1]_____ in the east.", .QuestionNumber = "1"}
         Using box As New RichTextBox
