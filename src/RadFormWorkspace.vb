@@ -584,7 +584,14 @@ Public Class RadFormWorkspace
         UpdateSaveButtonState()
         UpdateDesignUndoButtonState()
         ComboBoxZoom.Enabled = CurrentTest IsNot Nothing AndAlso CurrentTest.RadPageView1.SelectedPage IsNot CurrentTest.PageDesignView
-        If CurrentTest IsNot Nothing Then CurrentTest.MyDesignView.UpdateInfo()
+        If CurrentTest Is Nothing Then Return
+        CurrentTest.MyDesignView.UpdateInfo()
+        ' The zoom box shows the zoom of the selected test's view, as when its view page changes.
+        Select Case CurrentTest.RadPageView1.SelectedPage.Name
+            Case "PageDocumentView" : UpdateDocumentZoom(CurrentTest.MyDocumentView.MyDocument.Zoom)
+            Case "PageAnswerSheetView" : UpdateAnswerSheetZoom(CurrentTest.MyAnswerSheetView.MyAnswerSheet.Zoom)
+            Case "PageSolutionView" : UpdateSolutionZoom(CurrentTest.MySolutionView.MySolution.Zoom)
+        End Select
     End Sub
 
 #End Region

@@ -151,6 +151,27 @@ Public Class WorkspaceTests
     End Sub
 
     <Fact>
+    Public Sub ZoomBoxShowsTheZoomOfTheSelectedTestsView()
+        Assert.NotEqual(IntPtr.Zero, Workspace.TabControlTests.Handle) ' as in the shown window, where a click on a tab raises SelectedIndexChanged
+        Dim tests As New List(Of TestDoc)
+        For Each zoom As String In {"80", "125"}
+            Workspace.NewTest()
+            tests.Add(Workspace.CurrentTest)
+            Workspace.CurrentTest.RadPageView1.SelectedPage = Workspace.CurrentTest.PageDocumentView
+            Workspace.ComboBoxZoom.SelectedItem = zoom
+        Next
+        Workspace.TabControlTests.SelectedTab = CType(tests(0).Parent, TabPage)
+        Assert.Equal("80", Workspace.ComboBoxZoom.Text)
+        Workspace.TabControlTests.SelectedTab = CType(tests(1).Parent, TabPage)
+        Assert.Equal("125", Workspace.ComboBoxZoom.Text)
+        For Each test As TestDoc In tests
+            test.TestIsChanged = False
+            Workspace.TabControlTests.SelectedTab = CType(test.Parent, TabPage)
+            Workspace.CloseTest()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ErrorEscapingAnEventReachesTheErrorReport()
         ' The program's start, made as the program makes it, joins its handlers to the running program.
         Assert.NotNull(Global.ZallaLor.RalleFen.My.MyProject.Application)
