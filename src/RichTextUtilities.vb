@@ -71,7 +71,7 @@ Public Module RichTextUtilities
         m_myRichTextBox1.Font = FontUtilities.AcquireDefaultDocumentFont
         m_myRichTextBox1.ForeColor = RadFormWorkspace.AppSettings.MyDefaultFonts.Questions.Color
         m_myRichTextBox1.Text = text
-        Return m_myRichTextBox1.Rtf
+        Return MonoRichTextBox.WithTextEscaped(m_myRichTextBox1.Rtf, m_myRichTextBox1.Text)
     End Function
 
     Public Function TextToRtfWithRtl(ByVal text As String, ByVal myFont As Font, ByVal myColor As Color) As String
