@@ -327,6 +327,7 @@ Partial Public Class FormTextEditor
             End Using
             box.Select(selectionStart, selectionLength)
         End If
+        MonoRichTextBox.LayOutAgain(box)
         CommandExecuted()
     End Sub
 

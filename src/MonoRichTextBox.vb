@@ -149,6 +149,18 @@ Friend Module MonoRichTextBox
     End Sub
 
     ''' <summary>
+    ''' On Mono, lays the box's text out again with ForgetKernedFonts and draws it all. After a
+    ''' change of font on a line that mixes fonts, Mono's box has placed the characters by the text
+    ''' before them, and its line then ends short of them: the selection and the part it draws
+    ''' again stop there, and the text after it is left undrawn.
+    ''' </summary>
+    Friend Sub LayOutAgain(box As RichTextBox)
+        If Not IsMono Then Return
+        ForgetKernedFonts()
+        GetType(TextBoxBase).GetMethod("CalculateDocument", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, Nothing)
+    End Sub
+
+    ''' <summary>
     ''' The font of the box's selection as the Windows box gives it: Nothing where the selection
     ''' mixes fonts, and for an empty selection the font of the character before it. Mono's box
     ''' takes the selection's length from the last SelectionLength set, not from a selection made

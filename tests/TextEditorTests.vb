@@ -68,7 +68,7 @@ Public Class TextEditorTests
 
     <Fact>
     Public Sub StylesAddUpOnAWordChosenWithTheMouseAndAMixedSelectionKeepsThem()
-        Dim box As New MyAytRichTextBox With {.Text = "Find the area of this circle"}
+        Dim box As New MyAytRichTextBox With {.Text = "Find the area of this circle now."}
         Edit(box, Sub(editor)
                       ' a double click on "area", as the user chooses a word
                       Dim text As RichTextBox = editor.AytRichTextBox1
@@ -87,6 +87,8 @@ Public Class TextEditorTests
                       text.Select(0, 4)
                       editor.CommandBarButtonSelectAll.PerformClick()
                       editor.CommandBarButtonItalic.PerformClick()
+                      ' the box lays out the text after "circle" after it, so it draws it
+                      Assert.True(text.GetPositionFromCharIndex(32).X > text.GetPositionFromCharIndex(27).X)
                       text.Select(5, 8)
                       editor.CommandBarButtonUnderline.PerformClick()
                       editor.ButtonOk.PerformClick()
