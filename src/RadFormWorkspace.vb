@@ -117,6 +117,9 @@ Public Class RadFormWorkspace
     End Property
 
     Private Sub AddTest(doc As TestDoc)
+        doc.MyDocumentView.MyDocument.Zoom = AppSettings.DocumentZoom
+        doc.MyAnswerSheetView.MyAnswerSheet.Zoom = AppSettings.AnswerSheetZoom
+        doc.MySolutionView.MySolution.Zoom = AppSettings.SolutionZoom
         Dim page As New TabPage(doc.TestFileNameNoExt)
         doc.Dock = DockStyle.Fill
         page.Controls.Add(doc)
@@ -132,9 +135,6 @@ Public Class RadFormWorkspace
         Dim name = "Test" & MyGlobalVariables.CurrentDocumentNumber
         MyGlobalVariables.CurrentDocumentNumber += 1
         Dim doc As New TestDoc(name & ".tst", name, String.Empty)
-        doc.MyDocumentView.MyDocument.Zoom = AppSettings.DocumentZoom
-        doc.MyAnswerSheetView.MyAnswerSheet.Zoom = AppSettings.AnswerSheetZoom
-        doc.MySolutionView.MySolution.Zoom = AppSettings.SolutionZoom
         AddTest(doc)
         doc.CreateNew()
     End Sub

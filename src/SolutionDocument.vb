@@ -52,6 +52,13 @@ Public Class SolutionDocument
     ''' </summary>
     Public Sub TransferPrintDocument(printDocument As Printing.PrintDocument)
         MyPrintDocument.PrinterSettings = CType(printDocument.PrinterSettings.Clone, Printing.PrinterSettings)
+        ' Mono's Clone gives the default printer with its own paper, so the printer and page are set again.
+        MyPrintDocument.PrinterSettings.PrinterName = printDocument.PrinterSettings.PrinterName
+        With printDocument.PrinterSettings.DefaultPageSettings
+            MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = .PaperSize
+            MyPrintDocument.PrinterSettings.DefaultPageSettings.Landscape = .Landscape
+            MyPrintDocument.PrinterSettings.DefaultPageSettings.Margins = CType(.Margins.Clone, Printing.Margins)
+        End With
         MyPrintDocument.DefaultPageSettings = CType(printDocument.DefaultPageSettings.Clone, Printing.PageSettings)
         UpdatePageDimensions()
     End Sub

@@ -671,6 +671,8 @@ Public Class TestDoc
     ''' one-based item number.
     ''' </summary>
     Public Sub CreateNew()
+        Me.MyDocumentView.MyDocument.SetPrinterAndPageSettings()
+        Me.MyAnswerSheetView.MyAnswerSheet.SetPrinterAndPageSettings()
         Me.MyDocumentView.UpdateView(Me.MyDesignView.TestItems, False, Me.MyDesignView.CurrentDataItemIndex + 1)
         Me.MyDesignView.DocumentMustRedraw = False
         Me.MyAnswerSheetView.CreateView(Me.MyDesignView.TestItems)

@@ -89,8 +89,14 @@ Public Class WorkspaceTests
         test.MyAnswerSheetView.MyAnswerSheet.Properties.AnswerSheetLayout.ItemSpacing = 44
         test.MySolutionView.MySolution.MyProperties.NotesLeader = "Remarks:"
         Assert.True(test.SaveData(filePath))
+        Dim pageSize As New Size(test.MyDocumentView.MyDocument.BoundsWidth, test.MyDocumentView.MyDocument.BoundsHeight)
+        Workspace.AppSettings.DocumentZoom = 90
 
         Dim opened As TestDoc = Workspace.OpenTest(filePath)
+        Assert.Equal(pageSize, New Size(opened.MyDocumentView.MyDocument.BoundsWidth, opened.MyDocumentView.MyDocument.BoundsHeight))
+        Assert.Equal(90, opened.MyDocumentView.MyDocument.Zoom)
+        opened.RadPageView1.SelectedPage = opened.PageSolutionView
+        Assert.Equal(pageSize, New Size(opened.MySolutionView.MySolution.BoundsWidth, opened.MySolutionView.MySolution.BoundsHeight))
         Assert.Equal({"Capital of France?", "Part B"}, opened.MyDesignView.TestItems.Select(Function(item) item.TextString1.TrimEnd()).ToArray)
         Dim choices = DirectCast(opened.MyDesignView.TestItems(0), ItemMultipleChoice).Choices
         Assert.Equal({"Paris", "Rome"}, choices.Select(Function(choice) choice.TextString.TrimEnd()).ToArray)
