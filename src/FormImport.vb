@@ -2979,7 +2979,7 @@ Public Class FormImport
                 End If
             Next
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
@@ -3023,8 +3023,8 @@ Public Class FormImport
             Next
 
             'convert all underscore blocks to "#"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[.*?\]", "[#]"))
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "_", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[.*?\]", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "_", ""))
 
 
             ' handle case where [and] are at beginning and end of fill blank
@@ -3076,7 +3076,7 @@ Public Class FormImport
                 End If
             Next
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
 
         Finally
             If rtb IsNot Nothing Then
@@ -3099,7 +3099,7 @@ Public Class FormImport
             rtb = New System.Windows.Forms.RichTextBox
             rtb.Rtf = originalRtf
             ' replace answer blocks with answer lines
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[.*?\]", "[#]____________")
+            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[.*?\]", "[#]____________")
             ' Worked example: "Paris is the [capital] of [France]." becomes "Paris is the [1]____
             ' of [2]____." with the full underscore run. The last character is never examined. It
             ' cannot be a "#" needing a number, because every "#" is followed by "]".
@@ -3123,7 +3123,7 @@ Public Class FormImport
                 selectionIndex += 1
             Loop
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
@@ -3168,10 +3168,10 @@ Public Class FormImport
             Next
 
             ' remove the ending brackets "]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\]", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[", "[#]"))
 
             ' create answer string in blanks
             Do While selectionIndex2 < rtb.TextLength - 1
@@ -3194,7 +3194,7 @@ Public Class FormImport
                 selectionIndex2 += 1
             Loop
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
@@ -3261,7 +3261,7 @@ Public Class FormImport
             rtb = New System.Windows.Forms.RichTextBox
             rtb.Rtf = originalRtf
             ' remove the equals
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\=", "")
+            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\=", "")
 
             ' get the answer text between the braces
             result = New WordItemCollection
@@ -3320,7 +3320,7 @@ Public Class FormImport
             Next
 
             ' replace answer blocks with answer lines
-            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[.*?\]", "[#]____________")
+            rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[.*?\]", "[#]____________")
             While selectionIndex < rtb.TextLength - 1
                 rtb.Select(selectionIndex, 1)
                 answer = rtb.SelectedText
@@ -3338,7 +3338,7 @@ Public Class FormImport
                 selectionIndex += 1
             End While
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then
@@ -3393,13 +3393,13 @@ Public Class FormImport
             Next
 
             ' remove the ending brackets "]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\]", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\]", ""))
 
             ' remove the equals
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\=", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\=", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(rtb.Rtf, "\[", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[", "[#]"))
 
             Do While selectionIndex2 < rtb.TextLength - 1
                 rtb.Select(selectionIndex2, 1)
@@ -3418,7 +3418,7 @@ Public Class FormImport
                 selectionIndex2 += 1
             Loop
 
-            Return rtb.Rtf
+            Return MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text)
         Finally
             If rtb IsNot Nothing Then
                 If Not rtb.IsDisposed Then

@@ -189,7 +189,7 @@ Public Class ImportExportTests
             "::Q1::", "What is 2+2?", "{", "~3", "=4", "}", "",
             "::Q2::", "The sun is cold.", "{FALSE}", "",
             "::Q3::", "Match the sounds.", "{", "=Dog -> Bark", "=Cat -> Meow", "}", "",
-            "::Q4::", "The capital of Italy is {=Rome} and the capital of Spain is {=Madrid}.", "",
+            "::Q4::", "The capital of Côte d'Ivoire is {=Yamoussoukro} and the capital of Japan is {=Tōkyō}.", "",
             "::Q5::", "Pick the primes.", "{", "~%50%2", "~%50%3", "~4", "}"))
 
         Assert.Equal({"Multiple Choice", "True False", "Matching", "Fill-in-the-Blanks", "Multiple Choice"}, items.Select(Function(i) i.MyInternalName).ToArray)
@@ -197,8 +197,9 @@ Public Class ImportExportTests
         Assert.Equal({False, True}, Keys(items(0)))
         Assert.Equal({False, True}, Keys(items(1)))
         Assert.Equal({"Dog=Bark", "Cat=Meow"}, Pairs(items(2)))
-        Assert.Equal({"Rome", "Madrid"}, CType(items(3), ItemFillBlank).Words.Select(Function(w) w.WordText).ToArray)
-        Assert.Matches("^The capital of Italy is \[1\]_+ and the capital of Spain is \[2\]_+\.$", items(3).TextString1.TrimEnd())
+        Assert.Equal({"Yamoussoukro", "Tōkyō"}, CType(items(3), ItemFillBlank).Words.Select(Function(w) w.WordText).ToArray)
+        Assert.Matches("^The capital of Côte d'Ivoire is \[1\]_+ and the capital of Japan is \[2\]_+\.$", items(3).TextString1.TrimEnd())
+        Assert.Equal("The capital of Côte d'Ivoire is [1]Yamoussoukro and the capital of Japan is [2]Tōkyō.", items(3).TextString2.TrimEnd())
         Assert.Equal({"2", "3", "4"}, Texts(items(4)))
         Assert.Equal({True, True, False}, Keys(items(4)))
     End Sub
