@@ -948,8 +948,11 @@ Public Class Document
                 'Convert hundredths to thousands
                 objDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert(objDialog.PageSettings.Margins, Printing.PrinterUnit.ThousandthsOfAnInch, Printing.PrinterUnit.HundredthsOfAMillimeter)
             End If
+            Dim paper As Printing.PaperSize = objDialog.PageSettings.PaperSize
             Try
                 If objDialog.ShowDialog(RadFormWorkspace) = DialogResult.OK Then
+                    ' Mono's dialog gives back the printer's paper of the same name even where no other size is chosen
+                    If objDialog.PageSettings.PaperSize.PaperName = paper.PaperName Then objDialog.PageSettings.PaperSize = paper
                     UpdatePageSettings()
                     dgResult = DialogResult.OK
                     Return DialogResult.OK
