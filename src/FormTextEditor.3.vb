@@ -193,6 +193,7 @@ Partial Public Class FormTextEditor
     ''' Every command ends here: the bar shows the new state and the text box has the focus again.
     ''' </summary>
     Private Sub CommandExecuted()
+        MonoRichTextBox.LayOutAgain(AytRichTextBox1)
         UpdateFormatButtons()
         UpdateEditButtons()
         AytRichTextBox1.Focus()
@@ -319,7 +320,8 @@ Partial Public Class FormTextEditor
                 scratch.Rtf = box.SelectedRtf
                 For i As Integer = 0 To Math.Min(selectionLength, scratch.TextLength) - 1
                     scratch.Select(i, 1)
-                    If scratch.SelectionFont IsNot Nothing Then scratch.SelectionFont = change(scratch.SelectionFont, scratch.SelectionCharOffset)
+                    ' A line break is left as it is: Mono's box gives its format to the character after it.
+                    If scratch.SelectionFont IsNot Nothing AndAlso scratch.SelectedText <> vbLf Then scratch.SelectionFont = change(scratch.SelectionFont, scratch.SelectionCharOffset)
                 Next
                 MonoRichTextBox.CombineRuns(scratch)
                 scratch.Select(0, selectionLength)
@@ -327,7 +329,6 @@ Partial Public Class FormTextEditor
             End Using
             box.Select(selectionStart, selectionLength)
         End If
-        MonoRichTextBox.LayOutAgain(box)
         CommandExecuted()
     End Sub
 

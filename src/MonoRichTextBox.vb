@@ -47,7 +47,7 @@ Friend Module MonoRichTextBox
     ''' which the Windows box takes as the end of the text; Mono's box reads it as a line break with
     ''' one more, empty line after it, and reads RTF without it into a box whose last character
     ''' can't be selected. So on Mono the RTF is read with its final \par and the extra line break
-    ''' is taken out.
+    ''' is taken out. The text is then laid out as LayOutAgain does.
     ''' </summary>
     Friend Sub SetRtf(box As RichTextBox, rtf As String)
         If Not IsMono Then
@@ -60,6 +60,7 @@ Friend Module MonoRichTextBox
             box.SelectedText = String.Empty
         End If
         box.Select(0, 0)
+        LayOutAgain(box)
     End Sub
 
     ''' <summary>

@@ -14,6 +14,15 @@ Namespace Global.ZallaLor.AYTRichTextBoxPrintControl
             Return GetCharIndexFromPosition(New Point(1, 1))
         End Function
 
+        ''' <summary>
+        ''' On a new size the box lays its text out again, with no font taken as kerned (see
+        ''' MonoRichTextBox.LayOutAgain).
+        ''' </summary>
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            ZallaLor.RalleFen.MonoRichTextBox.LayOutAgain(Me)
+        End Sub
+
     End Class
 
 End Namespace

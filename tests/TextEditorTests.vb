@@ -68,7 +68,7 @@ Public Class TextEditorTests
 
     <Fact>
     Public Sub StylesAddUpOnAWordChosenWithTheMouseAndAMixedSelectionKeepsThem()
-        Dim box As New MyAytRichTextBox With {.Text = "Find the area of this circle now."}
+        Dim box As New MyAytRichTextBox With {.Text = "Find the area of this circle now." & vbLf & "Delta"}
         Edit(box, Sub(editor)
                       ' a double click on "area", as the user chooses a word
                       Dim text As RichTextBox = editor.AytRichTextBox1
@@ -84,6 +84,8 @@ Public Class TextEditorTests
                       text.Select(22, 6)
                       editor.CommandBarDropDownListFonts.Text = "DejaVu Serif"
                       editor.CommandBarDropDownListFontSize.Text = "24"
+                      text.Select(34, 5)
+                      editor.CommandBarDropDownListFonts.Text = "DejaVu Sans Mono"
                       text.Select(0, 4)
                       editor.CommandBarButtonSelectAll.PerformClick()
                       editor.CommandBarButtonItalic.PerformClick()
@@ -102,6 +104,8 @@ Public Class TextEditorTests
             Assert.Equal(FontStyle.Italic, box.SelectionFont.Style)
         Next
         Assert.Equal({"DejaVu Serif", "24"}, {box.SelectionFont.Name, box.SelectionFont.Size.ToString})
+        box.Select(34, 1)
+        Assert.Equal({"DejaVu Sans Mono", "Italic"}, {box.SelectionFont.Name, box.SelectionFont.Style.ToString})
     End Sub
 
     <Fact>
