@@ -3023,8 +3023,8 @@ Public Class FormImport
             Next
 
             'convert all underscore blocks to "#"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[.*?\]", "[#]"))
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "_", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\[.*?\]", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "_", ""))
 
 
             ' handle case where [and] are at beginning and end of fill blank
@@ -3168,10 +3168,10 @@ Public Class FormImport
             Next
 
             ' remove the ending brackets "]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\]", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\]", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\[", "[#]"))
 
             ' create answer string in blanks
             Do While selectionIndex2 < rtb.TextLength - 1
@@ -3393,13 +3393,13 @@ Public Class FormImport
             Next
 
             ' remove the ending brackets "]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\]", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\]", ""))
 
             ' remove the equals
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\=", ""))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\=", ""))
 
             ' replace the opening bracket "[" with a label "[#]"
-            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.WithTextEscaped(rtb.Rtf, rtb.Text), "\[", "[#]"))
+            MonoRichTextBox.SetRtf(rtb, System.Text.RegularExpressions.Regex.Replace(MonoRichTextBox.GetRtf(rtb), "\[", "[#]"))
 
             Do While selectionIndex2 < rtb.TextLength - 1
                 rtb.Select(selectionIndex2, 1)
