@@ -15,12 +15,17 @@ Namespace Global.ZallaLor.AYTRichTextBoxPrintControl
         End Function
 
         ''' <summary>
-        ''' On a new size the box lays its text out again, with no font taken as kerned (see
-        ''' MonoRichTextBox.LayOutAgain).
+        ''' On a new size, and when shown again, the box lays its text out again, with no font taken
+        ''' as kerned (see MonoRichTextBox.LayOutAgain).
         ''' </summary>
         Protected Overrides Sub OnSizeChanged(e As EventArgs)
             MyBase.OnSizeChanged(e)
             ZallaLor.RalleFen.MonoRichTextBox.LayOutAgain(Me)
+        End Sub
+
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible Then ZallaLor.RalleFen.MonoRichTextBox.LayOutAgain(Me)
         End Sub
 
     End Class
