@@ -28,6 +28,19 @@ Namespace Global.ZallaLor.AYTRichTextBoxPrintControl
             If Visible Then ZallaLor.RalleFen.MonoRichTextBox.LayOutAgain(Me)
         End Sub
 
+        ''' <summary>
+        ''' The box's RTF. Given new RTF, the box lays its text out again, as on a new size.
+        ''' </summary>
+        Public Shadows Property Rtf As String
+            Get
+                Return MyBase.Rtf
+            End Get
+            Set(value As String)
+                MyBase.Rtf = value
+                ZallaLor.RalleFen.MonoRichTextBox.LayOutAgain(Me)
+            End Set
+        End Property
+
     End Class
 
 End Namespace
