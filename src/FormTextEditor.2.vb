@@ -110,7 +110,6 @@ Partial Public Class FormTextEditor
             End Try
 
             AytRichTextBox1.ResumeLayout()
-            MonoRichTextBox.LayOutAgain(AytRichTextBox1)
 
             ' Stored zoom values of 4 or less, including an unset 0, leave the track bar at its
             ' designer value.
