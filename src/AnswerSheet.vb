@@ -94,6 +94,7 @@ Public Class AnswerSheetShortAnswer
       Catch ex As NullReferenceException
         ' Invalid image
       End Try
+      m_answerPicture.Image = Nothing
     End If
     Return 0
   End Function
@@ -151,7 +152,7 @@ Public Class AnswerSheetShortAnswer
       ElseIf m_answerPicture.Alignment = "Bottom Left" Or m_answerPicture.Alignment = "Bottom Center" Or m_answerPicture.Alignment = "Bottom Right" Then
         column = RichAnswerLabel.SetLocation(column, newColumnDelegate, KeepTogether, InnerWidth)
         If Not KeepTogether Then
-          If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+          If m_answerPicture.DisplayHeight + ImagePadding > column.SpaceRemaining Then
             column = GetNewColumn(column, newColumnDelegate)
           End If
         End If
@@ -160,6 +161,26 @@ Public Class AnswerSheetShortAnswer
         m_answerPicture.Top = column.CurrentYPosition
         column.CurrentYPosition += m_answerPicture.DisplayHeight
         column.Particles.Add(m_answerPicture)
+      End If
+    Else
+      If Not KeepTogether Then
+        If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+          column = GetNewColumn(column, newColumnDelegate)
+        End If
+      End If
+      Dim pictureColumn As PageColumn = column
+      Dim pictureBottom As Decimal = column.CurrentYPosition + m_answerPicture.DisplayHeight
+      Dim textXPosition As Decimal = column.CurrentXPosition
+      AlignPicture(column, m_answerPicture, InnerWidth)
+      m_answerPicture.Top = column.CurrentYPosition
+      column.Particles.Add(m_answerPicture)
+      If m_answerPicture.Alignment = "Left of Text" Then
+        column.CurrentXPosition += m_answerPicture.DisplayWidth + ImagePadding
+      End If
+      column = RichAnswerLabel.SetLocation(column, newColumnDelegate, KeepTogether, m_answerTextWidth)
+      column.CurrentXPosition = textXPosition
+      If column Is pictureColumn AndAlso column.CurrentYPosition < pictureBottom Then
+        column.CurrentYPosition = pictureBottom
       End If
     End If
     Return column
@@ -179,10 +200,9 @@ Public Class AnswerSheetShortAnswer
           Case "Left", "Top Left", "Bottom Left", "Left of Text"
             picture.Left = column.PaddedLeft + column.MarksLeftIndent
           Case "Center", "Top Center", "Bottom Center"
-            ' In right-to-left layout CurrentXPosition is the right edge of the inner area, so
-            ' centre is subtracted. Example: x 500, inner 300, picture 100 gives 500 - 150 - 50
-            ' = 300.
-            picture.Left = column.CurrentXPosition - innerColumnWidth / 2 - picture.DisplayWidth / 2
+            ' In right-to-left layout SetLocation has already moved CurrentXPosition left by the
+            ' inner width, so it is the left edge of the inner area here too.
+            picture.Left = column.CurrentXPosition + innerColumnWidth / 2 - picture.DisplayWidth / 2
           Case "Right", "Top Right", "Bottom Right", "Right of Text"
             picture.Left = column.PaddedRight - column.Indent - picture.DisplayWidth
         End Select
@@ -349,7 +369,7 @@ Public Class AnswerSheetChoiceElement
         column.Particles.Add(m_label)
         ' The bubble starts after the full numbering width plus 4 scaled units, whatever the
         ' label width.
-        column.CurrentXPosition += m_elementNumberingWidth + ScalingUtilities.ScaleDrawingValue(4)
+        column.CurrentXPosition = xPosition + m_elementNumberingWidth + ScalingUtilities.ScaleDrawingValue(4)
         m_ellipse.Left = column.CurrentXPosition
         ' A label taller than the bubble gets the bubble centred vertically on it.
         If m_ellipse.Diameter < m_label.Height Then
