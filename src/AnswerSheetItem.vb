@@ -120,7 +120,7 @@ Public MustInherit Class AnswerSheetItem
         ' rounded to one place first, so 2.46 shows as "2.5".
         Dim marksRounded As Decimal = Decimal.Round(marksValue, 1)
         Dim marksRoundedFloor As Integer = Decimal.Floor(marksRounded)
-        If marksValue > marksRoundedFloor Then
+        If marksRounded > marksRoundedFloor Then
             marksText = marksRounded
         Else
             marksText = marksRoundedFloor
@@ -370,7 +370,7 @@ Public MustInherit Class AnswerSheetItem
         GetElementsHeight = Nothing
         For i = 0 To Elements.Count - 1
             If i = 0 Then
-                GetElementsHeight = Elements(i).Height
+                GetElementsHeight = Elements(i).Height + verticalElementSpacing
             ElseIf spaceRemaining < elementWidth Then
                 GetElementsHeight += Elements(i).Height + verticalElementSpacing
                 spaceRemaining = innerColumnWidth
@@ -395,8 +395,7 @@ Public MustInherit Class AnswerSheetItem
         Dim spaceRemaining As Decimal = InnerWidth
 
         If Elements.Count = 0 Then
-            ' With no elements, the precomputed Height is used. The spacing subtraction after this
-            ' If still applies.
+            ' With no elements, the precomputed Height is used.
             column.CurrentYPosition += Height
         Else
             'right to left
@@ -513,9 +512,9 @@ Public MustInherit Class AnswerSheetItem
 
             End If
 
+            'get rid of bottom element spacing
+            column.CurrentYPosition -= column.VerticalElementSpacing
         End If
-        'get rid of bottom element spacing
-        column.CurrentYPosition -= column.VerticalElementSpacing
 
         Return column
 
@@ -532,6 +531,7 @@ Public MustInherit Class AnswerSheetItem
                 ' These are the backing fields of the auto-implemented properties.
                 If _labels IsNot Nothing Then _labels.Dispose()
                 If _numberLabel IsNot Nothing Then _numberLabel.Dispose()
+                If _marksLabel IsNot Nothing Then _marksLabel.Dispose()
                 If _richAnswerLabel IsNot Nothing Then _richAnswerLabel.Dispose()
                 If _lines IsNot Nothing Then _lines.Dispose()
                 If _ellipses IsNot Nothing Then _ellipses.Dispose()
