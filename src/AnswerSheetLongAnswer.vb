@@ -121,6 +121,7 @@ Public Class AnswerSheetLongAnswer
             Catch ex As NullReferenceException
                 'Do nothing
             End Try
+            m_answerPicture.Image = Nothing
         End If
         Return 0
     End Function
@@ -193,7 +194,7 @@ Public Class AnswerSheetLongAnswer
                 Case "Bottom Left", "Bottom Center", "Bottom Right"
                     column = RichAnswerLabel.SetLocation(column, newColumnDelegate, KeepTogether, InnerWidth)
                     If Not KeepTogether Then
-                        If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+                        If m_answerPicture.DisplayHeight + ImagePadding > column.SpaceRemaining Then
                             column = GetNewColumn(column, newColumnDelegate)
                         End If
                     End If
@@ -203,6 +204,26 @@ Public Class AnswerSheetLongAnswer
                     column.CurrentYPosition += m_answerPicture.DisplayHeight
                     column.Particles.Add(m_answerPicture)
             End Select
+        Else
+            If Not KeepTogether Then
+                If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+                    column = GetNewColumn(column, newColumnDelegate)
+                End If
+            End If
+            Dim pictureColumn As PageColumn = column
+            Dim pictureBottom As Decimal = column.CurrentYPosition + m_answerPicture.DisplayHeight
+            Dim textXPosition As Decimal = column.CurrentXPosition
+            AlignPicture(column, m_answerPicture, InnerWidth)
+            m_answerPicture.Top = column.CurrentYPosition
+            column.Particles.Add(m_answerPicture)
+            If m_answerPicture.Alignment = "Left of Text" Then
+                column.CurrentXPosition += m_answerPicture.DisplayWidth + ImagePadding
+            End If
+            column = RichAnswerLabel.SetLocation(column, newColumnDelegate, KeepTogether, m_answerTextWidth)
+            column.CurrentXPosition = textXPosition
+            If column Is pictureColumn AndAlso column.CurrentYPosition < pictureBottom Then
+                column.CurrentYPosition = pictureBottom
+            End If
         End If
 
         Return column
@@ -211,8 +232,8 @@ Public Class AnswerSheetLongAnswer
 
     ''' <summary>
     ''' Sets picture.Left from its alignment and returns the column unchanged. In right-to-left
-    ''' layouts, centering is measured leftward from CurrentXPosition. Left-to-right example: X 50,
-    ''' width 400 and picture 100 give Left 200.
+    ''' layouts, centering is also measured rightward from CurrentXPosition. Left-to-right
+    ''' example: X 50, width 400 and picture 100 give Left 200.
     ''' </summary>
     Private Shared Function AlignPicture(column As PageColumn, picture As Picture, innerColumnWidth As Decimal) As PageColumn
         If picture.Image Is Nothing Then Return column
@@ -221,7 +242,7 @@ Public Class AnswerSheetLongAnswer
                 Case "Top Left", "Bottom Left", "Left of Text", "Left"
                     picture.Left = column.PaddedLeft + column.MarksLeftIndent
                 Case "Top Center", "Bottom Center", "Center"
-                    picture.Left = column.CurrentXPosition - (innerColumnWidth / 2) - (picture.DisplayWidth / 2)
+                    picture.Left = column.CurrentXPosition + (innerColumnWidth / 2) - (picture.DisplayWidth / 2)
                 Case "Top Right", "Bottom Right", "Right of Text", "Right"
                     picture.Left = column.PaddedRight - column.Indent - picture.DisplayWidth
             End Select
