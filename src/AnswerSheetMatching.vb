@@ -33,9 +33,8 @@ Public Class AnswerSheetMatching
 
         Dim objAnswerSheetMatchElement As AnswerSheetMatchElement
         Dim entryArray As ArrayList
-        ' Letters are made for the right-hand item count, while the loop below runs over the
-        ' left-hand items.
-        entryArray = StringUtilities.GetElementLetteringArray(objItemMatching.RightMatchItems.Count, properties.AnswerSheetLayout.ElementNumberingStyle, properties.AnswerSheetLayout.ElementNumberingFormat)
+        ' Letters are made for the left-hand item count, which the loop below runs over.
+        entryArray = StringUtilities.GetElementLetteringArray(objItemMatching.LeftMatchItems.Count, properties.AnswerSheetLayout.ElementNumberingStyle, properties.AnswerSheetLayout.ElementNumberingFormat)
         Dim matchIndexes As ArrayList
         ' The secondary style chooses whether match answers print as numbers or letters. Letters
         ' are made with no numbering format.
@@ -48,7 +47,7 @@ Public Class AnswerSheetMatching
         Dim entry As String = String.Empty
         Dim matchIndex As String = String.Empty
         For i = 0 To objItemMatching.LeftMatchItems.Count - 1
-            ' A left item past the end of the letters or the match indexes raises
+            ' A left item past the end of the match indexes raises
             ' ArgumentOutOfRangeException and gets no element. Left items with empty text are
             ' skipped as well.
             Try
