@@ -115,9 +115,9 @@ Public Class AnswerSheetMultiPart
                     column.CurrentYPosition += column.VerticalElementSpacing
                 Next
             End If
+            ' Remove the extra spacing added with the last element.
+            column.CurrentYPosition -= column.VerticalElementSpacing
         End If
-        ' Remove the extra spacing added with the last element.
-        column.CurrentYPosition -= column.VerticalElementSpacing
 
         Return column
 
