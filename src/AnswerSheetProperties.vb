@@ -90,8 +90,11 @@ Public Class AnswerSheetProperties
    ''' needed.
    ''' </summary>
    Public Sub New()
+      _myHeaderProperties.Dispose()
       MyHeaderProperties = CType(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultAnswerSheetHeaderProperties.Clone, HeaderProperties)
+      _myFooterProperties.Dispose()
       MyFooterProperties = CType(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultAnswerSheetFooterProperties.Clone, FooterProperties)
+      _myTitleGroupProperties.Dispose()
       MyTitleGroupProperties = CType(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultAnswerSheetTitleGroupProperties.Clone, TitleGroupProperties)
    End Sub
    ''' <summary>
