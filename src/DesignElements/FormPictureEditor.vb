@@ -535,6 +535,8 @@ Public Class FormPictureEditor
 
                             If newImage IsNot Nothing Then
                                 thumbnail = GetThumbnailImage(newImage)
+                                newImage.Dispose()
+                                newImage = Nothing
                             Else
                                 ' Files that cannot be read as images still get an entry, showing
                                 ' the error image, so the user can see they exist.
@@ -674,6 +676,9 @@ Public Class FormPictureEditor
             GetThumbnailImage = Nothing
             Exit Function
         Catch ex As OutOfMemoryException
+            GetThumbnailImage = Nothing
+            Exit Function
+        Catch ex As ArgumentException
             GetThumbnailImage = Nothing
             Exit Function
         End Try
@@ -828,7 +833,7 @@ Public Class FormPictureEditor
                 originalImageHeight = m_defaultImageSize
             End If
 
-            Dim resizedimageCid As Integer = ImageUtilities.GetResizedImageHeightWithoutResolution(OriginalImage, originalImageWidth)
+            Dim resizedimageCid As Integer = ImageUtilities.GetResizedImageWidthWithoutResolution(OriginalImage, originalImageWidth)
             Dim resizedimageRid As Integer = ImageUtilities.GetResizedImageHeightWithoutResolution(OriginalImage, originalImageHeight)
 
             ModifiedOriginalImage = ImageUtilities.ScaleImage(OriginalImage, resizedimageCid, resizedimageRid, True)
@@ -956,7 +961,9 @@ Public Class FormPictureEditor
             If m_myImage IsNot Nothing Then
                 'Some images may be cropped near to white space.
                 m_myImage = ImageUtilities.CropImageWhiteSpace(m_myImage)
-                ProcessImage(ImageUtilities.GetClonedImage(m_myImage))
+                Using clonedImage As Image = ImageUtilities.GetClonedImage(m_myImage)
+                    ProcessImage(clonedImage)
+                End Using
                 ' ImageFileName holds this fixed label for pasted pictures instead of a file name.
                 ImageFileName = "Pasted from Clipboard"
             End If
@@ -1044,11 +1051,12 @@ Public Class FormPictureEditor
         Dim header As Imaging.MetafileHeader
         Dim reductionFactor As Decimal
         Dim g As Graphics = Nothing
+        Dim clonedMetaFile As Imaging.Metafile = Nothing
         Try
-            ' Drawing and disposal work on a clone held in m_myMetaFile, which the Finally below
+            ' Drawing and disposal work on a clone held in clonedMetaFile, which the Finally below
             ' disposes. The metafile passed in is only read here.
-            m_myMetaFile = CType(myMetaFile.Clone(), Imaging.Metafile)
-            header = m_myMetaFile.GetMetafileHeader()
+            clonedMetaFile = CType(myMetaFile.Clone(), Imaging.Metafile)
+            header = clonedMetaFile.GetMetafileHeader()
             imageWidth = header.Bounds.Width
             imageHeight = header.Bounds.Height
             dpiX = CDec(header.DpiX)
@@ -1083,7 +1091,7 @@ Public Class FormPictureEditor
             Try
                 ' If the metafile cannot be drawn, Nothing is returned. GetMetaFileImageFromFile
                 ' then falls back to GetMetaFileThumbnailImageFromFile.
-                g.DrawImage(m_myMetaFile, drawRectangle)
+                g.DrawImage(clonedMetaFile, drawRectangle)
             Catch ex As System.Runtime.InteropServices.ExternalException
                 Return Nothing
             End Try
@@ -1095,7 +1103,7 @@ Public Class FormPictureEditor
                 g = Nothing
             End If
             If m_myBitmap IsNot Nothing Then m_myBitmap.Dispose()
-            If m_myMetaFile IsNot Nothing Then m_myMetaFile.Dispose()
+            If clonedMetaFile IsNot Nothing Then clonedMetaFile.Dispose()
         End Try
     End Function
 
@@ -1129,6 +1137,8 @@ Public Class FormPictureEditor
             Catch ex As AccessViolationException
                 Return GetErrorThumbnail()
             Catch ex As OutOfMemoryException
+                Return GetErrorThumbnail()
+            Catch ex As ArgumentException
                 Return GetErrorThumbnail()
             End Try
             ' A clone is returned because thumbnail and newImage are disposed in the Finally
