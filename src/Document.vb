@@ -327,8 +327,9 @@ Public Class Document
         ' A single bubble size is computed once and shared by every multiple choice item.
         myEllipseDiameter = StringUtilities.GetEllipseDiameter(MyProperties.DocumentLayout.BubbleSize, MyProperties.DocumentLayout.BubbleLabelFont, MyProperties.DocumentLayout.LabelsInBubbles)
 
-        ' Pages is cleared only in PageLayout, so here it still holds the pages of any earlier
-        ' build. The first-page border check in GetWorkAreaWidth depends on that count.
+        ' Pages is cleared here so that no pages of an earlier build remain. The first-page border
+        ' check in GetWorkAreaWidth depends on that count.
+        Pages.Clear()
         PageWidth = GetWorkAreaWidth()
         ColumnWidth = GetInnerColumnWidth(NumberOfColumns, PageWidth)
         ColumnHeight = GetInnerColumnHeight()
@@ -394,10 +395,10 @@ Public Class Document
                             myDocItem = New DocumentSectionTitle(myDataItem, MyProperties, ColumnWidth, ColumnHeight)
                         Case "PAGE BREAK".ToUpperInvariant
                             myDocItem = New DocumentPageBreak(myDataItem)
-                            ' A page break changes the column width for every item after it, not
-                            ' only for its own page. Any column count other than 1 gives half the
-                            ' work width less padding.
-                            ColumnWidth = GetInnerColumnWidth(myDocItem.Columns, PageWidth)
+                            ' A page break with a positive column count changes the column width
+                            ' for every item after it, not only for its own page. Any column count
+                            ' other than 1 gives half the work width less padding.
+                            If myDocItem.Columns > 0 Then ColumnWidth = GetInnerColumnWidth(myDocItem.Columns, PageWidth)
                         Case "NUMBERING RESTART".ToUpperInvariant
                         ' Continue For also skips the DoEvents call and the thumbnail counter at
                         ' the end of the loop.
@@ -767,7 +768,7 @@ Public Class Document
         'get column height taking into consideration whether a border is enabled
         columnHeight = InnerPageDimensions.Height - marginTop - marginBottom - adjustment
         If MyProperties.DocumentLayout.PageBorderVisibility = PageBorderEnumeration.AllPages Then
-            columnHeight -= (marginTop - marginBottom - marginBorder)
+            columnHeight -= (marginTop - marginBottom + marginBorder)
         End If
         'If we have a header or footer then those objects will affect the column height
         If MyHeader IsNot Nothing Then
