@@ -451,10 +451,14 @@ Public Class DocWordBank
                 End If
             Next
         End If
-        ' The column's X is restored to where the word bank started. Y is left at the top of
-        ' the last row started, plus the tallest row height seen.
+        ' The column's X is restored to where the word bank started. Y is left at the bottom
+        ' of the last row, matching Height.
         column.CurrentYPosition = savedYPos
-        column.CurrentYPosition += maxHeight
+        If counter > 0 Then
+            column.CurrentYPosition += maxHeight
+        ElseIf WordElements.Count > 0 Then
+            column.CurrentYPosition -= m_rowSpacing
+        End If
         column.CurrentXPosition = savedXpos
         Return column
     End Function
@@ -999,9 +1003,12 @@ Public Class FooterProperties
     End Function
     Friend Function ReadProperties(ByVal iterator As XPath.XPathNodeIterator, ByVal prefix As String) As Boolean
         ' The iterator is cloned so the caller's iterator keeps its position.
+        Dim oldImage As Image = Me.MyImage
         XmlUtilities.ReadProperties(iterator.Clone, Me, prefix)
+        If oldImage IsNot Nothing AndAlso oldImage IsNot Me.MyImage Then oldImage.Dispose()
         ' MyOriginalImage is not written to XML, so after loading it is rebuilt from the
         ' loaded MyImage.
+        If Me.MyOriginalImage IsNot Nothing Then Me.MyOriginalImage.Dispose()
         Me.MyOriginalImage = GetClonedImage(Me.MyImage)
         ' Always returns True; no result from the read is checked here.
         Return True
@@ -1013,6 +1020,8 @@ Public Class FooterProperties
     Protected Overridable Overloads Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If Me._myImage IsNot Nothing Then Me._myImage.Dispose()
+                If Me._myOriginalImage IsNot Nothing Then Me._myOriginalImage.Dispose()
             End If
         End If
         Me.disposedValue = True
@@ -1026,10 +1035,11 @@ Public Class FooterProperties
     End Sub
 #End Region
     Public Function Clone() As Object Implements System.ICloneable.Clone
-        ' MemberwiseClone copies references, so only MyImage gets its own copy. FieldFont,
-        ' MyOriginalImage and the strings are shared with the original.
+        ' MemberwiseClone copies references, so only MyImage and MyOriginalImage get their own
+        ' copies. FieldFont and the strings are shared with the original.
         Dim clonedSelf As FooterProperties = CType(Me.MemberwiseClone, FooterProperties)
         If Me.MyImage IsNot Nothing Then clonedSelf.MyImage = GetClonedImage(Me.MyImage)
+        If Me.MyOriginalImage IsNot Nothing Then clonedSelf.MyOriginalImage = GetClonedImage(Me.MyOriginalImage)
         Return clonedSelf
     End Function
 End Class
@@ -1046,6 +1056,7 @@ Public Class LegacyAnswerSheetPropertiesV3
             Return Me._textFont
         End Get
         Set(ByVal Value As Font)
+            If Me._textFont IsNot Nothing AndAlso Me._textFont IsNot Value Then Me._textFont.Dispose()
             Me._textFont = Value
         End Set
     End Property
@@ -1058,6 +1069,7 @@ Public Class LegacyAnswerSheetPropertiesV3
             Return Me._sectionTitleFont
         End Get
         Set(ByVal Value As Font)
+            If Me._sectionTitleFont IsNot Nothing AndAlso Me._sectionTitleFont IsNot Value Then Me._sectionTitleFont.Dispose()
             Me._sectionTitleFont = Value
         End Set
     End Property
