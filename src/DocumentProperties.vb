@@ -162,8 +162,11 @@ Public Class DocumentProperties
     Public Sub New()
         ' Each document takes a clone instead of the shared default instance, so the object
         ' this class later disposes is never the application default itself.
+        _myHeaderProperties.Dispose()
         MyHeaderProperties = DirectCast(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultDocumentHeaderProperties.Clone, HeaderProperties)
+        _myFooterProperties.Dispose()
         MyFooterProperties = DirectCast(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultDocumentFooterProperties.Clone, FooterProperties)
+        _myTitleGroupProperties.Dispose()
         MyTitleGroupProperties = DirectCast(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultDocumentTitleGroupProperties.Clone, TitleGroupProperties)
     End Sub
 #End Region
