@@ -272,10 +272,13 @@ Public Class DocumentQuestionItemProperties
 
     ' IDisposable
     Protected Overridable Sub Dispose(disposing As Boolean)
-        ' Repeated calls do nothing further. There are currently no resources to release in
-        ' either branch.
+        ' Repeated calls do nothing further. When disposing, the word bank's own Font copy is
+        ' released.
         If Not Me.disposedValue Then
             If disposing Then
+                If Me.FBWordBank IsNot Nothing AndAlso Me.FBWordBank.WordBankFont IsNot Nothing Then
+                    Me.FBWordBank.WordBankFont.Dispose()
+                End If
             End If
         End If
         Me.disposedValue = True
