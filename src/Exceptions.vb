@@ -193,7 +193,7 @@ Friend Module Exceptions
             innerReport = innerReport + String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION {0}: {1}{2}", CStr(indexer), innerEx.GetType(), vbCrLf)
             innerReport = innerReport + String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION MESSAGE: {0}{1}", innerEx.Message, vbCrLf)
             innerReport = innerReport + String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION SOURCE: {0}{1}", innerEx.Source, vbCrLf)
-            innerReport = innerReport + String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION STACK: {0}{1}{1}", builder, vbCrLf)
+            innerReport = innerReport + String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION STACK: {0}{1}{1}", If(indexer = 1, builder.ToString(), innerEx.StackTrace), vbCrLf)
             innerEx = innerEx.InnerException
             ' Only the first ten inner exceptions are reported, and any deeper ones are left out.
             If indexer = 10 Then Exit While
