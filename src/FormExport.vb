@@ -1087,7 +1087,7 @@ Public Class FormExport
                     strItem &= " -> "
 
                     'right item choice
-                    If j < Item1.LeftMatchItems.Count Then
+                    If j < Item1.RightMatchItems.Count Then
                         strItem &= Item1.RightMatchItems(j).TextString
                     Else
                         strItem &= "-" 'empty answer spots
@@ -1365,7 +1365,11 @@ Public Class FormExport
                     strItem &= " = "
 
                     'right item choice
-                    strItem &= Item1.RightMatchItems(j).TextString
+                    If j < Item1.RightMatchItems.Count Then
+                        strItem &= Item1.RightMatchItems(j).TextString
+                    Else
+                        strItem &= "-" 'empty answer spots
+                    End If
 
                     strItem &= ControlChars.NewLine
 
