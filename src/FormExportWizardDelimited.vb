@@ -238,25 +238,25 @@ Public Class FormExportWizardDelimited
                     Case "Is Sample"
                         delimitedRow += StringUtilities.GetYesNoFromBoolean(testItem.IsSample) + keepLastDelimiter
                     Case "Level"
-                        delimitedRow += testItem.Level + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(testItem.Level, keepLastDelimiter) + keepLastDelimiter
                     Case "Category"
-                        delimitedRow += testItem.Category + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(testItem.Category, keepLastDelimiter) + keepLastDelimiter
                     Case "Group"
-                        delimitedRow += testItem.Group + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(testItem.Group, keepLastDelimiter) + keepLastDelimiter
                     Case "Tag"
-                        delimitedRow += testItem.Tag + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(testItem.Tag, keepLastDelimiter) + keepLastDelimiter
                     Case "Notes"
                         value = testItem.Notes
                         ' Newlines and tabs are stripped so each question stays on one line. A tab
                         ' would also split the column when Tab is the delimiter.
                         value = StringUtilities.StripNewLinesAndTabs(value)
-                        delimitedRow += value + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(value, keepLastDelimiter) + keepLastDelimiter
                     Case "Has Picture"
                         delimitedRow += testItem.HasPicture + keepLastDelimiter
                     Case "Question/Text"
                         value = testItem.TextString1
                         value = StringUtilities.StripNewLinesAndTabs(value)
-                        delimitedRow += value + keepLastDelimiter
+                        delimitedRow += Me.QuoteField(value, keepLastDelimiter) + keepLastDelimiter
                 End Select
 
             Next
@@ -302,6 +302,18 @@ Public Class FormExportWizardDelimited
         End Select
 
         Return delimiter
+
+    End Function
+
+    Private Function QuoteField(value As String, delimiter As String) As String
+
+        If value Is Nothing OrElse delimiter = String.Empty Then Return value
+
+        If value.Contains(delimiter) OrElse value.Contains("""") Then
+            Return """" + value.Replace("""", """""") + """"
+        End If
+
+        Return value
 
     End Function
 
