@@ -1504,12 +1504,12 @@ Public Class FormImport
                 Continue For
             End If
 
-            If isAnswer Then
+            If isAnswer OrElse isQuestion Then
                 ' look for section subtitle or info
                 If line.ToLower.StartsWith("points:") OrElse line.ToLower.StartsWith("type:") OrElse IsNumeric(line.Substring(0, 1)) Then
                     ' An item is closed only when a Points:, Type: or numbered line follows its
-                    ' choices. Points: and Type: lines therefore belong to the question after
-                    ' them.
+                    ' choices or its question. Points: and Type: lines therefore belong to the
+                    ' question after them.
                     isAnswer = False
                     importItems.Add(currentItem)
                     currentItem = New ImportItem
@@ -2001,22 +2001,26 @@ Public Class FormImport
                             ' happens only for a "::" line that comes straight after a blank line.
                             myImportItems.Add(myImportItem)
                             myImportItem = New ImportItem
-                            ' do nothing
-                            Continue For
+                            line = GetGiftTextAfterTitle(line)
+                            If line = String.Empty Then Continue For
                         End If
                     End If
                 End If
                 If line.TrimStart.Length >= 2 Then
-                    ' Title lines are not kept. The line after a title becomes the question.
+                    ' Title text is not kept. The text after a title becomes the question.
                     If line.TrimStart.StartsWith("::") Then
                         isQuestionPart2Line = True
-                        ' do nothing
-                        Continue For
+                        line = GetGiftTextAfterTitle(line)
+                        If line = String.Empty Then Continue For
                     End If
                 End If
                 If isQuestionPart2Line Then
                     isQuestionPart2Line = False ' there is only one line currently
                     myImportItem.Question = line
+                    If line.EndsWith("}") AndAlso line.IndexOf("{") > 0 Then
+                        myImportItem.Question = line.Substring(0, line.IndexOf("{")).Trim
+                        line = line.Substring(line.IndexOf("{"))
+                    End If
                 End If
                 If line.Trim.Length >= 1 Then
                     If line.TrimStart.StartsWith("{") Then ' look for answers start
@@ -2065,6 +2069,13 @@ Public Class FormImport
 
 
     End Sub
+
+    Private Function GetGiftTextAfterTitle(ByVal line As String) As String
+        ' the title runs from the opening "::" to the next "::"
+        Dim titleEnd = line.IndexOf("::", line.IndexOf("::") + 2)
+        If titleEnd = -1 Then Return String.Empty
+        Return line.Substring(titleEnd + 2).Trim
+    End Function
 
     Private Sub ImportDataGift2(ByVal readLines() As String) ' read as single string
 
@@ -2371,6 +2382,7 @@ Public Class FormImport
         fullString = myImportItem.AnswerBlock.Trim
 
         Dim isCorrect As Boolean
+        Dim weightText = String.Empty
         Dim isPercentPrefix As Boolean
         Dim isPreviousEscape As Boolean
         For stringIndex = 0 To fullString.Length - 1
@@ -2394,15 +2406,23 @@ Public Class FormImport
                         ' mark line correct
                         isPercentPrefix = False
                         ' The first "%" opens a weight and the second closes it. Text between them
-                        ' is not added to the choice, and the closing "%" marks the choice
+                        ' is not added to the choice, and a positive weight marks the choice
                         ' selected.
-                        myChoice.SelectedKey = True
+                        Dim weight As Decimal
+                        If Decimal.TryParse(weightText, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, weight) AndAlso weight > 0 Then
+                            myChoice.SelectedKey = True
+                        End If
                     Else
                         isPercentPrefix = True
+                        weightText = String.Empty
                     End If
                 Else
                     ' gather answer match text
-                    If Not isPercentPrefix Then myChoice.TextString += testString ' drop back slash character
+                    If Not isPercentPrefix Then
+                        myChoice.TextString += testString ' drop back slash character
+                    Else
+                        weightText += testString
+                    End If
                 End If
                 isPreviousEscape = False
             End If
@@ -2678,9 +2698,9 @@ Public Class FormImport
                     If myXmlNodeDescription IsNot Nothing Then
                         noteText2 = myXmlNodeDescription.InnerText
                         Dim myValue As Decimal
-                        ' Decimal.TryParse uses the current culture's number format. A value it
+                        ' Decimal.TryParse uses the invariant number format. A value it
                         ' cannot parse leaves MarksValue as the new item had it.
-                        If Decimal.TryParse(noteText2, myValue) Then
+                        If Decimal.TryParse(noteText2, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, myValue) Then
                             myTestItem.MarksValue = myValue
                         End If
 
@@ -3668,6 +3688,7 @@ Public Class FormImport
             Next
 
             result = myApostrophes.Text
+            myApostrophes.Dispose()
         End If
         Return result
     End Function
