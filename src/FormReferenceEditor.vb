@@ -266,8 +266,12 @@ Public Class FormReferenceEditor
 
         Dim FakeSender As HostedTextBoxBase = DirectCast(Me.ContextMenuStripBasic.SourceControl, HostedTextBoxBase)
 
-        ' Cut, Copy and Paste start disabled in the designer and are enabled here when there is a
+        ' Cut, Copy and Paste are disabled on each opening and are enabled here when there is a
         ' selection or clipboard text.
+        CutToolStripMenuItemBasic.Enabled = False
+        CopyToolStripMenuItemBasic.Enabled = False
+        PasteToolStripMenuItemBasic.Enabled = False
+
         If FakeSender.SelectedText.Length > 0 Then
             CutToolStripMenuItemBasic.Enabled = True
             CopyToolStripMenuItemBasic.Enabled = True
