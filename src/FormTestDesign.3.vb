@@ -282,6 +282,7 @@ Partial Public Class FormTestDesign
                 ' Status is shown as a coloured dot only, with its text hidden. Values other than
                 ' the three listed get no image here.
                 If e.Column.Name = "columnStatus" Then
+                    e.CellElement.ResetValue(Telerik.WinControls.UI.LightVisualElement.ImageProperty, Telerik.WinControls.ValueResetFlags.Local)
                     If Not e.CellElement.Value Is Nothing Then
                         Dim myVal = e.CellElement.Value.ToString
                         Select Case myVal
@@ -294,6 +295,9 @@ Partial Public Class FormTestDesign
                         End Select
                     End If
                     e.CellElement.DrawText = False
+                Else
+                    e.CellElement.ResetValue(Telerik.WinControls.UI.LightVisualElement.ImageProperty, Telerik.WinControls.ValueResetFlags.Local)
+                    e.CellElement.ResetValue(Telerik.WinControls.UI.LightVisualElement.DrawTextProperty, Telerik.WinControls.ValueResetFlags.Local)
                 End If
             End If
         End If
@@ -313,7 +317,9 @@ Partial Public Class FormTestDesign
                 ' editor element.
                 RemoveHandler spinEditorElement.TextChanged, AddressOf el_TextChanged
                 AddHandler spinEditorElement.TextChanged, AddressOf el_TextChanged
-                spinEditorElement.TextBoxItem.TextBoxControl.Text = spinEditorElement.TextBoxItem.TextBoxControl.Text.TrimEnd("0"c)
+                If spinEditorElement.TextBoxItem.TextBoxControl.Text.Contains(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) Then
+                    spinEditorElement.TextBoxItem.TextBoxControl.Text = spinEditorElement.TextBoxItem.TextBoxControl.Text.TrimEnd("0"c)
+                End If
             End If
         End If
 
@@ -325,21 +331,23 @@ Partial Public Class FormTestDesign
                 ' el_PopupOpening.
                 m_dropDownListEditorElement.DropDownHeight = 75
                 Dim myListItem As Telerik.WinControls.UI.RadListDataItem = Nothing
-                myListItem = New Telerik.WinControls.UI.RadListDataItem
-                myListItem.Value = "Complete"
-                myListItem.Text = String.Empty
-                myListItem.Image = My.Resources.Green_Dot_16x16_scale_100
-                m_dropDownListEditorElement.Items.Add(myListItem)
-                myListItem = New Telerik.WinControls.UI.RadListDataItem
-                myListItem.Value = "Needs Review"
-                myListItem.Text = String.Empty
-                myListItem.Image = My.Resources.Orange_Dot_16x16_scale_100
-                m_dropDownListEditorElement.Items.Add(myListItem)
-                myListItem = New Telerik.WinControls.UI.RadListDataItem
-                myListItem.Value = "Under Construction"
-                myListItem.Text = String.Empty
-                myListItem.Image = My.Resources.Red_Dot_16x16_scale_100
-                m_dropDownListEditorElement.Items.Add(myListItem)
+                If m_dropDownListEditorElement.Items.Count = 0 Then
+                    myListItem = New Telerik.WinControls.UI.RadListDataItem
+                    myListItem.Value = "Complete"
+                    myListItem.Text = String.Empty
+                    myListItem.Image = My.Resources.Green_Dot_16x16_scale_100
+                    m_dropDownListEditorElement.Items.Add(myListItem)
+                    myListItem = New Telerik.WinControls.UI.RadListDataItem
+                    myListItem.Value = "Needs Review"
+                    myListItem.Text = String.Empty
+                    myListItem.Image = My.Resources.Orange_Dot_16x16_scale_100
+                    m_dropDownListEditorElement.Items.Add(myListItem)
+                    myListItem = New Telerik.WinControls.UI.RadListDataItem
+                    myListItem.Value = "Under Construction"
+                    myListItem.Text = String.Empty
+                    myListItem.Image = My.Resources.Red_Dot_16x16_scale_100
+                    m_dropDownListEditorElement.Items.Add(myListItem)
+                End If
                 ' Value and SelectedValue are both set so the list opens on the cell's current
                 ' status.
                 m_dropDownListEditorElement.Value = e.Value
@@ -395,7 +403,9 @@ Partial Public Class FormTestDesign
 
     Private Sub el_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim spinEditorElement = TryCast(sender, Telerik.WinControls.UI.RadSpinEditorElement)
-        spinEditorElement.TextBoxItem.TextBoxControl.Text = spinEditorElement.TextBoxItem.TextBoxControl.Text.TrimEnd("0"c)
+        If spinEditorElement.TextBoxItem.TextBoxControl.Text.Contains(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) Then
+            spinEditorElement.TextBoxItem.TextBoxControl.Text = spinEditorElement.TextBoxItem.TextBoxControl.Text.TrimEnd("0"c)
+        End If
     End Sub
 
     ''' <summary>

@@ -792,6 +792,8 @@ Namespace Telerik.WinControls.UI
         Public Shared ReadOnly DrawFillProperty As New RadProperty("DrawFill")
         Public Shared ReadOnly NumberOfColorsProperty As New RadProperty("NumberOfColors")
         Public Shared ReadOnly TextImageRelationProperty As New RadProperty("TextImageRelation")
+        Public Shared ReadOnly ImageProperty As New RadProperty("Image")
+        Public Shared ReadOnly DrawTextProperty As New RadProperty("DrawText")
 
         Private m_image As Image
 

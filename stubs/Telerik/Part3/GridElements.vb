@@ -86,6 +86,7 @@ Namespace Telerik.WinControls.UI
         Private ReadOnly m_defaultDrawFill As Boolean
         Private m_defaultBackColor As Color = Color.Empty
         Private m_defaultForeColor As Color = Color.Empty
+        Friend m_defaultDrawText As Boolean = True
 
         Friend Sub New(column As GridViewColumn, rowElement As GridRowElement)
             ColumnInfo = column
@@ -152,6 +153,10 @@ Namespace Telerik.WinControls.UI
                 NumberOfColors = 1
             ElseIf [property] Is TextImageRelationProperty Then
                 TextImageRelation = TextImageRelation.ImageBeforeText
+            ElseIf [property] Is ImageProperty Then
+                Image = Nothing
+            ElseIf [property] Is DrawTextProperty Then
+                DrawText = m_defaultDrawText
             End If
         End Sub
 
@@ -197,6 +202,7 @@ Namespace Telerik.WinControls.UI
             Children.Add(box)
             Dim value = Me.Value
             box.ToggleState = If(value IsNot Nothing AndAlso Not TypeOf value Is DBNull AndAlso CBool(value), ToggleState.On, ToggleState.Off)
+            m_defaultDrawText = False
             DrawText = False
         End Sub
     End Class
