@@ -334,6 +334,11 @@ Partial Public Class FormTestDesign
                         currentGroupType = "Questions"
                     End If
 
+                    If (currentGroup.NoRandomizeDesignItems = False AndAlso
+                        currentGroup.NoRandomizeQuestions = True) Then
+                        currentGroupType = "DesignItems"
+                    End If
+
                     If (currentGroup.NoRandomizeDesignItems = True AndAlso
                         currentGroup.NoRandomizeQuestions = True) Then
                         currentGroupType = "Nothing"
@@ -377,6 +382,16 @@ Partial Public Class FormTestDesign
 
                             'This is a question; therefore we can add it
                             'Don't include design items
+
+                            selectedItemIndex = shadowRow.ColumnItemIndex - 1
+                            groupItems.Add(RandomizedTestItems(selectedItemIndex).Clone) 'Clone so as not to reference original
+                            groupIndicies.Add(selectedItemIndex)
+
+                        End If
+
+                    ' DesignItems groups take only design items, and only when includeDesignItems is set.
+                    Case "DesignItems"
+                        If (includeDesignItems AndAlso shadowRow.ColumnIsQuestion = False) Then
 
                             selectedItemIndex = shadowRow.ColumnItemIndex - 1
                             groupItems.Add(RandomizedTestItems(selectedItemIndex).Clone) 'Clone so as not to reference original
