@@ -218,7 +218,7 @@ Partial Public Class FormTestDesign
         Dim listRowIndexes As List(Of Integer) = GetSelectedRowIndexes()
         Dim destRowIndex As Integer
         If listRowIndexes.Count = 0 Then
-            destRowIndex = RadGridView1.Rows.Count
+            destRowIndex = RadGridView1.Rows.Count - 1
         Else
             ' Pastes below the last selected row, keeping clipboard order.
             destRowIndex = listRowIndexes(listRowIndexes.Count - 1)
@@ -250,10 +250,9 @@ Partial Public Class FormTestDesign
         ' Confirm question
 
         Dim result As DialogResult = Utilities.ShowQuestionMessageYesNo(Me, "Are you sure you want to delete the selected item row(s)?")
-        If result = Windows.Forms.DialogResult.Yes Then
-            RemoveRows(listRowIndexes)
-        End If
-        ' The clipboard is emptied and an undo step is recorded whether or not the user confirmed.
+        If result <> Windows.Forms.DialogResult.Yes Then Return
+        RemoveRows(listRowIndexes)
+        ' The clipboard is emptied and an undo step is recorded once the user has confirmed.
         If m_clipboardRowsCollection IsNot Nothing Then m_clipboardRowsCollection.Clear()
 
         ' Reorder & Undoing
