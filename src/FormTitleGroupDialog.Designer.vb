@@ -7,10 +7,11 @@ Partial Class FormTitleGroupDialog
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-                _myTitleGroup.Dispose()
-                _myTitleGroupProperties.Dispose()
+            If disposing Then
+                components?.Dispose()
+                _myTitleGroup?.Dispose()
+                ' On OK the caller takes the properties over, so they are kept.
+                If DialogResult <> DialogResult.OK Then _myTitleGroupProperties?.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
