@@ -9,7 +9,7 @@ Imports ZallaLor.RalleFen.Enumerations
 
 ''' <summary>
 ''' Page-header settings for tests and worksheets. Clone deep-copies the two images, and Dispose
-''' releases nothing.
+''' releases the two images.
 ''' </summary>
 Public Class HeaderProperties
     Implements IDisposable
@@ -141,9 +141,12 @@ Public Class HeaderProperties
 
     Friend Function ReadProperties(iterator As XPathNodeIterator, prefix As String) As Boolean
         ' The iterator is cloned so the caller's position does not move.
+        Dim oldImage As Image = Me.MyImage
         XmlUtilities.ReadProperties(iterator.Clone, Me, prefix)
+        If oldImage IsNot Nothing AndAlso oldImage IsNot Me.MyImage Then oldImage.Dispose()
         ' MyOriginalImage carries XmlIgnore, so after a load it is rebuilt from the MyImage just
         ' read. This call always returns True.
+        If Me.MyOriginalImage IsNot Nothing Then Me.MyOriginalImage.Dispose()
         Me.MyOriginalImage = ImageUtilities.GetClonedImage(Me.MyImage)
         Return True
     End Function
@@ -154,6 +157,8 @@ Public Class HeaderProperties
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If Me.MyImage IsNot Nothing Then Me.MyImage.Dispose()
+                If Me.MyOriginalImage IsNot Nothing Then Me.MyOriginalImage.Dispose()
             End If
         End If
         Me.disposedValue = True
