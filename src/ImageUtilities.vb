@@ -20,7 +20,7 @@ Module ImageUtilities
 
     ''' <summary>
     ''' Shared by every thumbnail routine here. GetProportionalThumbnailImage and
-    ''' GetThumbnailFromFile2 overwrite it, and GetDocumentThumbnail disposes and clears it on exit,
+    ''' GetDocumentThumbnail dispose and clear it on exit, and GetThumbnailFromFile2 clears it on exit,
     ''' so calls must not overlap.
     ''' </summary>
     Private m_myThumbnail As Image = Nothing
@@ -298,6 +298,7 @@ Module ImageUtilities
         If image Is Nothing Then Return String.Empty
         Dim myBitMap As New Bitmap(image)
         Dim myArray As Byte() = ConvertImageToByteArray(myBitMap)
+        myBitMap.Dispose()
         Try
             Dim sReturn As String = Convert.ToBase64String(myArray)
             Return sReturn
@@ -352,7 +353,9 @@ Module ImageUtilities
             ' dpi grows from 2 inches to 25 inches wide.
             If myReturn.HorizontalResolution > 1199 OrElse myReturn.VerticalResolution > 1199 Then
                 If myReturn.HorizontalResolution < 2000 OrElse myReturn.VerticalResolution < 2000 Then
-                    myReturn = SetResolutionForLegacyImage(myReturn)
+                    Dim legacyImage As Image = SetResolutionForLegacyImage(myReturn)
+                    myReturn.Dispose()
+                    myReturn = legacyImage
                 End If
             End If
             ' get user preference for default picture resolution setting
@@ -361,7 +364,9 @@ Module ImageUtilities
                 ' 96, so an image just reset to 96 dpi is not reduced again.
                 Dim defaultResolution As Integer = GetDefaultResolution()
                 If myReturn.HorizontalResolution > defaultResolution OrElse myReturn.VerticalResolution > defaultResolution Then
-                    myReturn = DecreaseResolution(myReturn, defaultResolution)
+                    Dim reducedImage As Image = DecreaseResolution(myReturn, defaultResolution)
+                    myReturn.Dispose()
+                    myReturn = reducedImage
                 End If
             End If
 
@@ -377,13 +382,12 @@ Module ImageUtilities
     ''' </summary>
     Public Function ConvertByteArrayToImage(byteArrayIn As Byte()) As Image
         Try
-            Using oMemoryStream As New MemoryStream(byteArrayIn)
+            Dim oMemoryStream As New MemoryStream(byteArrayIn)
                 Try
                     Return Image.FromStream(oMemoryStream)
                 Catch e1 As ArgumentNullException
                     Return Nothing
                 End Try
-            End Using
         Catch e2 As ArgumentNullException
             Return Nothing
         End Try
@@ -580,6 +584,7 @@ Module ImageUtilities
         Dim myOptions As New XmlReaderSettings
         'not all xml data is valid xml. Invalid xml characters cause exceptions to be thrown. By default XmlReaderSettings will check for invalid characters and throw an exception
         myOptions.CheckCharacters = False
+        m_myThumbnail = Nothing
 
         Try
             If IO.File.Exists(filePath) Then
@@ -613,17 +618,21 @@ Module ImageUtilities
                     If m_myThumbnail Is Nothing Then Return Nothing
                     ' Any width other than targetWidth is rescaled to it, keeping the aspect.
                     If m_myThumbnail.Width > targetWidth Then
-                        m_myThumbnail = ScaleImageToWidth(m_myThumbnail, targetWidth)
+                        Dim scaledThumbnail As Image = ScaleImageToWidth(m_myThumbnail, targetWidth)
+                        m_myThumbnail.Dispose()
+                        m_myThumbnail = scaledThumbnail
                     End If
                     If m_myThumbnail.Width < targetWidth Then
-                        m_myThumbnail = ScaleImageToWidth(m_myThumbnail, targetWidth)
+                        Dim scaledThumbnail As Image = ScaleImageToWidth(m_myThumbnail, targetWidth)
+                        m_myThumbnail.Dispose()
+                        m_myThumbnail = scaledThumbnail
                     End If
                 End If
             End If
             Return m_myThumbnail
 
         Finally
-
+            m_myThumbnail = Nothing
         End Try
 
     End Function
@@ -686,7 +695,10 @@ Module ImageUtilities
             Return GetClonedImage(m_myThumbnail)
 
         Finally
-
+            If m_myThumbnail IsNot Nothing Then
+                m_myThumbnail.Dispose()
+                m_myThumbnail = Nothing
+            End If
         End Try
 
     End Function
@@ -734,6 +746,7 @@ Module ImageUtilities
                 Return GetBlankThumbnail(targetWidth, targetHeight, True)
             End Try
             target = New Bitmap(targetWidth, targetHeight)
+            myGraphics.Dispose()
             myGraphics = Graphics.FromImage(target)
             myGraphics.Clear(Color.White)
             Dim y As Integer = 0
@@ -847,19 +860,23 @@ Module ImageUtilities
     Public Function MakeGrayscale(original As Image) As Image
 
         Dim newGraphics As Graphics = Nothing
+        Dim attributes As ImageAttributes = Nothing
         Try
             Dim newBitmap As New Bitmap(original.Width, original.Height)
-            Dim bitmapGraphics As Graphics = Graphics.FromImage(newBitmap)
+            newGraphics = Graphics.FromImage(newBitmap)
             Dim colorMatrix As New ColorMatrix(New Single()() {New Single() {0.3F, 0.3F, 0.3F, 0, 0}, New Single() {0.59F, 0.59F, 0.59F, 0, 0}, New Single() {0.11F, 0.11F, 0.11F, 0, 0}, New Single() {0, 0, 0, 1, 0}, New Single() {0, 0, 0, 0, 1}})
-            Dim attributes As New ImageAttributes()
+            attributes = New ImageAttributes()
             attributes.SetColorMatrix(colorMatrix)
-            bitmapGraphics.DrawImage(original, New Rectangle(0, 0, original.Width, original.Height), 0, 0, original.Width, original.Height, GraphicsUnit.Pixel, attributes)
+            newGraphics.DrawImage(original, New Rectangle(0, 0, original.Width, original.Height), 0, 0, original.Width, original.Height, GraphicsUnit.Pixel, attributes)
             Return newBitmap
         Catch ex As Exception
             Return original
         Finally
             If newGraphics IsNot Nothing Then
                 newGraphics.Dispose()
+            End If
+            If attributes IsNot Nothing Then
+                attributes.Dispose()
             End If
         End Try
 
