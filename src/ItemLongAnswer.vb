@@ -42,6 +42,8 @@ Public Class ItemLongAnswer
 
         ' The images are cloned from the editor so this item does not share image objects with the
         ' editor. Having no answer image clears both the answer image and its original.
+        If AnswerPictureImage IsNot Nothing Then AnswerPictureImage.Dispose()
+        If OriginalAnswerPictureImage IsNot Nothing Then OriginalAnswerPictureImage.Dispose()
         If objUItemLongAnswer.AnswerImage IsNot Nothing Then
             AnswerPictureImage = ImageUtilities.GetClonedImage(objUItemLongAnswer.AnswerImage)
             OriginalAnswerPictureImage = ImageUtilities.GetClonedImage(objUItemLongAnswer.OriginalAnswerImage)
