@@ -244,11 +244,14 @@ Public Class ItemMultipleChoice
             End If
         Next i
         Dim index As Integer
-        ' Items are written back from slot 0 without skipping locked slots. Slots past the number
+        ' Items are written back from slot 0, skipping locked slots. Slots past the number
         ' of gathered items keep their previous contents.
         For i As Integer = 0 To myListBox.Items.Count - 1
             Dim myItem As ChoiceItem = CType(myListBox.Items(i), ChoiceItem)
-            Me.Choices(i) = CType(myItem.Clone, ChoiceItem)
+            Do While Me.Choices(index).Locked
+                index += 1
+            Loop
+            Me.Choices(index) = CType(myItem.Clone, ChoiceItem)
             index += 1
         Next
         myListBox = Nothing
@@ -411,7 +414,7 @@ Public Class ItemMultipleChoice
             Me.Choices(index).SelectedKey = False
             index += 1
         Loop
-        Me.Choices(selectedItem).SelectedKey = True
+        If selectedItem >= 0 AndAlso selectedItem < Me.Choices.Count Then Me.Choices(selectedItem).SelectedKey = True
         If Me.PictureImage IsNot Nothing Then Me.OriginalPictureImage = ImageUtilities.GetClonedImage(Me.PictureImage)
     End Sub
 #End Region 'Open Legacy Files --------------------------------------------------------------------------------------------
