@@ -350,6 +350,7 @@ Imports ZallaLor.RalleFen.RichTextUtilities
 
         Dim optionNumber As Integer
         Dim newChoice As ChoiceItem
+        Dim correctIndex As Integer = -1
 
         Do While iterator.MoveNext() = True
             iterator.Current.MoveToFirstAttribute()
@@ -365,6 +366,7 @@ Imports ZallaLor.RalleFen.RichTextUtilities
                     newChoice = New ChoiceItem
                     newChoice.TextString = iterator.Current.Value
                     newChoice.TextRtf = LegacyTextToRtf(newChoice.TextString, textFont, textColor)
+                    If optionNumber - 1 = attValue Then correctIndex = Choices.Count
                     Choices.Add(newChoice) 'we ignore the first record because it is the question text.
                 End If
             End If
@@ -381,7 +383,7 @@ Imports ZallaLor.RalleFen.RichTextUtilities
             Choices(optionNumber).SelectedKey = False
         Next
 
-        Choices(attValue).SelectedKey = True
+        If correctIndex > -1 Then Choices(correctIndex).SelectedKey = True
 
         AddDefaultChoices()
         If PictureImage IsNot Nothing Then OriginalPictureImage = GetClonedImage(PictureImage)
