@@ -32,6 +32,7 @@ Public Class LegacySolutionPropertiesV3
             Return _questionFont
         End Get
         Set(ByVal Value As Font)
+            If _questionFont IsNot Nothing AndAlso _questionFont IsNot Value Then _questionFont.Dispose()
             _questionFont = Value
         End Set
     End Property
@@ -42,6 +43,7 @@ Public Class LegacySolutionPropertiesV3
             Return _sectionTitleFont
         End Get
         Set(ByVal Value As Font)
+            If _sectionTitleFont IsNot Nothing AndAlso _sectionTitleFont IsNot Value Then _sectionTitleFont.Dispose()
             _sectionTitleFont = Value
         End Set
     End Property
@@ -52,6 +54,7 @@ Public Class LegacySolutionPropertiesV3
             Return _captionFont
         End Get
         Set(ByVal Value As Font)
+            If _captionFont IsNot Nothing AndAlso _captionFont IsNot Value Then _captionFont.Dispose()
             _captionFont = Value
         End Set
     End Property
@@ -62,6 +65,7 @@ Public Class LegacySolutionPropertiesV3
             Return _instructionsFont
         End Get
         Set(ByVal Value As Font)
+            If _instructionsFont IsNot Nothing AndAlso _instructionsFont IsNot Value Then _instructionsFont.Dispose()
             _instructionsFont = Value
         End Set
     End Property
@@ -72,6 +76,7 @@ Public Class LegacySolutionPropertiesV3
             Return _marksFont
         End Get
         Set(ByVal Value As Font)
+            If _marksFont IsNot Nothing AndAlso _marksFont IsNot Value Then _marksFont.Dispose()
             _marksFont = Value
         End Set
     End Property
