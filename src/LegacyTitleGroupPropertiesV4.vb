@@ -393,6 +393,9 @@ Public Class LegacyTitleGroupPropertiesV4
             If Not Me.disposedValue Then
                 If disposing Then
                     ' dispose managed state (managed objects).
+                    If Not Me.TitleFont Is Nothing Then
+                        Me.TitleFont.Dispose()
+                    End If
                 End If
             End If
             Me.disposedValue = True
@@ -569,7 +572,9 @@ Public Class LegacyTitleGroupPropertiesV4
             If Not Me.disposedValue Then
                 If disposing Then
                     ' dispose managed state (managed objects).
-
+                    If Not Me.InstructionsFont Is Nothing Then
+                        Me.InstructionsFont.Dispose()
+                    End If
                 End If
             End If
             Me.disposedValue = True
