@@ -504,9 +504,9 @@ Public Class SolutionMatchElement : Inherits SolutionElement
                     Me.RichLabels("rightcolumn").SetLocation(column)
 
                     ' When the image is taller than the text, the bottom is measured from the
-                    ' element's initial top, not from the offset text start.
+                    ' image's own top, the offset text start.
                     If Me.Picture.DisplayHeight > Me.RichLabels("rightcolumn").Height Then
-                        yAxis3 = initialY + Me.Picture.DisplayHeight
+                        yAxis3 = y + Me.Picture.DisplayHeight
                     Else
                         yAxis3 = column.CurrentYPosition
                     End If
