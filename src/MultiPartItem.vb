@@ -173,9 +173,15 @@ Public Class MultiPartItem
         ' This runs even when the iterator is Nothing. The originals are then copied from whatever
         ' images are already set, replacing any earlier originals.
         If Not QuestionImage Is Nothing Then
+            If Not QuestionOriginalImage Is Nothing AndAlso Not QuestionOriginalImage Is QuestionImage Then
+                QuestionOriginalImage.Dispose()
+            End If
             QuestionOriginalImage = ImageUtilities.GetClonedImage(QuestionImage)
         End If
         If Not AnswerImage Is Nothing Then
+            If Not AnswerOriginalImage Is Nothing AndAlso Not AnswerOriginalImage Is AnswerImage Then
+                AnswerOriginalImage.Dispose()
+            End If
             AnswerOriginalImage = ImageUtilities.GetClonedImage(AnswerImage)
         End If
     End Sub
