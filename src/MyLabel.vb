@@ -119,7 +119,7 @@ Partial Public Class MyLabel
             ' The narrow width wraps the text into as many lines as possible, so the content
             ' height recorded by ContentsResized is enough for the wider box set below.
             bufferRichTextBox.Width = 10
-            bufferRichTextBox.Font = CType(myFont.Clone, Font)
+            bufferRichTextBox.Font = myFont
             bufferRichTextBox.Text = text
             ' This must stay before the width and height lines, which rely on ContentsResized
             ' having already set m_myRichTextBoxHeight.
