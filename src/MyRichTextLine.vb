@@ -457,6 +457,11 @@ Public Class MyRichTextLine
             End If
             'Draw the line...
             myGraphics.DrawString(myRichTextBox.Text, uiScaledFont, uiScaledTextBrush, Convert.ToSingle(lineStringBufferedLeft), Convert.ToSingle(textTop), myNewStringFormat)
+            uiScaledTextBrush.Dispose()
+            uiScaledPen.Dispose()
+            uiScaledFont.Dispose()
+            selectionFont.Dispose()
+            myNewStringFormat.Dispose()
         Finally
             If myRichTextBox IsNot Nothing AndAlso Not myRichTextBox.IsDisposed Then
                 myRichTextBox.Rtf = String.Empty
@@ -707,10 +712,11 @@ Public Class MyRichTextLine
                 'Get the word...
                 myWord = myWords.Item(currentWordCount)
 
+                If wordUiScaledFont IsNot Nothing Then wordUiScaledFont.Dispose()
                 wordUiScaledFont = New Font(myWord.Font.Name, myWord.Font.Size * Convert.ToSingle(zoom), myWord.Font.Style)
-                ' The gap between words is the width of "." in the zoomed font, not the width of a
-                ' space.
-                currentSpaceWidth = StringUtilities.GetBufferedStringWidthWide(".", wordUiScaledFont)
+                ' The gap between words is the width of "." in the word's unzoomed font, not the
+                ' width of a space.
+                currentSpaceWidth = StringUtilities.GetBufferedStringWidthWide(".", myWord.Font)
 
                 'This is where the leftright positioning fix takes place!...
                 If processAsRightToLeft Then
@@ -735,6 +741,7 @@ Public Class MyRichTextLine
             Next
         Finally
             If uiScaledTextBrush IsNot Nothing Then uiScaledTextBrush.Dispose()
+            If uiScaledPen IsNot Nothing Then uiScaledPen.Dispose()
             If wordUiScaledFont IsNot Nothing Then wordUiScaledFont.Dispose()
             If myNewStringFormat IsNot Nothing Then myNewStringFormat.Dispose()
         End Try
@@ -1188,6 +1195,7 @@ Public Class MyRichTextLine
                 characterHeight = (tempChar.Height * zoom)
                 characterWidth = (tempChar.Width * zoom)
 
+                If wordUiScaledFont IsNot Nothing Then wordUiScaledFont.Dispose()
                 wordUiScaledFont = New Font(tempChar.Font.Name, tempChar.Font.Size * Convert.ToSingle(zoom), tempChar.Font.Style)
 
                 'Set the linebox...
@@ -1198,11 +1206,12 @@ Public Class MyRichTextLine
 
                 'Draw the bullet, reduced...
                 If tempChar.IsBulleted Then
-                    ' The bullet uses 1.5 times the character's font size and is raised by a sixth
-                    ' of that font's height.
-                    bulletedFont = New Font(tempChar.Font.Name, CType(tempChar.Font.Size * 1.5, Single), tempChar.Font.Style)
+                    ' The bullet uses 1.5 times the character's zoomed font size and is raised by a
+                    ' sixth of that font's height.
+                    If bulletedFont IsNot Nothing Then bulletedFont.Dispose()
+                    bulletedFont = New Font(tempChar.Font.Name, CType(tempChar.Font.Size * 1.5 * zoom, Single), tempChar.Font.Style)
                     bulletTop = (characterTop - (bulletedFont.Height / 6))
-                    bulletLeft = GetBulletIndent(bulletedFont, characterLeft)
+                    bulletLeft = GetBulletIndent(bulletedFont, characterLeft, zoom)
                     myGraphics.DrawString("•", bulletedFont, uiScaledTextBrush, Convert.ToSingle(bulletLeft), Convert.ToSingle(bulletTop), bulletStringFormat)
                 End If
 
@@ -1236,21 +1245,26 @@ Public Class MyRichTextLine
             If myNewStringFormat IsNot Nothing Then
                 myNewStringFormat.Dispose()
             End If
+            If uiScaledPen IsNot Nothing Then uiScaledPen.Dispose()
+            If bulletStringFormat IsNot Nothing Then bulletStringFormat.Dispose()
+            If bulletedFont IsNot Nothing Then bulletedFont.Dispose()
         End Try
     End Sub
     ''' <summary>
-    ''' The bullet is pulled left by a stepped amount chosen from the enlarged size. A 10 pt
-    ''' character gives a 15 pt bullet, which falls in the over-12 step.
+    ''' The bullet is pulled left by a stepped amount chosen from the enlarged, unzoomed size and
+    ''' zoomed with the text. A 10 pt character gives a 15 pt bullet, which falls in the over-12
+    ''' step.
     ''' </summary>
-    Private Function GetBulletIndent(ByVal myFont As Font, ByVal adjustedLeft As Decimal) As Decimal
-        If myFont.Size > 45 Then
-            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(45)
-        ElseIf myFont.Size > 24 Then
-            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(35)
-        ElseIf myFont.Size > 12 Then
-            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(25)
+    Private Function GetBulletIndent(ByVal myFont As Font, ByVal adjustedLeft As Decimal, ByVal zoom As Decimal) As Decimal
+        Dim bulletSize As Decimal = CDec(myFont.Size) / zoom
+        If bulletSize > 45 Then
+            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(45) * zoom
+        ElseIf bulletSize > 24 Then
+            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(35) * zoom
+        ElseIf bulletSize > 12 Then
+            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(25) * zoom
         Else
-            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(20)
+            Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(20) * zoom
         End If
     End Function
     ''' <summary>
@@ -1391,7 +1405,9 @@ Public Class MyRichTextLine
         If isSubscript OrElse isSuperscript Then
             ' Worked through Decimal: 12 gives 8 and 10 gives about 6.67.
             Dim subSuperScriptFontSize As Single = Convert.ToSingle(CDec(myFont.Size / 3 * 2))
-            myFont = New Font(myFont.Name, subSuperScriptFontSize, myFont.Style)
+            Dim baseFont As Font = myFont
+            myFont = New Font(baseFont.Name, subSuperScriptFontSize, baseFont.Style)
+            baseFont.Dispose()
         End If
 
         'Return the newly sized font...
