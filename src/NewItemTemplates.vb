@@ -100,7 +100,7 @@ Public Class ItemTableDesign
         MyBase.ApplySpellingChangeAll(badWord, newWord)
         ' The plain text is the test and the RTF is the stored form; both are changed together
         ' so they keep holding the same words.
-        If TextString1.IndexOf(badWord, StringComparison.CurrentCulture) <> -1 Then
+        If TextString1.IndexOf(badWord, StringComparison.Ordinal) <> -1 Then
             TextRtf1 = ApplyChangeAllToRtf(badWord, newWord, TextRtf1)
             TextString1 = TextString1.Replace(badWord, newWord)
         End If
@@ -129,8 +129,8 @@ Public Class ItemTableDesign
     End Function
 
     ''' <summary>
-    ''' Works on TextRtf1 and rebuilds TextString1 from the result; the return value is the
-    ''' number of replacements made there.
+    ''' Works on TextRtf1 and each cell's Rtf and rebuilds the plain text from the results; the
+    ''' return value is the number of replacements made there.
     ''' </summary>
     Friend Overrides Function ReplaceAll(ByVal searchValue As String, ByVal replaceValue As String, ByVal searchOptions As RichTextBoxFinds) As Integer
         Dim myReplacementInfo As New ReplacementInfo
@@ -140,6 +140,15 @@ Public Class ItemTableDesign
             TextRtf1 = myReplacementInfo.RtfString
             TextString1 = myReplacementInfo.Text
             replacementNumber += myReplacementInfo.NumberOfReplacements
+
+            For Each curCell As TableDataCell In Cells
+                myReplacementInfo = StringUtilities.ReplaceAll(searchValue, replaceValue, searchOptions, curCell.Rtf)
+                If myReplacementInfo.NumberOfReplacements > 0 Then
+                    curCell.Rtf = myReplacementInfo.RtfString
+                    curCell.Text = myReplacementInfo.Text
+                    replacementNumber += myReplacementInfo.NumberOfReplacements
+                End If
+            Next
             ' The Finally block still runs before this value is returned.
             Return replacementNumber
         Finally
@@ -318,6 +327,8 @@ Public Class ItemShortAnswer
 
         ' Presence is tested on AnswerImage only; OriginalAnswerPictureImage is taken from the
         ' control's OriginalAnswerImage, not derived from AnswerImage.
+        If AnswerPictureImage IsNot Nothing Then AnswerPictureImage.Dispose()
+        If OriginalAnswerPictureImage IsNot Nothing Then OriginalAnswerPictureImage.Dispose()
         If typedUTestItem.AnswerImage IsNot Nothing Then
 
             ' Get the type clone
@@ -865,6 +876,10 @@ Public Class ItemDiagram
     End Sub
 
 
+    Private Shared Sub DisposeImageUnlessInput(ByVal oldImage As Image, ByVal diagramImage As Image, ByVal keyImage As Image)
+        If oldImage IsNot Nothing AndAlso oldImage IsNot diagramImage AndAlso oldImage IsNot keyImage Then oldImage.Dispose()
+    End Sub
+
     ''' <summary>
     ''' Modifies the diagram images.
     ''' </summary>
@@ -873,11 +888,15 @@ Public Class ItemDiagram
     ''' <param name="withBorder">Whether blank images get a border.</param>
     Private Sub ModifyDiagramImages(ByVal diagramImage As Image, ByVal keyImage As Image, ByVal withBorder As Boolean)
         ' reset the pictures
+        DisposeImageUnlessInput(ImageDiagram, diagramImage, keyImage)
         ImageDiagram = Nothing
         ' Together with the line above, all four images are cleared first, so a missing input
         ' leaves Nothing behind instead of an earlier picture.
+        DisposeImageUnlessInput(ImageDiagramKey, diagramImage, keyImage)
         ImageDiagramKey = Nothing
+        DisposeImageUnlessInput(ModifiedImageDiagram, diagramImage, keyImage)
         ModifiedImageDiagram = Nothing
+        DisposeImageUnlessInput(ModifiedImageDiagramKey, diagramImage, keyImage)
         ModifiedImageDiagramKey = Nothing
 
         ' the diagram image exists
@@ -1017,7 +1036,11 @@ Public Class ItemDiagram
         If ImageDiagramKey IsNot Nothing Then OriginalImageDiagramKey = GetClonedImage(ImageDiagramKey)
 
         ' a resize is required.
+        Dim loadedDiagram As Image = ImageDiagram
+        Dim loadedDiagramKey As Image = ImageDiagramKey
         ModifyDiagramImages(ImageDiagram, ImageDiagramKey, Me.Border)
+        If loadedDiagram IsNot Nothing Then loadedDiagram.Dispose()
+        If loadedDiagramKey IsNot Nothing Then loadedDiagramKey.Dispose()
 
 
     End Sub
@@ -1038,6 +1061,8 @@ Public Class ItemDiagram
         If ImageDiagram IsNot Nothing Then myClone.ImageDiagram = GetClonedImage(ImageDiagram)
         If OriginalImageDiagramKey IsNot Nothing Then myClone.OriginalImageDiagramKey = GetClonedImage(OriginalImageDiagramKey)
         If OriginalImageDiagram IsNot Nothing Then myClone.OriginalImageDiagram = GetClonedImage(OriginalImageDiagram)
+        If ModifiedImageDiagram IsNot Nothing Then myClone.ModifiedImageDiagram = GetClonedImage(ModifiedImageDiagram)
+        If ModifiedImageDiagramKey IsNot Nothing Then myClone.ModifiedImageDiagramKey = GetClonedImage(ModifiedImageDiagramKey)
         Return myClone
     End Function
 
@@ -1067,6 +1092,14 @@ Public Class ItemDiagram
                     If OriginalImageDiagramKey IsNot Nothing Then
                         OriginalImageDiagramKey.Dispose()
                         OriginalImageDiagramKey = Nothing
+                    End If
+                    If ModifiedImageDiagram IsNot Nothing Then
+                        ModifiedImageDiagram.Dispose()
+                        ModifiedImageDiagram = Nothing
+                    End If
+                    If ModifiedImageDiagramKey IsNot Nothing Then
+                        ModifiedImageDiagramKey.Dispose()
+                        ModifiedImageDiagramKey = Nothing
                     End If
 
 
