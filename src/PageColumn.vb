@@ -197,7 +197,7 @@ Public Class PageColumn
 
     Private _currentYPosition As Decimal
     ''' <summary>
-    ''' Setting this also recomputes SpaceRemaining, so InnerHeight and Top must already hold their
+    ''' Setting this also recomputes SpaceRemaining, so InnerHeight and PaddedTop must already hold their
     ''' final values.
     ''' </summary>
     Public Property CurrentYPosition() As Decimal
@@ -206,9 +206,9 @@ Public Class PageColumn
         End Get
         Set(ByVal value As Decimal)
             _currentYPosition = value
-            ' Example: Top 100, InnerHeight 500, CurrentYPosition 160 gives 500 - (160 - 100) =
+            ' Example: PaddedTop 100, InnerHeight 500, CurrentYPosition 160 gives 500 - (160 - 100) =
             ' 440 left.
-            _spaceRemaining = _innerHeight - (_currentYPosition - _top)
+            _spaceRemaining = _innerHeight - (_currentYPosition - _paddedTop)
         End Set
     End Property
 
