@@ -88,6 +88,7 @@ Public Class ApplicationSettings
 		If Not Me.disposedValue Then
 			If disposing Then
 				If Me._myDesignProperties IsNot Nothing Then Me._myDesignProperties.Dispose()
+				If Me._myReferences IsNot Nothing Then Me._myReferences.Dispose()
 				If Me._recentTests IsNot Nothing Then Me._recentTests.Dispose()
 			End If
 		End If
