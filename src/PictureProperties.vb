@@ -109,6 +109,7 @@ Public Class PictureProperties
     ''' True.
     ''' </summary>
     Public Function ReadProperties(ByVal iterator As XPathNodeIterator) As Boolean
+        If Me.MyImage IsNot Nothing Then Me.MyImage.Dispose()
         Me.MyImage = ImageUtilities.GetClonedImage(My.Resources.Coloring1)
         Me.PictureVisible = False
         XmlUtilities.ReadProperties(iterator, Me, "Picture")
@@ -135,12 +136,13 @@ Public Class PictureProperties
     Private disposedValue As Boolean ' To detect redundant calls
 
     ''' <summary>
-    ''' Releases nothing; MyImage is not disposed here.
+    ''' Releases MyImage when disposing.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
-
+                If Me.MyImage IsNot Nothing Then Me.MyImage.Dispose()
+                Me.MyImage = Nothing
             End If
         End If
         Me.disposedValue = True
