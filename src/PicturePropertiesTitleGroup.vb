@@ -109,6 +109,9 @@ Public Class PicturePropertiesTitleGroup
     ''' True.
     ''' </summary>
     Public Function ReadProperties(ByVal iterator As XPathNodeIterator) As Boolean
+        If Me.MyImage IsNot Nothing Then
+            Me.MyImage.Dispose()
+        End If
         Me.MyImage = ImageUtilities.GetClonedImage(My.Resources.Coloring1)
         Me.PictureVisible = False
         XmlUtilities.ReadProperties(iterator, Me, "Picture")
@@ -135,12 +138,15 @@ Public Class PicturePropertiesTitleGroup
     Private disposedValue As Boolean ' To detect redundant calls
 
     ''' <summary>
-    ''' Releases nothing; MyImage is not disposed here.
+    ''' Releases MyImage.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
-
+                If _myImage IsNot Nothing Then
+                    _myImage.Dispose()
+                    _myImage = Nothing
+                End If
             End If
         End If
         Me.disposedValue = True
