@@ -112,7 +112,7 @@ Public Module RichTextLineCreation
                     mySelectionStart = m_myRichTextBox.Text.IndexOf("{{", mySelectionEnd, StringComparison.Ordinal)
                     If mySelectionStart > -1 Then
                         mySelectionEnd = m_myRichTextBox.Text.IndexOf("}}", mySelectionStart, StringComparison.Ordinal) + 2
-                        If mySelectionEnd > mySelectionStart Then
+                        If mySelectionEnd > mySelectionStart + 1 Then
 
                             If Not allowHiddenText Then
 
