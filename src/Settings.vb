@@ -1343,7 +1343,6 @@ Public Class PropertyGridExpansion
             myWriter = Me.DocumentPropertyExpansionQuestions.WriteProperties(myWriter, "DocumentPropertyExpansionQuestions")
             myWriter = Me.AnswerSheetPropertyExpansionLayout.WriteProperties(myWriter, "AnswerSheetPropertyExpansionLayout")
             myWriter = Me.AnswerSheetPropertyExpansionDesign.WriteProperties(myWriter, "AnswerSheetPropertyExpansionDesign")
-            myWriter = Me.AnswerSheetPropertyExpansionDesign.WriteProperties(myWriter, "AnswerSheetPropertyExpansionDesign")
             myWriter = Me.TitleGroupPropertyExpansion.WriteProperties(myWriter, "TitleGroupPropertyExpansion")
             myWriter = Me.HeaderFooterPropertyExpansion.WriteProperties(myWriter, "HeaderFooterPropertyExpansion")
             myWriter.WriteEndElement()
