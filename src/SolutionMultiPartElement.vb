@@ -233,11 +233,11 @@ Public Class SolutionMultiPartElement
     Public Sub SetupMarks(marksValue As Decimal, font As Font, color As Color)
         Dim marksLabelValue = String.Empty
         ' The label shows one decimal only when the value has a fraction. For example, 2.46 rounds
-        ' to 2.5, and 2.46 > 2, so the label reads "2.5". A value of 3 shows "3". A value outside
+        ' to 2.5, and 2.5 > 2, so the label reads "2.5". A value of 3 shows "3". A value outside
         ' the Int32 range throws in Convert.ToInt32.
         Dim rounded = Decimal.Round(marksValue, 1)
         Dim roundedDown = Convert.ToInt32(Decimal.Floor(rounded))
-        If marksValue > roundedDown Then
+        If rounded > roundedDown Then
             marksLabelValue = CStr(rounded)
         Else
             marksLabelValue = CStr(roundedDown)
@@ -381,9 +381,8 @@ Public Class SolutionMultiPartElement
     Private Function SetLocationWithAnswerPicture(column As PageColumn, newColumnDelegate As DelegateNewDocumentColumn) As PageColumn
         'Set whole answer
         column = RichAnswerTextLabel.SetLocation(column, newColumnDelegate, False)
-        ' Only the picture height is compared with the space remaining; the padding added below is
-        ' not.
-        If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+        ' The picture height and the padding added below are compared with the space remaining.
+        If m_answerPicture.DisplayHeight + m_imagePadding > column.SpaceRemaining Then
             column = GetNewColumn(column, newColumnDelegate, False)
         End If
 
