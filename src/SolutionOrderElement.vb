@@ -131,7 +131,6 @@ Public Class SolutionOrderElement
       ElementNumberLabel.Left = column.SubColumnPaddedRight - column.RightNumberIndent - m_numberWidth + ElementNumberLabel.Width
       ElementNumberLabel.Top = column.CurrentYPosition
       column.Particles.Add(ElementNumberLabel)
-      column.CurrentYPosition += m_numberingTopOffset
 
       'Set and add the answer line
       m_answerLine.X1 = column.SubColumnPaddedRight - column.RightNumberIndent - m_numberWidth - SubIndent - m_orderIndexWidth - ScalingUtilities.ScaleDrawingValue(2)
@@ -159,7 +158,6 @@ Public Class SolutionOrderElement
       ElementNumberLabel.Left = column.CurrentXPosition + m_numberWidth / 2 - ElementNumberLabel.Width / 2
       ElementNumberLabel.Top = column.CurrentYPosition
       column.Particles.Add(ElementNumberLabel)
-      column.CurrentYPosition += m_numberingTopOffset
 
       column.CurrentXPosition += m_numberWidth + SubIndent
 
