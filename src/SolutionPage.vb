@@ -165,8 +165,8 @@ Public Class SolutionPage
     ''' content. A Nothing graphics returns without drawing.
     ''' </summary>
     Friend Sub Draw(objGraphics As System.Drawing.Graphics, zoom As Decimal, drawKey As Boolean, leftOffset As Integer, topOffset As Integer, drawToPrinter As Boolean)
-        Dim myStringFormat As New StringFormat
-        Dim myTypographicStringFormat As New StringFormat
+        Dim myStringFormat As StringFormat = Nothing
+        Dim myTypographicStringFormat As StringFormat = Nothing
 
         If objGraphics Is Nothing Then Exit Sub
         objGraphics.Clear(Color.White)
@@ -235,6 +235,9 @@ Public Class SolutionPage
                 DrawEvaluationBanner(objGraphics, leftOffset, topOffset, zoom)
             End If
         End If
+
+        myStringFormat.Dispose()
+        myTypographicStringFormat.Dispose()
     End Sub
 
     ''' <summary>
