@@ -90,6 +90,9 @@ Public Class SolutionProperties
                 Dim fontValid As Font = FontUtilities.GetFontFromPropertyString(value)
                 If Not fontValid Is Nothing Then
                     _editNotesFont = value
+                    If _notesFont IsNot Nothing Then
+                        _notesFont.Dispose()
+                    End If
                     _notesFont = fontValid
                 Else
                     If _notesFont IsNot Nothing Then
@@ -142,6 +145,9 @@ Public Class SolutionProperties
         Me.MyHeaderProperties = New HeaderProperties
         Me.MyFooterProperties = New FooterProperties
         Me.MyTitleGroupProperties = New TitleGroupProperties
+        Me.MyHeaderProperties.Dispose()
+        Me.MyFooterProperties.Dispose()
+        Me.MyTitleGroupProperties.Dispose()
         ' Each document starts from the application's default header, footer and title group
         ' settings.
         Me.MyHeaderProperties = CType(RadFormWorkspace.AppSettings.MyDesignProperties.DefaultDocumentHeaderProperties.Clone, HeaderProperties)
@@ -219,6 +225,9 @@ Public Class SolutionProperties
                 End If
                 If _myTitleGroupProperties IsNot Nothing Then
                     _myTitleGroupProperties.Dispose()
+                End If
+                If _notesFont IsNot Nothing Then
+                    _notesFont.Dispose()
                 End If
             End If
         End If
