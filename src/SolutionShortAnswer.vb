@@ -111,6 +111,7 @@ Public Class SolutionShortAnswer
 			Catch e As ArgumentException
 			Catch n As NullReferenceException
 			End Try
+			m_answerPicture.Image = Nothing
 		End If
 		Return 0
 	End Function
@@ -164,7 +165,7 @@ Public Class SolutionShortAnswer
 				' Bottom alignments place the text first, then ImagePadding, then the picture.
 				column = RichLabels("answer").SetLocation(column, newColumnDelegate, KeepTogether)
 				If Not KeepTogether Then
-					If m_answerPicture.DisplayHeight > column.SpaceRemaining Then
+					If m_answerPicture.DisplayHeight + ImagePadding > column.SpaceRemaining Then
 						column = GetNewColumn(column, newColumnDelegate, False)
 					End If
 				End If
