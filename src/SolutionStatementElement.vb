@@ -182,7 +182,7 @@ Public Class SolutionStatementElement
                 column.CurrentXPosition += ItemSpacing
             Else
                 Ellipse1.Left = column.CurrentXPosition + m_headerColumnWidth / 2 - Ellipse1.Diameter / 2
-                Ellipse1.Top = column.CurrentYPosition
+                Ellipse1.Top = column.CurrentYPosition + ellipseOffset
                 column.Particles.Add(Ellipse1)
                 column.CurrentXPosition += m_headerColumnWidth
 
@@ -198,7 +198,7 @@ Public Class SolutionStatementElement
                 column.CurrentXPosition += ItemSpacing
             Else
                 Ellipse2.Left = column.CurrentXPosition + m_headerColumnWidth / 2 - Ellipse1.Diameter / 2
-                Ellipse2.Top = column.CurrentYPosition
+                Ellipse2.Top = column.CurrentYPosition + ellipseOffset
                 column.Particles.Add(Ellipse2)
                 column.CurrentXPosition += m_headerColumnWidth
                 column.CurrentXPosition += ScalingUtilities.ScaleDrawingValue(2)
