@@ -54,7 +54,7 @@ Public Class SolutionStatementHeaderElement
             m_header2.Top = column.CurrentYPosition
             column.Particles.Add(m_header2)
             column.CurrentXPosition = startingPosition
-            column.CurrentYPosition += m_header1.Height
+            column.CurrentYPosition += Height
         Else
             ' Must match the statement element's offset so each header stays centered over its
             ' bubble column.
@@ -66,9 +66,9 @@ Public Class SolutionStatementHeaderElement
             m_header2.Left = column.CurrentXPosition + HeaderColumnWidth / 2 - m_header2.Width / 2
             m_header2.Top = column.CurrentYPosition
             column.Particles.Add(m_header2)
-            ' X is restored, and Y advances by the height of the first header.
+            ' X is restored, and Y advances by the height of the taller header.
             column.CurrentXPosition = startingPosition
-            column.CurrentYPosition += m_header1.Height
+            column.CurrentYPosition += Height
         End If
         Return column
     End Function
