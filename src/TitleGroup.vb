@@ -224,7 +224,6 @@ Public Class TitleGroup
            For i As Integer = 0 To 7
                Dim label As New MyLabel
 
-               label.MyFont = New Font(myProperties.FieldFont.Name, myProperties.FieldFont.Size, myProperties.FieldFont.Style)
                label.Color = myProperties.FieldColor
                Select Case i
                    Case 0
@@ -414,7 +413,6 @@ Public Class TitleGroup
                        If label.Height > heightArray(2) Then heightArray(2) = label.Height + ScalingUtilities.ScaleDrawingValue(2) + lineWidth
 
                    Case 6
-                       label.Text = myProperties.TitleText
                        label.MyFont = CType(titleFont.Clone(), Font)
                        label.Color = myProperties.TitleColor
                        label.Left = fieldLeft
@@ -436,8 +434,6 @@ Public Class TitleGroup
                            ' Hidden instructions are emptied so that they measure 0 high and add
                            ' nothing to the block.
                            label.Text = String.Empty
-                       Else
-                           label.Text = myProperties.InstructionsText
                        End If
 
                        label.IsMultiTextLine = True
@@ -467,6 +463,10 @@ Public Class TitleGroup
 
            'Now for the total section of the fields, get the 
            'height needed.
+           fieldFont.Dispose()
+           titleFont.Dispose()
+           instructionsFont.Dispose()
+
            Dim fieldGroupHeight As Decimal
 
            ' The sum covers the three field rows, the title and the instructions.
