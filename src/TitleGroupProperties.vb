@@ -410,7 +410,7 @@ Public Class TitleGroupProperties
                     _editTitleFont = value
                     _titleFont = newFont
                 Else
-                    If Not _fieldFont Is Nothing Then
+                    If Not _titleFont Is Nothing Then
                         _editTitleFont = _titleFont.Name & ", " & _titleFont.Size & ", " &
                                                         _titleFont.Style.ToString
                     Else
@@ -519,7 +519,7 @@ Public Class TitleGroupProperties
                     _editInstructionsFont = value
                     _instructionsFont = newFont
                 Else
-                    If Not _fieldFont Is Nothing Then
+                    If Not _instructionsFont Is Nothing Then
                         _editInstructionsFont = _instructionsFont.Name & ", " & _instructionsFont.Size & ", " &
                                                 _instructionsFont.Style.ToString
                     Else
@@ -648,7 +648,9 @@ Public Class TitleGroupProperties
     Friend Function ReadProperties(myIterator As XPathNodeIterator, prefix As String) As Boolean
         ' A Nothing iterator leaves every property at its current value. The result is always
         ' True, so callers cannot tell from it whether anything was read.
+        Dim oldImage As Image = MyImage
         If Not myIterator Is Nothing Then XmlUtilities.ReadProperties(myIterator, Me, prefix)
+        If oldImage IsNot Nothing AndAlso oldImage IsNot MyImage Then oldImage.Dispose()
         Return True
     End Function
 
@@ -676,10 +678,11 @@ Public Class TitleGroupProperties
         ' than once.
         If Not Me.disposedValue Then
             If disposing Then
-                ' Only the three fonts are released here.
+                ' The three fonts and the image are released here.
                 If Not FieldFont Is Nothing Then FieldFont.Dispose()
                 If Not TitleFont Is Nothing Then TitleFont.Dispose()
                 If Not InstructionsFont Is Nothing Then InstructionsFont.Dispose()
+                If Not MyImage Is Nothing Then MyImage.Dispose()
             End If
         End If
         Me.disposedValue = True
