@@ -155,7 +155,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Level.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels.Add(rp)
@@ -170,7 +170,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Category.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories.Add(rp)
@@ -186,7 +186,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Group.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups.Add(rp)
@@ -202,7 +202,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Objective.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives.Add(rp)
@@ -218,7 +218,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Standard.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards.Add(rp)
@@ -235,7 +235,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Tag.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1.Add(rp)
@@ -251,7 +251,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Tag2.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2.Add(rp)
@@ -267,7 +267,7 @@ Partial Public Class UDesignView
                     End If
                 Next
             End If
-            If Not found Then
+            If Not found AndAlso Item.Tag3.Trim() <> String.Empty Then
                 rp = New ReferenceProperties()
                 rp.Text = current
                 My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3.Add(rp)
