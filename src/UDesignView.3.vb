@@ -28,6 +28,7 @@ Partial Public Class UDesignView
         ' Status is shown only as a coloured dot; the text is hidden. Values other than the three
         ' listed get no dot.
         If e.Column.Name = "columnStatus" Then
+            e.CellElement.ResetValue(LightVisualElement.ImageProperty, ValueResetFlags.Local)
             If e.CellElement.Value IsNot Nothing Then
                 Select Case e.CellElement.Value.ToString
                     Case "Complete"
@@ -41,6 +42,9 @@ Partial Public Class UDesignView
             With CType(e.CellElement, LightVisualElement)
                 .DrawText = False
             End With
+        Else
+            e.CellElement.ResetValue(LightVisualElement.ImageProperty, ValueResetFlags.Local)
+            e.CellElement.ResetValue(LightVisualElement.DrawTextProperty, ValueResetFlags.Local)
         End If
     End Sub
 
@@ -160,6 +164,7 @@ Partial Public Class UDesignView
                 ' positions 0, 1 and 2 back to these same status strings, so the order and the
                 ' strings must stay in step with it and with CellFormatting.
                 Dim listData As RadListDataItem = Nothing
+                m_dropDownListEditorElement.Items.Clear()
                 listData = New RadListDataItem()
                 listData.Value = "Complete"
                 listData.Text = String.Empty
