@@ -71,6 +71,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnLevel").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             ' Entries added for earlier rows are already in the list when later rows are searched,
             ' so a value repeated across many rows is added only once per pass.
@@ -102,6 +109,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnCategory").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -130,6 +144,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnGroup").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -157,6 +178,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnObjective").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -184,6 +212,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnStandard").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -213,6 +248,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag1").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -240,6 +282,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag2").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
@@ -267,6 +316,13 @@ Partial Public Class UDesignView
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag3").Value = NoRefText
+                cellText = NoRefText
+                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3.Count - 1
+                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3(item).Text = cellText Then
+                        RefExists = True
+                        Exit For
+                    End If
+                Next
             End If
             If RefExists = False Then
                 ' Add the item to the backing list
