@@ -155,7 +155,9 @@ Partial Public Class UDesignView
         RemoveHandler CurrentUTestItem.UpdateItem, AddressOf UpdateItem
         RemoveHandler CurrentUTestItem.UpdateFilters, AddressOf UpdateFilters
         RemoveHandler CurrentUTestItem.UpdateMarks, AddressOf UpdateMarks
+        RemoveHandler CurrentUTestItem.UpdateStatusLimited, AddressOf UpdateStatusLimited
         RemoveHandler CurrentUTestItem.ItemChanged, AddressOf ItemChanged
+        RemoveHandler CurrentUTestItem.ItemChangedWithUpdate, AddressOf ItemChangedWithUpdate
         RemoveHandler CurrentUTestItem.PictureChanged, AddressOf PictureChanged
         RemoveHandler CurrentUTestItem.AnswerPictureChanged, AddressOf AnswerPictureChanged
         RemoveHandler CurrentUTestItem.RunSpellcheck, AddressOf RunSpellCheck
@@ -492,6 +494,7 @@ Partial Public Class UDesignView
         ' items.
         If RadGridView1.Rows.Count = 0 Then Return
         Dim selectedRows = RadGridView1.SelectedRows
+        m_selectedRowIndexes.Clear()
         For Each selectedRow As Telerik.WinControls.UI.GridViewRowInfo In selectedRows
             m_selectedRowIndexes.Add(selectedRow.Index)
         Next
