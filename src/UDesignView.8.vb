@@ -295,7 +295,7 @@ Partial Public Class UDesignView
                             myTestItem.ChangeTextFontAndColor(myFonts.TextBlocks.Font, myFonts.TextBlocks.Color)
                             myTestItem.ApplyFontChangeToText(myFonts.TextBlocks)
                         End If
-                    Case "Text Block With Border"
+                    Case "Text Block with Border"
                         ' Bordered text blocks share the TextBlocks default.
                         If FontUtilities.HasFontAndColorChange(myFonts.TextBlocks) Then
                             myTestItem.ChangeTextFontAndColor(myFonts.TextBlocks.Font, myFonts.TextBlocks.Color)
@@ -316,13 +316,13 @@ Partial Public Class UDesignView
                     ' Each is applied only if that default changed.
                     Case Else
                         'Questions, Pictures, and Tables
-                        If FontUtilities.HasFontAndColorChange(myFonts.Questions) Then
-                            myTestItem.ChangeTextFontAndColor(myFonts.Questions.Font, myFonts.Questions.Color)
-                            myTestItem.ApplyFontChangeToText(myFonts.Questions)
-                        End If
                         If FontUtilities.HasFontAndColorChange(myFonts.Elements) Then
                             myTestItem.ChangeElementFontAndColor(myFonts.Elements.Font, myFonts.Elements.Color)
                             myTestItem.ApplyFontChangeToText(myFonts.Elements)
+                        End If
+                        If FontUtilities.HasFontAndColorChange(myFonts.Questions) Then
+                            myTestItem.ChangeTextFontAndColor(myFonts.Questions.Font, myFonts.Questions.Color)
+                            myTestItem.ApplyFontChangeToText(myFonts.Questions)
                         End If
                 End Select
             End If
@@ -382,7 +382,7 @@ Partial Public Class UDesignView
                                 myTextBoxes(z).Rtf = RichTextUtilities.ApplyFontChange(myFonts.TextBlocks, myTextBoxes(z).Rtf, myTextBoxes(z).Text)
                             Next
                         End If
-                    Case "Text Block With Border"
+                    Case "Text Block with Border"
                         If FontUtilities.HasFontAndColorChange(myFonts.TextBlocks) Then
                             myTextBoxes = CurrentUTestItem.GetAllTextBoxes
                             For z = 0 To myTextBoxes.Count - 1
@@ -452,8 +452,10 @@ Partial Public Class UDesignView
                 End Select
                 ' Writes the restyled editor back into its data item. This only happens for "Text"
                 ' items.
-                TestItems(CurrentDataItemIndex).Update(CurrentUTestItem)
-                CurrentUTestItem.IsChanged = False
+                If TestItems.Count > 0 AndAlso CurrentDataItemIndex < TestItems.Count Then
+                    TestItems(CurrentDataItemIndex).Update(CurrentUTestItem)
+                    CurrentUTestItem.IsChanged = False
+                End If
             End If
         End If
     End Sub
