@@ -56,6 +56,9 @@ Partial Public Class UDesignView
         If m_currentTextBoxes Is Nothing Or m_currentItemIndex <> CurrentDataItemIndex Then
             m_startSearchPosition = CurrentDataItemIndex
             m_currentTextBoxes = GetInitialTextBoxCollection(searchValue, lookWhere, searchOptions)
+            m_currentTextBox = 0
+            m_currentTextBoxPosition = 0
+            m_isNewTextBox = True
             If m_currentTextBoxes Is Nothing Then
                 m_currentTextBox = 0
                 m_currentTextBoxPosition = 0
@@ -172,9 +175,14 @@ Partial Public Class UDesignView
         Dim numberOfReplacements As Integer
 
         Dim k As Integer = CurrentDataItemIndex
-        ' Only 1, 2 and 3 are handled; any other lookWhere replaces nothing and reports 0
+        ' Only 0, 1, 2 and 3 are handled; any other lookWhere replaces nothing and reports 0
         ' replacements.
         Select Case lookWhere
+            Case 0
+                ' We are searching the current item only
+                If TestItems(k).PreSearch(findWhat, searchOptions) Then
+                    numberOfReplacements += TestItems(k).ReplaceAll(findWhat, replaceWith, searchOptions)
+                End If
             Case 1
                 ' We are searching for active items only
                 Do
@@ -310,30 +318,30 @@ Partial Public Class UDesignView
 
             Case 1
                 ' We are searching for active items only
-                If TestItems(m_currentItemIndex).IsActive Then
-                    Try
+                Try
+                    If TestItems(m_currentItemIndex).IsActive Then
                         If TestItems(m_currentItemIndex).PreSearch(searchValue, searchOptions) Then
                             If CurrentUTestItem IsNot Nothing Then
                                 returnValue = CurrentUTestItem.GetAllTextBoxes
                             End If
                         End If
-                    Catch ex As ArgumentOutOfRangeException
+                    End If
+                Catch ex As ArgumentOutOfRangeException
 
-                    End Try
-                End If
+                End Try
             Case 2
                 ' We are searching for inactive items only
-                If Not TestItems(m_currentItemIndex).IsActive Then
-                    Try
+                Try
+                    If Not TestItems(m_currentItemIndex).IsActive Then
                         If TestItems(m_currentItemIndex).PreSearch(searchValue, searchOptions) Then
                             If CurrentUTestItem IsNot Nothing Then
                                 returnValue = CurrentUTestItem.GetAllTextBoxes
                             End If
                         End If
-                    Catch ex As ArgumentOutOfRangeException
+                    End If
+                Catch ex As ArgumentOutOfRangeException
 
-                    End Try
-                End If
+                End Try
             Case 3
                 ' We are searching for all items
                 Try
