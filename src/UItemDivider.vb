@@ -182,6 +182,7 @@ Public Class UItemDivider
         m_dropDownMenu = TryCast(e.Menu, PropertyGridDefaultContextMenu)
         ' The menu reference is kept in a field so the DropDownOpening handler can reach the same
         ' menu.
+        RemoveHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
         AddHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
     End Sub
 
