@@ -339,6 +339,9 @@ Public Class UItemFillBlank
                 If wordTextOverall.Length - 1 >= k + 1 Then
                     charAfter = wordTextOverall.Substring(k + 1, 1)
                 Else
+                    If StringUtilities.IsWordCharacter(charAt) OrElse StringUtilities.IsApostrophe(charAt) Then
+                        k += 1
+                    End If
                     Exit For
                 End If
 
@@ -478,6 +481,7 @@ Public Class UItemFillBlank
                 If wordTextOverall.Length - 1 >= k + 1 Then
                     charAfter = wordTextOverall.Substring(k + 1, 1)
                 Else
+                    If s.IndexOf(charAt.ToLower(CultureInfo.CurrentCulture), sc) <> -1 Then k += 1
                     Exit For
                 End If
 
@@ -517,17 +521,28 @@ Public Class UItemFillBlank
         wordText = rtBox.SelectedText
 
 
-        For j As Integer = 0 To WordItems.Count - 1
-            If WordItems(j).WordText = wordText Then
-                WordItems.RemoveAt(j)
-                Exit For
-            End If
-        Next
+        Dim blankMatch As Match = Regex.Match(TextAnswer.SelectedText, "\[([0-9]+)\]")
+        Dim blankIndex As Integer = -1
+        If blankMatch.Success Then
+            blankIndex = Integer.Parse(blankMatch.Groups(1).Value, CultureInfo.InvariantCulture) - 1
+        End If
+
+        If blankIndex >= 0 AndAlso blankIndex < WordItems.Count AndAlso WordItems(blankIndex).WordText = wordText Then
+            WordItems.RemoveAt(blankIndex)
+        Else
+            For j As Integer = 0 To WordItems.Count - 1
+                If WordItems(j).WordText = wordText Then
+                    WordItems.RemoveAt(j)
+                    Exit For
+                End If
+            Next
+        End If
 
         WordItems = GetSortedWordItems(TextQuestion.TextLength)
 
         TextQuestion.SelectedRtf = rtBox.SelectedRtf
         TextAnswer.SelectedRtf = rtBox.SelectedRtf
+        rtBox.Dispose()
 
         UpdateTextNumbering()
         UpdateAnswerText()
@@ -931,7 +946,7 @@ Public Class UItemFillBlank
 
         Do
             startPos = TextAnswer.Text.IndexOf("[")
-            endPos = TextAnswer.Text.IndexOf("]")
+            endPos = TextAnswer.Text.IndexOf("]", Math.Max(startPos, 0))
 
             If startPos <> -1 AndAlso endPos <> -1 Then
 
@@ -941,7 +956,7 @@ Public Class UItemFillBlank
 
             End If
 
-        Loop While startPos <> -1
+        Loop While startPos <> -1 AndAlso endPos <> -1
 
         TextAnswer.ReadOnly = True
 
@@ -965,6 +980,7 @@ Public Class UItemFillBlank
         TextQuestion.Text = String.Empty
         TextAnswer.Text = String.Empty
         WordItems.Clear()
+        UpdateWordList()
         UndoText.Reset()
         UndoList.Reset()
 
@@ -1030,12 +1046,14 @@ Public Class UItemFillBlank
         QuestionImage = ImageUtilities.GetClonedImage(modifiedImage)
         OriginalQuestionImage = ImageUtilities.GetClonedImage(originalImage)
 
+        Dim oldThumbnail As Image = PictureBoxQuestion.Image
         If OriginalQuestionImage IsNot Nothing Then
             PictureBoxQuestion.Image = ImageUtilities.GetProportionalThumbnailImage(OriginalQuestionImage, PictureBoxQuestion.Width, PictureBoxQuestion.Height)
         Else
             PictureBoxQuestion.Image = Nothing
 
         End If
+        If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
 
         EventItemChanged()
 
