@@ -6,13 +6,13 @@ Partial Class UItemLongAnswer
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso components IsNot Nothing Then
+            If disposing Then
                 'dispose any images
                 If AnswerImage IsNot Nothing Then
                     AnswerImage.Dispose()
                     AnswerImage = Nothing
                 End If
-                components.Dispose()
+                If components IsNot Nothing Then components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
