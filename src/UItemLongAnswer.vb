@@ -202,6 +202,7 @@ Public Class UItemLongAnswer
             Me.OriginalAnswerImage = originalImage
 
             'Add the new thumbnail
+            Dim oldThumbnail As Image = Me.PictureBoxAnswer.Image
             If Me.OriginalAnswerImage IsNot Nothing Then
                 Me.PictureBoxAnswer.Image = ImageUtilities.GetProportionalThumbnailImage(Me.OriginalAnswerImage, Me.PictureBoxAnswer.Width, Me.PictureBoxAnswer.Height)
             Else
@@ -210,6 +211,7 @@ Public Class UItemLongAnswer
                 Me.PictureBoxAnswer.Image = Nothing
 
             End If
+            If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
             'Notify of a change to the item
             EventAnswerPictureChanged()
         End If
