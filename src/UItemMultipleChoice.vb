@@ -614,13 +614,15 @@ Public Class UItemMultipleChoice
 		Else
 			m_editAnswerPicture = False
 			ChoiceImages(m_editImageIndex).Image = modifiedImage
-			ChoiceImages(m_editImageIndex).OriginalImage = modifiedImage
+			ChoiceImages(m_editImageIndex).OriginalImage = originalImage
 			' A Nothing result clears the thumbnail instead of building one from an empty image.
+			Dim oldThumbnail As Image = ArrayPictureBox(m_editImageIndex).Image
 			If ChoiceImages(m_editImageIndex).OriginalImage Is Nothing Then
 				ArrayPictureBox(m_editImageIndex).Image = Nothing
 			Else
 				ArrayPictureBox(m_editImageIndex).Image = ImageUtilities.GetProportionalThumbnailImage(ChoiceImages(m_editImageIndex).OriginalImage, ArrayPictureBox(m_editImageIndex).Width, ArrayPictureBox(m_editImageIndex).Height)
 			End If
+			If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
 			EventItemChanged()
 		End If
 	End Sub
@@ -766,6 +768,7 @@ Public Class UItemMultipleChoice
 	Private Sub RadPropertyGrid1_ContextMenuOpening(sender As Object, e As PropertyGridContextMenuOpeningEventArgs) Handles RadPropertyGrid1.ContextMenuOpening
 		' The menu is kept in a field so the DropDownOpening handler can reach its items.
 		m_dropDownMenu = TryCast(e.Menu, PropertyGridDefaultContextMenu)
+		RemoveHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
 		AddHandler e.Menu.DropDownOpening, New System.ComponentModel.CancelEventHandler(AddressOf Menu_DropDownOpening)
 	End Sub
 
