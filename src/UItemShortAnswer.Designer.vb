@@ -6,12 +6,12 @@ Partial Class UItemShortAnswer
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso components IsNot Nothing Then
+            If disposing Then
                 If AnswerImage IsNot Nothing Then
                     AnswerImage.Dispose()
                     AnswerImage = Nothing
                 End If
-                components.Dispose()
+                If components IsNot Nothing Then components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
