@@ -281,7 +281,7 @@ Public Class UItemTableDesign
             'SCR 7245
             Dim tempRowHeight = ScalingUtilities.ScaleInterfaceValue(DataRows(i).Height) + ScalingUtilities.ScaleInterfaceValue(5) 'SCR 14489
             TableLayoutPanelTable.RowStyles.Add(New Windows.Forms.RowStyle(SizeType.Absolute, tempRowHeight))
-            TableLayoutPanelTable.Height += tempRowHeight
+            totalTableHeight += tempRowHeight
         Next
         TableLayoutPanelTable.Height = totalTableHeight
     End Sub
@@ -645,6 +645,7 @@ Public Class UItemTableDesign
                     RemoveHandler TableCellLayout.TextBox1.GotFocus, AddressOf RichTextBoxGotFocus
                     ArrayTableCells.Remove(TableCellLayout)
                     TableLayoutPanelTable.Controls.Remove(TableCellLayout)
+                    TableCellLayout.Dispose()
                 End If
             Next
         Next
