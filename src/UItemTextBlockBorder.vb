@@ -268,6 +268,7 @@ Public Class UItemTextBlockBorder
         ' TryCast yields Nothing for any other menu type, and Menu_DropDownOpening then leaves
         ' that menu as it is.
         m_dropDownMenu = TryCast(e.Menu, PropertyGridDefaultContextMenu)
+        RemoveHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
         AddHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
     End Sub
 
