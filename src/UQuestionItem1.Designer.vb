@@ -5,13 +5,15 @@ Partial Public Class UQuestionItem1
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso Not (components Is Nothing) Then
+            If disposing Then
                 If PictureBoxQuestion.Image IsNot Nothing Then
                     PictureBoxQuestion.Image.Dispose()
                     PictureBoxQuestion.Image = Nothing
                 End If
 
-                components.Dispose()
+                If components IsNot Nothing Then
+                    components.Dispose()
+                End If
             End If
         Finally
             MyBase.Dispose(disposing)
