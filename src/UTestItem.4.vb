@@ -335,6 +335,7 @@ Partial Public Class UTestItem
             myFormHiddenText.RichTextBox1.Font = myTextBox.SelectionFont
             myFormHiddenText.RichTextBox1.MaxLength = myTextBox.MaxLength
             myFormHiddenText.RichTextBox1.RightToLeft = myTextBox.RightToLeft
+            myTextBox.Select(myCurrentPosStart, myCurrentPosLength)
             myInputString = myTextBox.SelectedText
 
             If myTextBox.SelectedText.Trim = String.Empty Then
@@ -477,14 +478,10 @@ Partial Public Class UTestItem
     Private Sub ContextMenuStripBasic_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripBasic.Opening
         Dim myHostedTextBoxBase As HostedTextBoxBase = Nothing
         myHostedTextBoxBase = CType(ContextMenuStripBasic.SourceControl, HostedTextBoxBase)
-        If myHostedTextBoxBase.SelectedText.Length > 0 Then
-            Me.CutToolStripMenuItemBasic.Enabled = True
-            Me.CopyToolStripMenuItemBasic.Enabled = True
-        End If
+        Me.CutToolStripMenuItemBasic.Enabled = myHostedTextBoxBase.SelectedText.Length > 0
+        Me.CopyToolStripMenuItemBasic.Enabled = myHostedTextBoxBase.SelectedText.Length > 0
 
-        If ClipboardWrapper.ContainsAnyText Then
-            Me.PasteToolStripMenuItemBasic.Enabled = True
-        End If
+        Me.PasteToolStripMenuItemBasic.Enabled = ClipboardWrapper.ContainsAnyText
     End Sub
 
     Private Sub UTestItem_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
