@@ -325,7 +325,9 @@ Public Class UTextItem
         If menuStrip.Items.Count > 15 Then
             'Strip off any existing spellcheck stuff
             While menuStrip.Items.Count > 15
+                Dim oldItem As ToolStripItem = menuStrip.Items(15)
                 menuStrip.Items.RemoveAt(15)
+                oldItem.Dispose()
             End While
         End If
 
@@ -1079,6 +1081,9 @@ Public Class UTextItem
 
             CurrentRichTextBox.ResumeLayout()
         Catch ex As OverflowException
+        Finally
+            box.Rtf = String.Empty
+            box.Dispose()
         End Try
 
     End Sub
