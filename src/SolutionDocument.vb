@@ -142,7 +142,7 @@ Public Class SolutionDocument
                     solutionItem = New DocumentSpacing(dataItem)
                 Case "PAGE BREAK"
                     solutionItem = New SolutionPageBreak(dataItem)
-                    columnWidth = ColumnWidthFor(solutionItem.Columns)
+                    If solutionItem.Columns > 0 Then columnWidth = ColumnWidthFor(solutionItem.Columns)
                 Case Else 'section titles and dividers are for the test document and answer sheet only
                     Continue For
             End Select
