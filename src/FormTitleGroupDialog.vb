@@ -272,6 +272,7 @@ Public Class FormTitleGroupDialog
     Private Sub RadPropertyGrid1_ContextMenuOpening(ByVal sender As System.Object, _
         ByVal e As Telerik.WinControls.UI.PropertyGridContextMenuOpeningEventArgs) Handles RadPropertyGrid1.ContextMenuOpening
         m_dropDownMenu = TryCast(e.Menu, PropertyGridDefaultContextMenu)
+        RemoveHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
         AddHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
     End Sub
     Private Sub Menu_DropDownOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
