@@ -201,6 +201,7 @@ Public Class UItemSectionTitle
 
     Private Sub RadPropertyGrid1_ContextMenuOpening(sender As Object, e As PropertyGridContextMenuOpeningEventArgs) Handles RadPropertyGrid1.ContextMenuOpening
         m_dropDownMenu = TryCast(e.Menu, PropertyGridDefaultContextMenu)
+        RemoveHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
         AddHandler e.Menu.DropDownOpening, AddressOf Menu_DropDownOpening
     End Sub
 
