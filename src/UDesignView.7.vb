@@ -91,6 +91,9 @@ Partial Public Class UDesignView
                     If DRI.NoRandomizeDesignItems AndAlso Not DRI.NoRandomizeQuestions Then
                         groupType = "Questions"
                     End If
+                    If Not DRI.NoRandomizeDesignItems AndAlso DRI.NoRandomizeQuestions Then
+                        groupType = "DesignItems"
+                    End If
                     If DRI.NoRandomizeDesignItems AndAlso DRI.NoRandomizeQuestions Then
                         groupType = "Nothing"
                     End If
@@ -119,6 +122,12 @@ Partial Public Class UDesignView
                         End If
                     Case "Questions"
                         If shadowRow.ColumnIsQuestion Then
+                            index = shadowRow.ColumnItemIndex - 1
+                            currentGroupItems.Add(TestItems(index).Clone)
+                            currentGroupIndexes.Add(index)
+                        End If
+                    Case "DesignItems"
+                        If includeDesignItems AndAlso Not shadowRow.ColumnIsQuestion Then
                             index = shadowRow.ColumnItemIndex - 1
                             currentGroupItems.Add(TestItems(index).Clone)
                             currentGroupIndexes.Add(index)
