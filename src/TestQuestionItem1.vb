@@ -40,6 +40,8 @@ Public Class TestQuestionItem1
 
         ' Both images are set or cleared together, so the picture and its original never get out
         ' of step.
+        If Me.PictureImage IsNot Nothing Then Me.PictureImage.Dispose()
+        If Me.OriginalPictureImage IsNot Nothing Then Me.OriginalPictureImage.Dispose()
         If objUItemQuestion1.QuestionImage IsNot Nothing Then
             Me.PictureImage = ImageUtilities.GetClonedImage(objUItemQuestion1.QuestionImage)
             Me.OriginalPictureImage = ImageUtilities.GetClonedImage(objUItemQuestion1.OriginalQuestionImage)
