@@ -34,6 +34,8 @@ Imports System.Xml.XPath
         TextString2 = objItem.TextAnswer.Text
         Words = CType(objItem.WordItems.Clone, WordItemCollection)
 
+        If PictureImage IsNot Nothing Then PictureImage.Dispose()
+        If OriginalPictureImage IsNot Nothing Then OriginalPictureImage.Dispose()
         If objItem.QuestionImage IsNot Nothing Then
             PictureImage = ImageUtilities.GetClonedImage(objItem.QuestionImage)
             OriginalPictureImage = ImageUtilities.GetClonedImage(objItem.OriginalQuestionImage)
