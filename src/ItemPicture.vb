@@ -47,6 +47,8 @@ Imports ZallaLor.RalleFen.RichTextUtilities
         TextString1 = objItem.TextCaption.Text
         TextRtf1 = objItem.TextCaption.Rtf
 
+        If PictureImage IsNot Nothing Then PictureImage.Dispose()
+        If OriginalPictureImage IsNot Nothing Then OriginalPictureImage.Dispose()
         If objItem.QuestionImage IsNot Nothing Then
             ' Both images are taken through GetClonedImage, so the item does not hold the panel's
             ' Image objects.
