@@ -101,13 +101,22 @@ Imports System.Xml.XPath
     End Function
 
     ''' <summary>
-    ''' Replaces in the question text only, as a design table does.
+    ''' Replaces in the question text and the cells, as a design table does.
     ''' </summary>
     Friend Overrides Function ReplaceAll(ByVal searchValue As String, ByVal replaceValue As String, ByVal searchOptions As RichTextBoxFinds) As Integer
         Dim rInfo As ReplacementInfo = StringUtilities.ReplaceAll(searchValue, replaceValue, searchOptions, TextRtf1)
         TextRtf1 = rInfo.RtfString
         TextString1 = rInfo.Text
-        Return rInfo.NumberOfReplacements
+        Dim replacementNumber As Integer = rInfo.NumberOfReplacements
+        For Each cell As TableDataCell In Cells
+            rInfo = StringUtilities.ReplaceAll(searchValue, replaceValue, searchOptions, cell.Rtf)
+            If rInfo.NumberOfReplacements > 0 Then
+                cell.Rtf = rInfo.RtfString
+                cell.Text = rInfo.Text
+                replacementNumber += rInfo.NumberOfReplacements
+            End If
+        Next
+        Return replacementNumber
     End Function
 
     ''' <summary>
