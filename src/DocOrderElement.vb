@@ -142,7 +142,6 @@ Public Class DocOrderElement : Inherits DocElement
 
             'Add this particular element to the list of column particles.
             column.Particles.Add(Me.ElementNumberLabel)
-            column.CurrentYPosition += m_numberingTopOffset
 
             'Now the sub-item answer sheet box. On ORS sheets, the "answer box" is for the answer key entry; otherwise
             'the answer box receives the candidate identified answer and the answer line receives the candidate answer.
@@ -172,7 +171,6 @@ Public Class DocOrderElement : Inherits DocElement
 
             'Add this particular element to the list of column particles.
             column.Particles.Add(Me.ElementNumberLabel)
-            column.CurrentYPosition += m_numberingTopOffset
             ' Moves past the number so the answer line starts after the sub-indent.
             column.CurrentXPosition += m_numberWidth + Me.SubIndent()
 
