@@ -148,11 +148,13 @@ Public Class UItemShortAnswer
             m_editAnswerPicture = False
             AnswerImage = modifiedImage
             OriginalAnswerImage = originalImage
+            Dim oldThumbnail As Image = PictureBoxAnswer.Image
             If OriginalAnswerImage IsNot Nothing Then
                 PictureBoxAnswer.Image = ImageUtilities.GetProportionalThumbnailImage(OriginalAnswerImage, PictureBoxAnswer.Width, PictureBoxAnswer.Height)
             Else
                 PictureBoxAnswer.Image = Nothing
             End If
+            If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
             EventAnswerPictureChanged()
         End If
     End Sub
