@@ -133,11 +133,13 @@ Partial Public Class UQuestionItem1
         QuestionImage = modifiedImage
         OriginalQuestionImage = originalImage
         ' With no original image, the box is left empty instead of showing a thumbnail.
+        Dim oldThumbnail As Image = PictureBoxQuestion.Image
         If OriginalQuestionImage IsNot Nothing Then
             PictureBoxQuestion.Image = ImageUtilities.GetProportionalThumbnailImage(OriginalQuestionImage, PictureBoxQuestion.Width, PictureBoxQuestion.Height)
         Else
             PictureBoxQuestion.Image = Nothing
         End If
+        If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
         EventPictureChanged()
     End Sub
 
