@@ -138,6 +138,7 @@ Public Class UItemPicture
         QuestionImage = modifiedImage
         OriginalQuestionImage = originalImage
 
+        Dim oldThumbnail As Image = Me.PictureBoxQuestion.Image
         If QuestionImage IsNot Nothing Then
             ' The thumbnail is rebuilt here because the picture box does not follow the image
             ' fields.
@@ -146,6 +147,7 @@ Public Class UItemPicture
         Else
             PictureBoxQuestion.Image = Nothing
         End If
+        If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
         EventItemChanged()
     End Sub
 End Class
