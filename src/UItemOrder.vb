@@ -531,11 +531,13 @@ Public Class UItemOrder
 
             ' A removed picture also clears the thumbnail; otherwise the thumbnail is rebuilt from
             ' the original image.
+            Dim oldThumbnail As Image = ArrayPictureBox(m_editImageIndex).Image
             If ItemImages(m_editImageIndex).Image Is Nothing Then
                 ArrayPictureBox(m_editImageIndex).Image = Nothing
             Else
                 ArrayPictureBox(m_editImageIndex).Image = ImageUtilities.GetProportionalThumbnailImage(ItemImages(m_editImageIndex).OriginalImage, ArrayPictureBox(m_editImageIndex).Width, ArrayPictureBox(m_editImageIndex).Height)
             End If
+            If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
 
             EventItemChanged()
         End If
