@@ -206,6 +206,7 @@ Public Class UItemDiagram
                 ImageDiagram = modifiedImage
                 OriginalImageDiagram = originalImage
 
+                Dim oldThumbnail As Image = PictureBoxDiagram.Image
                 If (OriginalImageDiagram IsNot Nothing) Then
                     PictureBoxDiagram.Image = ImageUtilities.GetProportionalThumbnailImage(OriginalImageDiagram, PictureBoxDiagram.Width, PictureBoxDiagram.Height)
                 Else
@@ -213,15 +214,18 @@ Public Class UItemDiagram
                     ' thumbnail.
                     PictureBoxDiagram.Image = Nothing
                 End If
+                If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
             ElseIf (m_imageEdit = 2) Then
                 ImageDiagramKey = modifiedImage
                 OriginalImageDiagramKey = originalImage
 
+                Dim oldThumbnail As Image = PictureBoxDiagramKey.Image
                 If (OriginalImageDiagramKey IsNot Nothing) Then
                     PictureBoxDiagramKey.Image = ImageUtilities.GetProportionalThumbnailImage(OriginalImageDiagramKey, PictureBoxDiagramKey.Width, PictureBoxDiagramKey.Height)
                 Else
                     PictureBoxDiagramKey.Image = Nothing
                 End If
+                If oldThumbnail IsNot Nothing Then oldThumbnail.Dispose()
             End If
 
             ' Reported once per edit, after both the image and its original are stored.
