@@ -130,4 +130,18 @@ Public Class DesignEditorTests
         Assert.Equal({1D, 2D, 3D}, view.TestItems.Select(Function(item) item.MarksValue).ToArray)
     End Sub
 
+    <Fact>
+    Public Sub PasteWithNoRowSelectedAppendsTheCopiedRow()
+        Dim view As UDesignView = DesignEdit({Question("A", 1), Question("B", 2)},
+            Sub(editor)
+                SelectRow(editor, 0)
+                editor.RadButtonElementCopyRows.PerformClick()
+                editor.RadGridView1.ClearSelection()
+                editor.RadButtonElementInsertRows.PerformClick()
+                editor.RadButtonApply.PerformClick()
+            End Sub)
+
+        Assert.Equal("A,B,A", Texts(view))
+    End Sub
+
 End Class

@@ -228,4 +228,64 @@ Public Class EditorsTests
         End Using
     End Sub
 
+    ''' <summary>The last word of the text becomes a blank whole, and Ctrl+double-click gives it back.</summary>
+    <Fact>
+    Public Sub FillBlankTakesAndReturnsTheLastWord()
+        Using editor As New UItemFillBlank
+            editor.SetValues(Prepared(New ItemFillBlank))
+            editor.PostLoad()
+            editor.TextQuestion.Text = "The cat sat"
+            editor.TextQuestion.Select(9, 0)
+            editor.GetType.GetMethod("RemoveWords", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, Nothing)
+            Assert.Equal("The cat [1]___", editor.TextQuestion.Text)
+            Assert.Equal("The cat [1]sat", editor.TextAnswer.Text)
+            editor.TextQuestion.Select(9, 0)
+            editor.GetType.GetMethod("ReturnWords", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, Nothing)
+            Assert.Equal("The cat sat", editor.TextQuestion.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A choice picture made larger in the picture editor (the shipped clipart listed, so no warning
+    ''' stops it) keeps its original, unscaled picture.
+    ''' </summary>
+    <Fact>
+    Public Sub ChoicePictureKeepsItsOriginal()
+        Dim picture As New Bitmap(200, 100)
+        picture.SetResolution(96, 96)
+        Dim item As ItemMultipleChoice = Prepared(New ItemMultipleChoice)
+        item.Choices.Add(New ChoiceItem With {.TextString = "a", .Image = picture, .OriginalImage = picture})
+        Dim folders = Global.ZallaLor.RalleFen.My.MyProject.Forms.RadFormWorkspace.AppSettings.MyDefaultFolders
+        Dim oldFolder As String = folders.ClipartFolder
+        folders.ClipartFolder = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Clipart")
+        Dim opening, resized As Boolean
+        Try
+            Using editor As New UItemMultipleChoice, timer As New Timer With {.Interval = 100}
+                AddHandler timer.Tick, Sub()
+                                           Dim pictures = Application.OpenForms.OfType(Of DesignElements.FormPictureEditor).FirstOrDefault
+                                           Dim sizeDialog = Application.OpenForms.OfType(Of FormImageResize).FirstOrDefault
+                                           If sizeDialog IsNot Nothing Then
+                                               sizeDialog.NumericUpDownWidth.Value = 300
+                                               resized = True
+                                               sizeDialog.ButtonOk.PerformClick()
+                                           ElseIf pictures Is Nothing OrElse pictures.ListViewClipart.Items.Count = 0 Then
+                                           ElseIf resized Then
+                                               pictures.RadButtonOK.PerformClick()
+                                           ElseIf Not opening Then
+                                               opening = True
+                                               pictures.BeginInvoke(New Action(Sub() pictures.RadButtonElementEdit.PerformClick()))
+                                           End If
+                                       End Sub
+                editor.SetValues(item)
+                editor.PostLoad()
+                timer.Start()
+                editor.ArrayButtonPicture(0).PerformClick()
+                Assert.Equal(New Size(300, 150), editor.ChoiceImages(0).Image.Size)
+                Assert.Equal(New Size(200, 100), editor.ChoiceImages(0).OriginalImage.Size)
+            End Using
+        Finally
+            folders.ClipartFolder = oldFolder
+        End Try
+    End Sub
+
 End Class

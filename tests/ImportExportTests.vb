@@ -205,6 +205,14 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
+    Public Sub GiftTitleAndQuestionOnOneLineKeepTheQuestionAndItsAnswers()
+        Dim items = Import("ReadLinesGIFT", Lines("::Q1:: Capital of France? {=Paris ~Rome}"))
+        Assert.Equal("Capital of France?", items.Single.TextString1.Trim)
+        Assert.Equal({"Paris", "Rome"}, Texts(items(0)))
+        Assert.Equal({True, False}, Keys(items(0)))
+    End Sub
+
+    <Fact>
     Public Sub ImportedFillInTheBlanksExportToGiftWithTheirBlankWords()
         Dim gift = Import("ReadLinesGIFT", Lines("::Q1::", "Paris is the capital of {=France}."))
         Dim blackboard = Import("ImportDataDelimitedBlackboard", Lines("FIB_PLUS" & vbTab & "City [1], river [2]" & vbTab & "1" & vbTab & "Paris" & vbTab & "2" & vbTab & "Seine"))

@@ -61,6 +61,24 @@ Public Class ItemsTests
     End Sub
 
     ''' <summary>
+    ''' An oldest-format True/False item whose options are blank, positioned as TestDoc's V1 reader
+    ''' positions it (on its TypeName attribute), loads with the default choices.
+    ''' </summary>
+    <Fact>
+    Public Sub OldestTrueFalseWithBlankOptionsGetsDefaultChoices()
+        Dim v1 As XPathNodeIterator = GetLegacyItem("<TestData><Item Type=""2"" TypeName=""True False"" CorrectOption=""1""><Options>" &
+            "<Option Id=""0"" Body=""Sky is blue?"" /><Option Id=""1"" Body="""" /><Option Id=""2"" Body="""" /></Options></Item></TestData>", 0)
+        v1.Current.MoveToFirstAttribute()
+        v1.Current.MoveToNextAttribute()
+        Using legacyFont As New Font(FontFamily.GenericSansSerif, 10)
+            Dim trueFalse As New ItemTrueFalse
+            trueFalse.OpenLegacyV1(v1.Clone(), legacyFont, Color.Black)
+            Assert.Equal("Sky is blue?", trueFalse.TextString1)
+            Assert.Equal(2, trueFalse.Choices.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' An older item whose active flag is neither True nor False throws; a current item with marks
     ''' that are no number keeps the marks it had.
     ''' </summary>
@@ -78,6 +96,20 @@ Public Class ItemsTests
         item.ReadProperties(GetItemElement("<Test xmlns=""" & TestNamespace & """><TestData><Spacing><MarksValue>lots</MarksValue><Height>80</Height></Spacing></TestData></Test>"))
         Assert.Equal(1D, item.MarksValue)
         Assert.Equal(80, item.Height)
+    End Sub
+
+    ''' <summary>
+    ''' Replace All, run as the design view runs it after PreSearch, changes the matching cells of a
+    ''' design table and a table question, and leaves a cell holding plain text only as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub TableReplaceAllReachesItsCellsAndKeepsTextOnlyCells()
+        Dim design = CType(MakeItem("Table"), ItemTableDesign)
+        design.Cells.Add(New TableDataCell With {.Text = "Plain", .RowIdentifier = "r1", .ColumnIdentifier = "c2"})
+        Assert.True(design.PreSearch("Cell", RichTextBoxFinds.None))
+        Assert.Equal(1, design.ReplaceAll("Cell", "Box", RichTextBoxFinds.None))
+        Assert.Equal({"Box", "Plain"}, design.Cells.Select(Function(c) c.Text.TrimEnd()).ToArray)
+        Assert.Equal(1, MakeItem("TableQuestion").ReplaceAll("Cell", "Box", RichTextBoxFinds.None))
     End Sub
 
 #Region "Helpers"

@@ -145,6 +145,66 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
+    Public Sub ItemThatFillsTheRestOfAColumnStaysInIt()
+        'a second spacing as tall as what the first one leaves of the column fits under it
+        Dim columnHeight As Decimal
+        Using document As Document = BuildDocument(New TestItemCollection From {New ItemSpacing})
+            columnHeight = document.Pages(0).Columns(0).InnerHeight
+        End Using
+        Using document As Document = BuildDocument(New TestItemCollection From {New ItemSpacing With {.Height = 100}, New ItemSpacing With {.Height = CInt(Math.Floor(columnHeight)) - 100}})
+            Assert.Equal(0, document.DocumentItems(1).StartingPageIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FirstPageBorderTurnedOnNarrowsTheFirstPageWhenBuiltAgain()
+        Using document As Document = BuildDocument(New TestItemCollection From {ShortAnswer(1, 0, False)})
+            document.MyProperties.DocumentLayout.PageBorderVisibility = PageBorderEnumeration.AllPages
+            document.BuildView(False, False)
+            Dim borderedWidth As Decimal = document.DocumentItems(0).InnerColumnWidth
+            document.MyProperties.DocumentLayout.PageBorderVisibility = PageBorderEnumeration.FirstPage
+            document.BuildView(False, False)
+            Assert.Equal(borderedWidth, document.DocumentItems(0).InnerColumnWidth)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TitleGroupFillsItsTagsInTheTitleAndInstructions()
+        Using properties As New TitleGroupProperties With {.TitleText = "Quiz <f>", .InstructionsText = "Worth <m> marks", .TotalMarks = "10"}, group As New TitleGroup
+            group.Build(0, 0, 600, properties, "quiz.tst", "A", "1")
+            Dim labels = CType(GetType(TitleGroup).GetField("m_labels", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(group), LabelCollection)
+            Assert.Equal({"Quiz quiz.tst", "Worth 10 marks"}, {labels(6).Text, labels(7).Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnswerSheetPlacesTheAnswerTextBesideItsPicture()
+        Dim shortAnswerItem As ItemShortAnswer = ShortAnswer(1, 0, True)
+        shortAnswerItem.AnswerPictureImage = New Bitmap(40, 40)
+        shortAnswerItem.AnswerPictureAlignment = "Left of Text"
+        Dim longAnswerItem As New ItemLongAnswer With {.TextString1 = "Describe 2", .TextString2 = "Answer 2", .QuestionNumber = "2",
+                                                       .AnswerPictureImage = New Bitmap(40, 40), .AnswerPictureAlignment = "Right of Text"}
+        Using answerSheet As New AnswerSheetDocument
+            answerSheet.DataItems = New TestItemCollection From {shortAnswerItem, longAnswerItem}
+            answerSheet.BuildView()
+            Dim placed = answerSheet.Pages.SelectMany(Function(page) page.Columns.Cast(Of PageColumn)).SelectMany(Function(column) column.Particles.Cast(Of Object)).ToList
+            Assert.Equal({True, True}, answerSheet.AnswerSheetItems.Select(Function(item) placed.Contains(item.RichAnswerLabel.RichTextLines(0))).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnswerSheetItemOfSeveralRowsIsAsTallAsTheRoomItTakes()
+        'twenty-six choices make rows of bubbles: the next item starts one item spacing below this one's height
+        Dim letters() As String = "abcdefghijklmnopqrstuvwxyz".Select(Function(c) CStr(c)).ToArray
+        Using answerSheet As New AnswerSheetDocument
+            answerSheet.DataItems = New TestItemCollection From {MultipleChoice(1, 0, letters), MultipleChoice(2, 0, letters)}
+            answerSheet.BuildView()
+            Dim items = answerSheet.AnswerSheetItems
+            Assert.Equal(items(1).NumberLabel.Top - items(0).NumberLabel.Top, items(0).Height + answerSheet.Properties.AnswerSheetLayout.ItemSpacing)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnswerSheetHasOneRowPerQuestionNumberedAsTheDocument()
         Dim items As TestItemCollection = MixedItems()
         Using document As Document = BuildDocument(items), answerSheet As New AnswerSheetDocument

@@ -134,6 +134,28 @@ Public Class TextEditorTests
         Assert.StartsWith("x ± 1", box.Text)
     End Sub
 
+    ''' <summary>Add Hidden Text opens on the selected words in braces, and OK puts them back so.</summary>
+    <Fact>
+    Public Sub HiddenTextWrapsTheSelectedWords()
+        Dim seen As String = Nothing
+        Using box As New MyAytRichTextBox With {.Text = "Read chapter 7 now"}, timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim dialog As FormHiddenText = Application.OpenForms.OfType(Of FormHiddenText).FirstOrDefault
+                                       If dialog Is Nothing Then Return
+                                       timer.Stop()
+                                       seen = dialog.RichTextBox1.Text
+                                       dialog.ButtonOk.PerformClick()
+                                   End Sub
+            timer.Start()
+            box.Select(5, 9)
+            Using item As New UItemSectionTitle
+                item.AddHiddenText(box)
+            End Using
+            Assert.Equal("{{chapter 7}}", seen)
+            Assert.StartsWith("Read {{chapter 7}} now", box.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SymbolsAndHiddenTextSurviveTheRtf()
         ' Mono's RichTextBox writes characters above 255, and braces after them, wrongly.
