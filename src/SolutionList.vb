@@ -45,7 +45,7 @@ Public Class SolutionList
 			End If
 		Next
 
-		' RR#829 Keep MC response blanks at least 1.1 times wider than widest response
+		' Keep MC response blanks at least 1.1 times wider than widest response
 		Dim blankWidth As Decimal = responseWidth
 		' With LIExtendLines on, the blank fills the whole response width. Otherwise it shrinks to
 		' 1.1 times the widest answer when that is narrower: a widest answer of 100 gives a blank

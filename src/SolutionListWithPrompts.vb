@@ -31,7 +31,7 @@ Public Class SolutionListWithPrompts
 			m_subColumnWidth = InnerColumnWidth
 		End If
 
-		' RR#627 prevent failure if one list is longer than the other
+		' prevent failure if one list is longer than the other
 		Dim minCount As Integer
 		' Only indexes present in both lists are shown. Items past the shorter list's length are
 		' left out rather than read beyond its end.

@@ -89,7 +89,7 @@ Public Class SolutionTableQuestion
             objCell.BackgroundColor = datItem.Cells(controlVar).BackgroundColor
             objCell.ColumnIndex = datItem.Cells(controlVar).ColumnIndex
             objCell.RowIndex = datItem.Cells(controlVar).RowIndex
-            '		Bug#1342 Added code to handle column spanning of title cells
+            '		Handles column spanning of title cells
             If datItem.Cells(controlVar).IsTitleRowCell = True Then
                 ' Title row cells span the full table width instead of taking a single column's
                 ' width.

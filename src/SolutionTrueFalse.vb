@@ -59,7 +59,7 @@ Public Class SolutionTrueFalse
 
         Dim bubbleNumber As Integer
 
-        '		Bug#1290 Added code to use numbering format object to create bubble label
+        '		Uses the numbering format object to create the bubble label
         Dim bubbleLetter As String = String.Empty
 
         For controlVar As Integer = 0 To datItem.Choices.Count - 1
@@ -76,7 +76,7 @@ Public Class SolutionTrueFalse
 
                 Dim newElement As SolutionElement
 
-                '		Bug#1320 Pass subColumnWidth, rather than columnWidth, to SolutionTrueFalseChoiceElement constructor
+                '		Pass subColumnWidth, rather than columnWidth, to SolutionTrueFalseChoiceElement constructor
                 newElement = New SolutionTrueFalseChoiceElement(properties,
                                                                 bubbleLetter,
                                                                 datItem.Choices(controlVar).TextRtf,

@@ -287,7 +287,7 @@ Partial Public Class UDesignView
                 ' on.
                 If form.IsRandomized Then CurrentTestVersion += 1 : RadFormWorkspace.IncrementTestVersionAfterRandomization() ' the test's own counter, which is saved, too
                 UpdateInfo()
-                '#1626 Repaint control
+                'Repaint control
                 ToggleRedrawSwitches()
             End If
         End Using
