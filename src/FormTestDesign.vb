@@ -4,7 +4,6 @@ Imports Telerik.WinControls.UI
 Imports ZallaLor.RalleFen.MyCollections
 ''' <summary>
 ''' CLASS: FormTestDesign (partial)
-''' PART 3: BASE - GRID
 ''' </summary>
 Partial Class FormTestDesign
     Inherits System.Windows.Forms.Form
