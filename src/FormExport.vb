@@ -45,8 +45,8 @@ Public Class FormExport
         ' form after InitializeComponent also clears it on the child controls.
         Me.UseWaitCursor = False
         ' Tab order is set after InitializeComponent, once all controls exist.
-        Dim m_tabOrderManager As New TabOrderManager(Me)
-        m_tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.DownFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.DownFirst)
 
     End Sub
 

@@ -324,7 +324,7 @@ Public Class ItemMultipleChoice
     ''' </summary>
     Friend Overrides Sub OpenLegacyV2(ByVal iterator As System.Xml.XPath.XPathNodeIterator, ByVal textFont As System.Drawing.Font, ByVal textColor As System.Drawing.Color)
         Dim index As Integer
-        Dim lath As String = String.Empty
+        Dim elementName As String = String.Empty
 
         If iterator.Current.HasAttributes Then
             Dim iterator1 As System.Xml.XPath.XPathNodeIterator = iterator.Current.SelectChildren(XPathNodeType.Element)
@@ -348,8 +348,8 @@ Public Class ItemMultipleChoice
         End If
         If iterator.Current.HasChildren Then
             Do While iterator.MoveNext()
-                lath = iterator.Current.Name
-                Select Case lath
+                elementName = iterator.Current.Name
+                Select Case elementName
                     Case "Choices"
                         Dim iterator1 As System.Xml.XPath.XPathNodeIterator = iterator.Current.SelectChildren(XPathNodeType.Element)
                         Do While iterator1.MoveNext()

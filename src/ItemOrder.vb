@@ -279,7 +279,7 @@ Public Class ItemOrder
     ''' </summary>
     Friend Overrides Sub OpenLegacyV2(ByVal iterator As System.Xml.XPath.XPathNodeIterator, ByVal textFont As System.Drawing.Font, ByVal textColor As System.Drawing.Color)
         Dim index As Integer = 0
-        Dim lath As String = String.Empty
+        Dim elementName As String = String.Empty
 
         If iterator.Current.HasAttributes Then
             Dim iterator1 As System.Xml.XPath.XPathNodeIterator = iterator.Current.SelectChildren(XPathNodeType.Element)
@@ -300,8 +300,8 @@ Public Class ItemOrder
         If iterator.Current.HasChildren Then
             ' Other child names are ignored.
             Do While iterator.MoveNext()
-                lath = iterator.Current.Name
-                Select Case lath
+                elementName = iterator.Current.Name
+                Select Case elementName
                     Case "OrderItems"
                         Dim iterator1 As System.Xml.XPath.XPathNodeIterator = iterator.Current.SelectChildren(XPathNodeType.Element)
                         Do While iterator1.MoveNext()

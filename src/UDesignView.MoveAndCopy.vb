@@ -42,9 +42,9 @@ Partial Public Class UDesignView
         Dim i As Integer
         Dim ti As TestItem
         Dim inGroup As Boolean
-        Dim DRI As ItemBeginGroup
+        Dim beginGroup As ItemBeginGroup
         Dim groupType As String
-        DRI = Nothing
+        beginGroup = Nothing
         groupType = String.Empty
 
         ' Only selected rows are visited. A group is shuffled only when its Begin Group and End
@@ -83,18 +83,18 @@ Partial Public Class UDesignView
                 Case "Begin Group"
                     ' ColumnItemIndex is one-based, while TestItems is zero-based.
                     index = shadowRow.ColumnItemIndex - 1
-                    DRI = CType(TestItems(index), ItemBeginGroup)
+                    beginGroup = CType(TestItems(index), ItemBeginGroup)
 
-                    If Not DRI.NoRandomizeDesignItems AndAlso Not DRI.NoRandomizeQuestions Then
+                    If Not beginGroup.NoRandomizeDesignItems AndAlso Not beginGroup.NoRandomizeQuestions Then
                         groupType = "All"
                     End If
-                    If DRI.NoRandomizeDesignItems AndAlso Not DRI.NoRandomizeQuestions Then
+                    If beginGroup.NoRandomizeDesignItems AndAlso Not beginGroup.NoRandomizeQuestions Then
                         groupType = "Questions"
                     End If
-                    If Not DRI.NoRandomizeDesignItems AndAlso DRI.NoRandomizeQuestions Then
+                    If Not beginGroup.NoRandomizeDesignItems AndAlso beginGroup.NoRandomizeQuestions Then
                         groupType = "DesignItems"
                     End If
-                    If DRI.NoRandomizeDesignItems AndAlso DRI.NoRandomizeQuestions Then
+                    If beginGroup.NoRandomizeDesignItems AndAlso beginGroup.NoRandomizeQuestions Then
                         groupType = "Nothing"
                     End If
                     inGroup = True
@@ -152,14 +152,14 @@ Partial Public Class UDesignView
         Dim i As Integer = 0
         Dim doNotRandomize As Boolean
         Dim currentTi As TestItem
-        Dim currentDRI As ItemBeginGroup
+        Dim currentGroup As ItemBeginGroup
         ' i counts every shadow row, including Begin Group and End Group rows. So shadow row n is
         ' taken to match TestItems(n), zero-based, with no one-based ColumnItemIndex here.
         For Each shadowRow As ShadowGridRow In m_shadowGrid
             Select Case shadowRow.ColumnType
                 Case "Begin Group"
-                    currentDRI = CType(TestItems(i), ItemBeginGroup)
-                    doNotRandomize = currentDRI.NoRandomizeQuestionElements
+                    currentGroup = CType(TestItems(i), ItemBeginGroup)
+                    doNotRandomize = currentGroup.NoRandomizeQuestionElements
                     startGroup = True
                 ' End Group clears the group state outright, so after any End Group the following
                 ' items count as outside a group.

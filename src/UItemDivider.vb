@@ -33,9 +33,9 @@ Public Class UItemDivider
         Me.RadLabelItemTitle.Text = "Divider"
 
         'set up the tab orders for this item
-        Dim tom As New TabOrderManager(Me)
+        Dim tabOrderManager As New TabOrderManager(Me)
         ' This runs after InitializeComponent so that every child control already exists.
-        tom.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         Me.RadCollapsiblePanel1.TabStop = False
         Me.RadCollapsiblePanel1.ControlsContainer.TabStop = False

@@ -21,10 +21,10 @@ Public Class UItemEndGroup
         ItemName = "End Group"
         RadLabelItemTitle.Text = "End Group"
         'Do the Tab Stops Across First
-        Dim TMem As TabOrderManager = New TabOrderManager(Me)
+        Dim tabOrderManager As TabOrderManager = New TabOrderManager(Me)
         ' Run after InitializeComponent, since the tab order is built from the controls it
         ' creates.
-        TMem.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
     End Sub
 
     '== Preload resets things

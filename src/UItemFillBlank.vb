@@ -67,8 +67,8 @@ Public Class UItemFillBlank
         Me.ItemName = "Fill-in-the-Blanks"
         RadLabelItemTitle.Text = "Fill-in-the-Blanks"
 
-        Dim tableMan As New TabOrderManager(Me)
-        tableMan.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
     End Sub
 

@@ -15,8 +15,8 @@ Public Class UItemListWithPrompts
         Me.ItemName = "List with Prompts"
         Me.RadLabelItemTitle.Text = "List with Prompts"
 
-        Dim tabOrderManager1 As New TabOrderManager(Me)
-        tabOrderManager1.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         ' The border is hidden and the background matched so the rows look like part of the base
         ' panel.
@@ -269,8 +269,8 @@ Public Class UItemListWithPrompts
         ' Two text boxes are added per row. RemoveItem takes off the same 2.
         Me.CurrentTextBoxIndex += 2
         ' Tab order is rebuilt so the new boxes join the across-first sequence.
-        Dim TabOrderManager1 As New TabOrderManager(Me)
-        TabOrderManager1.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         EnableDisableButtons()
 

@@ -14,9 +14,9 @@ Public Class UItemLongAnswer
         ItemName = "Long Answer"
         RadLabelItemTitle.Text = "Long Answer"
         'Set tab order
-        Dim tabScheme As TabOrderManager = New TabOrderManager(Me)
+        Dim tabOrderManager As TabOrderManager = New TabOrderManager(Me)
         ' This has to run after InitializeComponent so every control is there to be ordered.
-        tabScheme.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
     End Sub
 
     'This must be called before the data is loaded

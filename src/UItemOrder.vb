@@ -44,8 +44,8 @@ Public Class UItemOrder
         ' Add any initialization after the InitializeComponent() call.
         Me.ItemName = "Order"
         Me.RadLabelItemTitle.Text = "Order"
-        Dim _tabOrderManager As New TabOrderManager(Me)
-        _tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         Me.PanelItems.PanelElement.PanelBorder.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
         Me.PanelItems.BackColor = Me.RadPanelBase.BackColor
@@ -298,8 +298,8 @@ Public Class UItemOrder
         CU_TableLayout.Controls.Add(CU_ButtonPicture, 6, 0)
 
         ' Rebuilt after every added row so the new controls join the tab sequence.
-        Dim _tabOrderManager As New TabOrderManager(Me)
-        _tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         EnableDisableButtons()
     End Sub

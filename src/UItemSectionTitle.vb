@@ -42,8 +42,8 @@ Public Class UItemSectionTitle
         ItemName = "Section Title"
         RadLabelItemTitle.Text = "Section Title"
 
-        Dim My_Aligner As New TabOrderManager(Me)
-        My_Aligner.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         ' Keeps tabbing on the text box and edit button, away from the settings grid.
         RadCollapsiblePanel1.TabStop = False

@@ -38,8 +38,8 @@ Public Class UItemShortAnswer
         ' Add any initialization after the InitializeComponent() call.
         ItemName = "Short Answer"
         RadLabelItemTitle.Text = "Short Answer"
-        Dim tab As TabOrderManager = New TabOrderManager(Me)
-        tab.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As TabOrderManager = New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
     End Sub
     Public Overrides Sub PreLoad()

@@ -16,8 +16,8 @@ Public Class UItemSpacing
 
 
         ' Runs after InitializeComponent so the controls exist when the tab order is set.
-        Dim tabber As New TabOrderManager(Me)
-        tabber.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        Dim tabOrderManager As New TabOrderManager(Me)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         ' Add any initialization after the InitializeComponent() call.
         'this should be done with all forms that use correctly sized images

@@ -44,10 +44,10 @@ Public Class UItemTextBlockBorder
         RadLabelItemTitle.Text = "Text Block with Border"
 
         'tabbing order. Put at end
-        Dim tm As TabOrderManager = New TabOrderManager(Me)
+        Dim tabOrderManager As TabOrderManager = New TabOrderManager(Me)
         ' Runs after InitializeComponent so that every control exists when tab indexes are
         ' assigned.
-        tm.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
+        tabOrderManager.SetTabOrder(TabOrderManager.TabScheme.AcrossFirst)
 
         ' Keeps the settings panel and its grid out of the tab sequence.
         RadCollapsiblePanel1.TabStop = False
