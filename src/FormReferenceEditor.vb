@@ -167,7 +167,7 @@ Public Class FormReferenceEditor
         ' Row headers show 1-based numbers, e.g. grid index 0 shows "1".
         If TypeOf e.CellElement Is GridRowHeaderCellElement AndAlso TypeOf e.Row Is GridViewDataRowInfo Then
             e.CellElement.Text = (e.CellElement.RowIndex + 1).ToString()
-            DirectCast(e.CellElement, LightVisualElement).TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+            e.CellElement.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Else
             ' Cell elements are reused for other rows, so the local TextImageRelation must be
             ' reset where it does not apply.

@@ -12,7 +12,7 @@ Partial Public Class UDesignView
 #Region "   Grid Start"
 
     Private Sub RadGridView1_CellFormatting(ByVal sender As Object, ByVal e As Telerik.WinControls.UI.CellFormattingEventArgs) Handles RadGridView1.CellFormatting
-        With CType(e.CellElement, LightVisualElement)
+        With e.CellElement
             .DrawBorder = True
             .BorderBoxStyle = BorderBoxStyle.FourBorders
             .BorderRightWidth = 1
@@ -32,14 +32,14 @@ Partial Public Class UDesignView
             If e.CellElement.Value IsNot Nothing Then
                 Select Case e.CellElement.Value.ToString
                     Case "Complete"
-                        DirectCast(e.CellElement, LightVisualElement).Image = DirectCast(My.Resources.Green_Dot_16x16_scale_100, Image)
+                        e.CellElement.Image = My.Resources.Green_Dot_16x16_scale_100
                     Case "Needs Review"
-                        DirectCast(e.CellElement, LightVisualElement).Image = My.Resources.Orange_Dot_16x16_scale_100
+                        e.CellElement.Image = My.Resources.Orange_Dot_16x16_scale_100
                     Case "Under Construction"
-                        DirectCast(e.CellElement, LightVisualElement).Image = My.Resources.Red_Dot_16x16_scale_100
+                        e.CellElement.Image = My.Resources.Red_Dot_16x16_scale_100
                 End Select
             End If
-            With CType(e.CellElement, LightVisualElement)
+            With e.CellElement
                 .DrawText = False
             End With
         Else
