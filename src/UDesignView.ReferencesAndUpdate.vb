@@ -58,27 +58,21 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnLevel").Value, String).Trim
-                ' This is a linear scan that stops at the first match. Only the cell text is
-                ' trimmed, so " Grade 5 " matches an entry "Grade 5", but a stored entry "Grade 5
-                ' " would never match.
-                For levelItem As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels(levelItem).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnLevel").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            ' This is a linear scan that stops at the first match. Only the cell text is
+            ' trimmed, so " Grade 5 " matches an entry "Grade 5", but a stored entry "Grade 5
+            ' " would never match.
+            For levelItem As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Levels(levelItem).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             ' Entries added for earlier rows are already in the list when later rows are searched,
             ' so a value repeated across many rows is added only once per pass.
             If RefExists = False Then
@@ -99,24 +93,18 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnCategory").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnCategory").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Categories(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -133,25 +121,19 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnGroup").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
-                ' Check to see if the value exists in the reference list.
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnGroup").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            ' Check to see if the value exists in the reference list.
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Groups(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -168,24 +150,18 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnObjective").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnObjective").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Objectives(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -202,24 +178,18 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnStandard").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnStandard").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Standards(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -236,26 +206,20 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnTag1").Value, String).Trim
-                ' The Tag1 column is checked against the Tags1 list. The list names differ from
-                ' the column names, so keep each pair aligned when editing.
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag1").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            ' The Tag1 column is checked against the Tags1 list. The list names differ from
+            ' the column names, so keep each pair aligned when editing.
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags1(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -272,24 +236,18 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnTag2").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag2").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags2(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
@@ -306,24 +264,18 @@ Partial Public Class UDesignView
                 ' Populate the text variable with levelText from the grid
                 ' This value must match the value in the reference list in memory.
                 cellText = CType(row.Cells("columnTag3").Value, String).Trim
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             Else
                 ' Add text to the cell to give it a value and ensure it groups with
                 ' other items with no reference.
                 row.Cells("columnTag3").Value = NoRefText
                 cellText = NoRefText
-                For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3.Count - 1
-                    If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3(item).Text = cellText Then
-                        RefExists = True
-                        Exit For
-                    End If
-                Next
             End If
+            For item As Integer = 0 To My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3.Count - 1
+                If My.Forms.RadFormWorkspace.AppSettings.MyReferences.Tags3(item).Text = cellText Then
+                    RefExists = True
+                    Exit For
+                End If
+            Next
             If RefExists = False Then
                 ' Add the item to the backing list
                 RefProp = New ReferenceProperties
