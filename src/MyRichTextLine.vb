@@ -1211,7 +1211,7 @@ Public Class MyRichTextLine
                     If bulletedFont IsNot Nothing Then bulletedFont.Dispose()
                     bulletedFont = New Font(tempChar.Font.Name, CType(tempChar.Font.Size * 1.5 * zoom, Single), tempChar.Font.Style)
                     bulletTop = (characterTop - (bulletedFont.Height / 6))
-                    bulletLeft = GetBulletIndent(bulletedFont, characterLeft, zoom)
+                    bulletLeft = GetBulletIndent(CType(tempChar.Font.Size * 1.5, Single), characterLeft, zoom)
                     myGraphics.DrawString("•", bulletedFont, uiScaledTextBrush, Convert.ToSingle(bulletLeft), Convert.ToSingle(bulletTop), bulletStringFormat)
                 End If
 
@@ -1255,8 +1255,7 @@ Public Class MyRichTextLine
     ''' zoomed with the text. A 10 pt character gives a 15 pt bullet, which falls in the over-12
     ''' step.
     ''' </summary>
-    Private Function GetBulletIndent(ByVal myFont As Font, ByVal adjustedLeft As Decimal, ByVal zoom As Decimal) As Decimal
-        Dim bulletSize As Decimal = CDec(myFont.Size) / zoom
+    Private Function GetBulletIndent(ByVal bulletSize As Single, ByVal adjustedLeft As Decimal, ByVal zoom As Decimal) As Decimal
         If bulletSize > 45 Then
             Return adjustedLeft - ScalingUtilities.ScaleDrawingValue(45) * zoom
         ElseIf bulletSize > 24 Then
