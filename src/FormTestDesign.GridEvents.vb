@@ -317,9 +317,7 @@ Partial Public Class FormTestDesign
                 ' editor element.
                 RemoveHandler spinEditorElement.TextChanged, AddressOf el_TextChanged
                 AddHandler spinEditorElement.TextChanged, AddressOf el_TextChanged
-                If spinEditorElement.TextBoxItem.TextBoxControl.Text.Contains(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) Then
-                    spinEditorElement.TextBoxItem.TextBoxControl.Text = spinEditorElement.TextBoxItem.TextBoxControl.Text.TrimEnd("0"c)
-                End If
+                el_TextChanged(spinEditorElement, EventArgs.Empty)
             End If
         End If
 
