@@ -383,11 +383,11 @@ Module ImageUtilities
     Public Function ConvertByteArrayToImage(byteArrayIn As Byte()) As Image
         Try
             Dim oMemoryStream As New MemoryStream(byteArrayIn)
-                Try
-                    Return Image.FromStream(oMemoryStream)
-                Catch e1 As ArgumentNullException
-                    Return Nothing
-                End Try
+            Try
+                Return Image.FromStream(oMemoryStream)
+            Catch e1 As ArgumentNullException
+                Return Nothing
+            End Try
         Catch e2 As ArgumentNullException
             Return Nothing
         End Try
