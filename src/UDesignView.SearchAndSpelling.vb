@@ -60,9 +60,6 @@ Partial Public Class UDesignView
             m_currentTextBoxPosition = 0
             m_isNewTextBox = True
             If m_currentTextBoxes Is Nothing Then
-                m_currentTextBox = 0
-                m_currentTextBoxPosition = 0
-                m_isNewTextBox = True
                 ShowInfoMessage("Schoolhouse Test has finished searching the test items. The search item was Not found.")
                 Exit Sub
             End If
