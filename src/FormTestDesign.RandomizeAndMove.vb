@@ -319,6 +319,8 @@ Partial Public Class FormTestDesign
 
                 Case "Begin Group"
                     'Begin a new group
+                    groupItems.Clear()
+                    groupIndicies.Clear()
                     selectedItemIndex = shadowRow.ColumnItemIndex - 1
                     ' This is an implicit narrowing to ItemBeginGroup. The item at this index must
                     ' be one, or the assignment throws InvalidCastException.

@@ -81,6 +81,8 @@ Partial Public Class UDesignView
                     currentGroupIndexes.Clear()
                     Continue For
                 Case "Begin Group"
+                    currentGroupItems.Clear()
+                    currentGroupIndexes.Clear()
                     ' ColumnItemIndex is one-based, while TestItems is zero-based.
                     index = shadowRow.ColumnItemIndex - 1
                     beginGroup = CType(TestItems(index), ItemBeginGroup)

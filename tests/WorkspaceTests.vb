@@ -294,4 +294,43 @@ Public Class WorkspaceTests
         Workspace.CloseTest()
     End Sub
 
+    <Fact>
+    Public Sub GroupWhoseEndGroupIsLeftOutKeepsItsItemsOutOfTheNextGroup()
+        Dim settings = Workspace.AppSettings.MyRandomizeSettings
+        settings.RandomizeQuestionElements = False
+        settings.RandomizeQuestionPosition = False
+        settings.RandomizeWithinGroups = True
+        settings.RandomizeSelection = 2 ' active items
+        Workspace.AppSettings.MyInfoPops.HideGroupsRandomize = True
+        Workspace.NewTest()
+        Dim view As UDesignView = Workspace.CurrentTest.MyDesignView
+        Dim first As New List(Of TestItem)
+        For Each group As Integer In {1, 2}
+            view.TestItems.Add(New ItemBeginGroup)
+            For number As Integer = 1 To 3
+                view.TestItems.Add(Question("Group " & group & " question " & number, "right", "wrong"))
+                If group = 1 Then first.Add(view.TestItems.Last)
+            Next
+            ' The first group's End Group is inactive, so the active pass leaves that group alone.
+            view.TestItems.Add(New ItemEndGroup With {.IsActive = (group = 2)})
+        Next
+        view.RadResetGridView()
+
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each dialog As FormRandomize In Application.OpenForms.OfType(Of FormRandomize).ToList
+                                           dialog.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+            timer.Start()
+            view.RandomizeTest()
+        End Using
+
+        ' The very same items, not shuffled clones, still fill the first group's slots.
+        Assert.Equal(first, view.TestItems.Skip(1).Take(3))
+        Assert.All(view.TestItems.Skip(6).Take(3), Sub(item) Assert.StartsWith("Group 2", item.TextString1))
+        Workspace.CurrentTest.TestIsChanged = False
+        Workspace.CloseTest()
+    End Sub
+
 End Class
