@@ -266,7 +266,7 @@ Public Module RichTextUtilities
 
             Dim currentFont As Font = GetValidFont(myRichTextBox)
             Dim currentColor As Color = GetValidColor(myRichTextBox)
-            Dim currentText As String = myRichTextBox.SelectedText
+            Dim currentText As String = myRichTextBox.Text
             myRichTextBox.SelectedText = String.Empty
             myRichTextBox.Rtf = String.Empty
             If MyGlobalVariables.IsRightToLeft Then
@@ -329,6 +329,7 @@ Public Module RichTextUtilities
             Dim isSameOverallFont As Boolean = HasSameFont(myRichTextBox)
             Dim isUniformColor As Boolean = False
             ' A colour name of "0" is taken to mean the selection has no single colour.
+            myRichTextBox.Select(0, myRichTextBox.TextLength)
             If myRichTextBox.SelectionColor.Name <> "0" Then isUniformColor = True
             Dim words As TCollection(Of RichTextWord) = GetWordsFromRichText(myRichTextBox)
 
@@ -351,7 +352,10 @@ Public Module RichTextUtilities
             End If
 
             If isUniformColor = True Then
-                If myFontInfo.ApplyColor Then myRichTextBox.SelectionColor = myFontInfo.Color
+                If myFontInfo.ApplyColor Then
+                    myRichTextBox.Select(0, myRichTextBox.TextLength)
+                    myRichTextBox.SelectionColor = myFontInfo.Color
+                End If
             Else
                 ' When the colour varies, the new colour is also set word by word, leaving the
                 ' separating spaces unchanged.

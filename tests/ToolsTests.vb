@@ -183,4 +183,35 @@ Public Class ToolsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ColourChangeWordByWordReachesEveryWord()
+        Dim red As String = "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}{\colortbl ;\red255\green0\blue0;}\pard\f0\fs24\cf1 Red words here\par}"
+        Dim view As UDesignView = DesignView(New ItemSectionTitle With {.TextString1 = "Red words here", .TextRtf1 = red}, Title("Two"), Title("Three"))
+        Dim fonts As DefaultFonts = CType(Workspace.AppSettings.MyDefaultFonts.Clone, DefaultFonts)
+        fonts.SectionTitles.Color = Color.Green
+        Dim newFonts As DefaultFonts
+        Using form As New FormGlobalFont With {.CurrentDefaultFonts = fonts}
+            form.Show()
+            form.ListBoxParts.SelectedIndex = 6 ' section titles: only their colour is applied
+            form.CheckBoxColor.Checked = True
+            form.ButtonOk.PerformClick()
+            newFonts = form.NewDefaultFonts
+        End Using
+        ' Options, Language, text processing Alternate I
+        MyGlobalVariables.AlternateTextProcessing = AlternateTextProcessingEnumeration.WordsInRichText
+        Try
+            Run(view, "ApplyFontChanges", newFonts)
+        Finally
+            MyGlobalVariables.AlternateTextProcessing = AlternateTextProcessingEnumeration.CharacterByCharacterProcessing
+        End Try
+
+        Using box As New MyAytRichTextBox With {.Rtf = view.TestItems(0).TextRtf1}
+            Assert.Equal("Red words here", box.Text.TrimEnd)
+            For i As Integer = 0 To 13
+                box.Select(i, 1)
+                Assert.Equal(Color.Green.ToArgb, box.SelectionColor.ToArgb)
+            Next
+        End Using
+    End Sub
+
 End Class
