@@ -53,12 +53,12 @@ Public Class UndoRedoText
     End Sub
 
     ''' <summary>
-    ''' Overwrites the newest undo entry and the current text instead of pushing, so a run of edits
-    ''' takes one slot. Redo is only cleared when this falls back to AddToStack on an empty Undo.
+    ''' Overwrites the current text instead of pushing, so a run of edits takes one slot: the newest
+    ''' undo entry stays the text from before the run. Redo is only cleared when this falls back to
+    ''' AddToStack on an empty Undo.
     ''' </summary>
     Friend Sub ReplaceOnStack(text As String)
         If UndoStack.Count > 0 Then
-            UndoStack(UndoStack.Count - 1) = text
             CurrentText = text
         Else
             AddToStack(text)
